@@ -1,0 +1,62 @@
+Option Explicit On
+Option Infer Off
+
+Module GeneralFunctions
+
+    ''' <summary>
+    ''' Pumps messages while waiting, so clicks such as the wait window's cancel button are handled.
+    ''' Zero or negative returns at once.
+    ''' </summary>
+    Public Sub Wait(Optional ByVal valMiliSeconds As Integer = 1000)
+        Dim iTicks As Integer
+        iTicks = Environment.TickCount()
+        Do While iTicks + valMiliSeconds > Environment.TickCount
+            Application.DoEvents()
+        Loop
+    End Sub
+
+    ' Freigabe genutzter Ressourcen
+
+    Public Sub ReleaseComObject(ByVal valObject As Object)
+        Try
+            Runtime.InteropServices.Marshal.ReleaseComObject(valObject)
+            valObject = Nothing
+        Catch
+            valObject = Nothing
+        Finally
+            ' In Finally, so a collection runs even when the release throws.
+            GC.Collect()
+        End Try
+    End Sub
+
+    Public Function GetApplicationDir() As String
+        Dim strRetVal As String
+        strRetVal = System.Windows.Forms.Application.StartupPath()
+        Return strRetVal
+    End Function
+
+    Public Function GetCommonAppDataDir() As String
+        Dim strRetVal As String
+        strRetVal = System.IO.Path.GetDirectoryName(System.Windows.Forms.Application.CommonAppDataPath)
+        Return strRetVal
+    End Function
+
+    Public Function GetMyDocumentsDir() As String
+        Dim strRetVal As String
+        strRetVal = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) & My.Application.Info.Title
+        Return strRetVal
+    End Function
+
+    Public Function GetSharedDocumentsDir() As String
+        Dim strRetVal As String
+        strRetVal = PropertyLib.GetParameter("WORKDIR")
+        Return strRetVal
+    End Function
+
+    Public Function CheckForFlagfile(ByVal valFileName As String) As Boolean
+        Dim bRetVal As Boolean
+        ' Only the startup folder is searched, so the name must be relative.
+        bRetVal = System.IO.File.Exists(System.Windows.Forms.Application.StartupPath() & "\" & valFileName)
+        Return bRetVal
+    End Function
+End Module

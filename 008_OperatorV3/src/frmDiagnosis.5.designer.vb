@@ -1,0 +1,4 @@
+Partial Class frmDiagnosis
+    Inherits System.Windows.Forms.Form
+
+End Class
