@@ -93,7 +93,8 @@ namespace dPlatform.WindowsForms
         {
             try
             {
-                // The query is deferred. The binding and the foreach below enumerate it in the
+                // The query is deferred. The binding (as a list: Mono's BindingSource resets the
+                // enumerator, which a query refuses) and the foreach below enumerate it in the
                 // same LastName order, so the counted index matches the combo box position.
                 var items = from p in AppServices.LoginCandidates
                             orderby p.LastName
@@ -105,7 +106,7 @@ namespace dPlatform.WindowsForms
                     items = null;
                     AppServices.ShowError(rm.GetString("Err002"));
                 }
-                bindingSourceUser.DataSource = items;
+                bindingSourceUser.DataSource = items?.ToList();
                 // Aktuellen Windows-Benutzer ermitteln:
                 if (items != null)
                 {

@@ -42,19 +42,19 @@ namespace SyviRen
 		{
 			// convert proxy exceptions to client-side exceptions corresponding
 			// to software layers
-			if (exc is FaultException<Pridatra.ServiceInterface.ServiceError>)
+			if (exc is FaultException<global::Pridatra.ServiceInterface.ServiceError>)
 			{
-				var ee = (FaultException<Pridatra.ServiceInterface.ServiceError>)exc;
+				var ee = (FaultException<global::Pridatra.ServiceInterface.ServiceError>)exc;
 				// Only the first detail decides the category. The remaining details appear only in
 				// the text of technical and software errors.
-				Pridatra.ServiceInterface.ServiceErrorDetail ed = ee.Detail.ErrorDetails[0];
+				global::Pridatra.ServiceInterface.ServiceErrorDetail ed = ee.Detail.ErrorDetails[0];
 
 				switch (ed.Typ)
 				{
-					case Pridatra.ServiceInterface.ServiceErrorDetail.ExceptionTyp.ET_User:
+					case global::Pridatra.ServiceInterface.ServiceErrorDetail.ExceptionTyp.ET_User:
 						return new UserException(string.Format("Fehler aus dem Service '{0}': {1}", ee.Detail.ServiceName, ed.ExMessage));
 
-					case Pridatra.ServiceInterface.ServiceErrorDetail.ExceptionTyp.ET_Tech:
+					case global::Pridatra.ServiceInterface.ServiceErrorDetail.ExceptionTyp.ET_Tech:
 						return new TechException(string.Format("Technischer Fehler im Service '{0}':\r\n {1}", ee.Detail.ServiceName, ServiceExceptionDetails(ee.Detail)));
 				}
 
@@ -72,7 +72,7 @@ namespace SyviRen
 			return new Exception(string.Format("Fehler beim Aufruf des Service '{0}' (s. Details).", _serviceName), exc);
 		}
 
-		string ServiceExceptionDetails(Pridatra.ServiceInterface.ServiceError err)
+		string ServiceExceptionDetails(global::Pridatra.ServiceInterface.ServiceError err)
 		{
 			string ret = "";
 

@@ -817,7 +817,7 @@ Public Class BMD_File
 
             'Check if subelement folder
             If TypeOf lcoBMD_Element Is BMD_FOLDERElement Then
-                lstr_NewFolderpath = valFolderPath & "\" & lcoBMD_Element.Item(m_iLanguageID)
+                lstr_NewFolderpath = valFolderPath & "\" & lcoBMD_Element.Caption(m_iLanguageID)
                 ' A folder path directly followed by another folder path had no parameters under
                 ' it, so it is replaced rather than printed as an empty heading. A parent whose
                 ' first child is a subfolder is dropped this way, but the subfolder's path still
@@ -902,7 +902,7 @@ Public Class BMD_File
             'Print if Paramter Object
             If TypeOf obj Is ParamValuePair Then
                 Dim lcoParamValuePair As ParamValuePair = CType(obj, ParamValuePair)
-                e.Graphics.DrawString(lcoParamValuePair.m_coParamElement.Item(m_iLanguageID), lfon_Param, System.Drawing.Brushes.Black, New Point(X, Y))
+                e.Graphics.DrawString(lcoParamValuePair.m_coParamElement.Caption(m_iLanguageID), lfon_Param, System.Drawing.Brushes.Black, New Point(X, Y))
                 'Print Value if exist
                 If Not lcoParamValuePair.m_coValueElement Is Nothing Then
                     Dim lstr_Value As String = lcoParamValuePair.m_coValueElement.Value & " " & lcoParamValuePair.m_coParamElement.Attribute.m_sUnit

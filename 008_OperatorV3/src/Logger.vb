@@ -67,7 +67,7 @@ Public Class Logger
     End Sub
 
 
-    Public Sub Log(valFunctionName As String, valText As String, valType As EventType, valDisplayMessages As Boolean)
+    Public Sub Log(valFunctionName As String, valText As String, valType As EventType, Optional valDisplayMessages As Boolean = False)
         Dim eNewEvent As LogEvent
         eNewEvent.m_sLogMessage = valText
         eNewEvent.m_eLogType = valType

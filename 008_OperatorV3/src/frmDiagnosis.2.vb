@@ -177,7 +177,7 @@ Partial Public Class frmDiagnosis
         Me.ShowDialog()
     End Sub
 
-    Private Sub frmDiagnosis_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmDiagnosis_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         LanguageSupport.GetNLSStrings(Me, ToolTip)
         m_iConnectedTo = 0
@@ -237,7 +237,7 @@ Partial Public Class frmDiagnosis
         End If
     End Sub
 
-    Private Sub frmDiagnosis_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmDiagnosis_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Closing is refused while recording.
         If m_bRecord Then
             MsgBox(LanguageSupport.GetNLSString("STOPRECORDFIRST"), MsgBoxStyle.Information)

@@ -76,6 +76,24 @@ Partial Public Class frmDiagnosis
     Private m_iRecordedPositionKorr() As Integer
     Private m_iRecordedTorque() As Integer
     Private m_iRecordedTorqueKorr() As Integer
+
+    ''' <summary>
+    ''' Page indexes of TabControl in the designer's order; both EM6 groups are on the EM6 page.
+    ''' </summary>
+    Private Enum TabsEnum
+        MaticInput = 0
+        MaticOutput = 1
+        MaticEM6_1 = 2
+        MaticEM6_2 = 2
+        Counter = 3
+    End Enum
+
+    ''' <summary>
+    ''' Values ConnectTarget stores in m_iConnectedTo: 2 for the DMC02 (Atmel), 14 for the DMC14.
+    ''' </summary>
+    Private Enum ConnectedTo
+        Atmel = 2
+    End Enum
 #End Region
 
 

@@ -151,7 +151,7 @@ namespace SAM
 
             try
             {
-                version = ApplicationDeployment.CurrentDeployment.CurrentVersion; // Deployment version
+                version = DeploymentVersion(); // Deployment version
             }
             catch (Exception)
             {
@@ -159,6 +159,13 @@ namespace SAM
             }
 
             return version.ToString();
+        }
+
+        // A method of its own, so a runtime without System.Deployment (Mono) fails inside the try above
+        [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
+        private static Version DeploymentVersion()
+        {
+            return ApplicationDeployment.CurrentDeployment.CurrentVersion;
         }
 
         //  prepare user admin: create association of users and logins - read out name of login right from configuration, if specified

@@ -1,7 +1,7 @@
 using System;
 using System.Collections.Generic;
 using SyviRen;
-using SAM.AppServices;
+using static SAM.AppServices;
 using SAMServices.SAMClient;
 
 namespace IxteNix.Serials {

@@ -8,7 +8,7 @@ using IxteNix.Data;
 using IxteNix.ExRT;
 using IxteNix.Orders;
 using SyviRen;
-using SAM.AppServices;
+using static SAM.AppServices;
 using static SAMBase.SAM.Defines;
 using SAMServices.SAMClient;
 
@@ -48,9 +48,9 @@ namespace IxteNix.Serials {
                 int n = 0;
                 for (int i = 0; i < serials.Length; i++) {
                     Serial serial = new Serial(serials[i]);
-                    // Types that cannot be read become Undefined and are skipped, so only
+                    // Types that cannot be read become Unknown and are skipped, so only
                     // actuators are listed.
-                    if (serials[i].Type.ToEnum(ArticleType.Undefined) == ArticleType.Actuator) {
+                    if (ToEnum(serials[i].Type, ArticleType.Unknown) == ArticleType.Actuator) {
                         devices[n++] = new XXXDeviceList(serials[i].SerialNumber, serials[i].Article,
                             serial.GetProperty("$$CTN"), serial.GetProperty("$$CTE"), serial.GetProperty("$$CTM"));
                     }

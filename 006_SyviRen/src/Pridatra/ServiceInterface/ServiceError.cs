@@ -17,6 +17,13 @@ namespace Pridatra.ServiceInterface
         public string ExMessage { get; set; }
         public string ExSource { get; set; }
         public string ExStacktrace { get; set; }
-        public int Typ { get; set; }
+        public ExceptionTyp Typ { get; set; }
+
+        public enum ExceptionTyp
+        {
+            ET_User,
+            ET_Tech,
+            ET_Software,
+        }
     }
 }

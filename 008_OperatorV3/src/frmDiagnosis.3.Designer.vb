@@ -1,4 +1,0 @@
-Partial Class frmDiagnosis
-    Inherits System.Windows.Forms.Form
-
-End Class
