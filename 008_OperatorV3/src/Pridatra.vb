@@ -47,8 +47,8 @@ Public Class BMD_Element
     Public Sub New(ByVal valFile As BMD_File, ByVal valParent As BMD_Element, ByVal valNode As XmlNode)
         m_coFile = valFile
         m_coParent = valParent
-        If valNode.Attributes.Item("TEXT") IsNot Nothing Then
-            m_sText = valNode.Attributes.Item("TEXT").Value
+        If valNode.Attributes("TEXT") IsNot Nothing Then
+            m_sText = valNode.Attributes("TEXT").Value
         End If
 
 
@@ -216,16 +216,16 @@ Public Class BMD_LABELSElement : Inherits BMD_Element
             ' not numeric makes CInt throw and aborts loading.
             Dim valLanguage As Integer = CInt(subNode.Name.Substring(Len("LABEL")))
             Dim valLabel As String = ""
-            If (subNode.Attributes.Item("TEXT") IsNot Nothing) Then
-                valLabel = subNode.Attributes.Item("TEXT").Value
-            ElseIf subNode.Attributes.Item("VALUE00000") IsNot Nothing Then
-                valLabel = subNode.Attributes.Item("VALUE00000").Value
+            If (subNode.Attributes("TEXT") IsNot Nothing) Then
+                valLabel = subNode.Attributes("TEXT").Value
+            ElseIf subNode.Attributes("VALUE00000") IsNot Nothing Then
+                valLabel = subNode.Attributes("VALUE00000").Value
                 Dim i As Integer = 1
                 ' Numbered values are appended in order and joined with vbCr, stopping at the
                 ' first missing number. VALUE00000="A" and VALUE00001="B" give "A" & vbCr & "B",
                 ' which the list field split relies on.
-                Do While subNode.Attributes.Item("VALUE" & i.ToString.PadLeft(5, "0"c)) IsNot Nothing
-                    valLabel &= vbCr & subNode.Attributes.Item("VALUE" & i.ToString.PadLeft(5, "0"c)).Value
+                Do While subNode.Attributes("VALUE" & i.ToString.PadLeft(5, "0"c)) IsNot Nothing
+                    valLabel &= vbCr & subNode.Attributes("VALUE" & i.ToString.PadLeft(5, "0"c)).Value
                     i += 1
                 Loop
             End If
@@ -470,40 +470,40 @@ Public Class BMD_ATTRIBSElement : Inherits BMD_Element
         MyBase.New(valFile, valParent, valNode)
         ' The slot counts as set only if the attribute is non-empty and parses as a Short. When
         ' parsing fails, m_iSlot is 0.
-        If valNode.Attributes.Item("DPV1SLOT") IsNot Nothing Then
-            m_bSlotSet = (valNode.Attributes.Item("DPV1SLOT").Value <> "")
-            If m_bSlotSet Then m_bSlotSet = Short.TryParse(valNode.Attributes.Item("DPV1SLOT").Value, m_iSlot)
+        If valNode.Attributes("DPV1SLOT") IsNot Nothing Then
+            m_bSlotSet = (valNode.Attributes("DPV1SLOT").Value <> "")
+            If m_bSlotSet Then m_bSlotSet = Short.TryParse(valNode.Attributes("DPV1SLOT").Value, m_iSlot)
         End If
-        If valNode.Attributes.Item("DPV1INDEX") IsNot Nothing Then
-            m_bIndexSet = (valNode.Attributes.Item("DPV1INDEX").Value <> "")
-            If m_bIndexSet Then m_bIndexSet = Short.TryParse(valNode.Attributes.Item("DPV1INDEX").Value, m_iIndex)
+        If valNode.Attributes("DPV1INDEX") IsNot Nothing Then
+            m_bIndexSet = (valNode.Attributes("DPV1INDEX").Value <> "")
+            If m_bIndexSet Then m_bIndexSet = Short.TryParse(valNode.Attributes("DPV1INDEX").Value, m_iIndex)
         End If
         Dim iVal As Integer
         ' CInt throws on text that is not numeric. Any integer is stored unchecked, and a number
         ' other than 0 to 2 counts as neither Disabled nor ReadWrite in the checks above.
-        If valNode.Attributes.Item("ACCESSMODE0") IsNot Nothing Then
-            iVal = CInt(valNode.Attributes.Item("ACCESSMODE0").Value)
+        If valNode.Attributes("ACCESSMODE0") IsNot Nothing Then
+            iVal = CInt(valNode.Attributes("ACCESSMODE0").Value)
             m_eAcess_Nobody = CType(iVal, Acessmode)
         End If
-        If valNode.Attributes.Item("ACCESSMODE1") IsNot Nothing Then
-            iVal = CInt(valNode.Attributes.Item("ACCESSMODE1").Value)
+        If valNode.Attributes("ACCESSMODE1") IsNot Nothing Then
+            iVal = CInt(valNode.Attributes("ACCESSMODE1").Value)
             m_eAcess_User = CType(iVal, Acessmode)
         End If
-        If valNode.Attributes.Item("ACCESSMODE2") IsNot Nothing Then
-            iVal = CInt(valNode.Attributes.Item("ACCESSMODE2").Value)
+        If valNode.Attributes("ACCESSMODE2") IsNot Nothing Then
+            iVal = CInt(valNode.Attributes("ACCESSMODE2").Value)
             m_eAcess_Maintenance = CType(iVal, Acessmode)
         End If
-        If valNode.Attributes.Item("ACCESSMODE3") IsNot Nothing Then
-            iVal = CInt(valNode.Attributes.Item("ACCESSMODE3").Value)
+        If valNode.Attributes("ACCESSMODE3") IsNot Nothing Then
+            iVal = CInt(valNode.Attributes("ACCESSMODE3").Value)
             m_eAcess_Specialist = CType(iVal, Acessmode)
         End If
-        If valNode.Attributes.Item("ACCESSMODE4") IsNot Nothing Then
-            iVal = CInt(valNode.Attributes.Item("ACCESSMODE4").Value)
+        If valNode.Attributes("ACCESSMODE4") IsNot Nothing Then
+            iVal = CInt(valNode.Attributes("ACCESSMODE4").Value)
             m_eAcess_Manufacturer = CType(iVal, Acessmode)
         End If
 
-        If valNode.Attributes.Item("DATATYPE") IsNot Nothing Then
-            iVal = CInt(valNode.Attributes.Item("DATATYPE").Value)
+        If valNode.Attributes("DATATYPE") IsNot Nothing Then
+            iVal = CInt(valNode.Attributes("DATATYPE").Value)
             ' Numbers outside the enum, such as 1, fall back to Unknown instead of being stored as
             ' they are.
             If System.Enum.IsDefined(GetType(Datatype), iVal) Then
@@ -512,24 +512,24 @@ Public Class BMD_ATTRIBSElement : Inherits BMD_Element
                 m_eDataType = Datatype.Unknown
             End If
         End If
-        If valNode.Attributes.Item("PARAMETERTYPE") IsNot Nothing Then
-            iVal = CInt(valNode.Attributes.Item("PARAMETERTYPE").Value)
+        If valNode.Attributes("PARAMETERTYPE") IsNot Nothing Then
+            iVal = CInt(valNode.Attributes("PARAMETERTYPE").Value)
             If System.Enum.IsDefined(GetType(Parametertype), iVal) Then
                 m_eParameterType = CType(iVal, Parametertype)
             Else
                 m_eParameterType = Parametertype.StringEditField
             End If
         End If
-        If valNode.Attributes.Item("DIMENSION") IsNot Nothing Then
-            m_sUnit = valNode.Attributes.Item("DIMENSION").Value
+        If valNode.Attributes("DIMENSION") IsNot Nothing Then
+            m_sUnit = valNode.Attributes("DIMENSION").Value
         End If
 
-        If valNode.Attributes.Item("FLAGS") IsNot Nothing Then
+        If valNode.Attributes("FLAGS") IsNot Nothing Then
             Dim valFlag As Integer
 
             ' FLAGS is a bit mask. For example, 129 = 128 + 1 sets InvisibleInExplorer and
             ' NoUpLoadDownload. A value that is not numeric leaves every flag False.
-            If Integer.TryParse(valNode.Attributes.Item("FLAGS").Value, valFlag) Then
+            If Integer.TryParse(valNode.Attributes("FLAGS").Value, valFlag) Then
                 m_bFlag_InvisibleInExplorer = (valFlag And 1I) > 0
                 m_bFlag_NoDeviceCompare = (valFlag And 2I) > 0
                 m_bFlag_NoDatasetCompare = (valFlag And 4I) > 0
@@ -542,10 +542,10 @@ Public Class BMD_ATTRIBSElement : Inherits BMD_Element
             End If
         End If
 
-        If valNode.Attributes.Item("LIMITMIN") IsNot Nothing Then
-            m_bLimitMinSet = (valNode.Attributes.Item("LIMITMIN").Value <> "")
+        If valNode.Attributes("LIMITMIN") IsNot Nothing Then
+            m_bLimitMinSet = (valNode.Attributes("LIMITMIN").Value <> "")
             If m_bLimitMinSet Then
-                Dim sTmp As String = valNode.Attributes.Item("LIMITMIN").Value
+                Dim sTmp As String = valNode.Attributes("LIMITMIN").Value
                 ' Double.TryParse uses the current culture, so the point is replaced by a comma
                 ' first. "12.5" is parsed as "12,5". If the parse fails, the limit counts as not
                 ' set.
@@ -554,10 +554,10 @@ Public Class BMD_ATTRIBSElement : Inherits BMD_Element
             End If
         End If
 
-        If valNode.Attributes.Item("LIMITMAX") IsNot Nothing Then
-            m_bLimitMaxSet = (valNode.Attributes.Item("LIMITMAX").Value <> "")
+        If valNode.Attributes("LIMITMAX") IsNot Nothing Then
+            m_bLimitMaxSet = (valNode.Attributes("LIMITMAX").Value <> "")
             If m_bLimitMaxSet Then
-                Dim sTmp As String = valNode.Attributes.Item("LIMITMAX").Value
+                Dim sTmp As String = valNode.Attributes("LIMITMAX").Value
                 sTmp = sTmp.Replace(".", ",")
                 m_bLimitMaxSet = Double.TryParse(sTmp, m_dLimitMax)
             End If

@@ -20,6 +20,7 @@ namespace Libraries.Tests
 
         public DPlatformFormsTests()
         {
+            Log("ctor");
             SamStandIn.Ensure();
             if (SAM.Hardware.Scanner.GetByName("RFIDReader") == null)
                 SAM.Hardware.Scanner.Create("RFIDReader", "");   // a host creates its scanners; no port: none attached
@@ -46,6 +47,7 @@ namespace Libraries.Tests
                 AppServices.Logout(false);
         }
 
+        internal static void Log(string m) { System.IO.File.AppendAllText("/tmp/h5/log.txt", DateTime.Now.ToString("HH:mm:ss.fff") + " T" + System.Threading.Thread.CurrentThread.ManagedThreadId + " ctx=" + (System.Threading.SynchronizationContext.Current == null ? "-" : System.Threading.SynchronizationContext.Current.GetType().Name) + " " + m + "\n"); }
         static void Pump()
         {
             for (int i = 0; i < 20; i++)
@@ -73,25 +75,29 @@ namespace Libraries.Tests
             timer.Tick += (s, e) =>
             {
                 Form f = Application.OpenForms.Cast<Form>().FirstOrDefault(x => x.Name == formName && x.Visible);
-                if (++ticks > 50 || step == steps.Length)
-                {
-                    timer.Stop();
-                    if (f != null)
-                        f.Close();
-                }
-                else if (f != null && ready(f))
+                if (f != null && ready(f))
                 {
                     try
                     {
+                        Log(formName + " step " + step);
                         steps[step++](f);
+                        Log(formName + " step done");
+                        if (step == steps.Length)
+                            timer.Stop();
                     }
                     catch (Exception ex)
                     {
                         // an assertion inside the modal loop: end the dialog, Click reports it
                         _stepError = ex;
-                        step = steps.Length;
+                        timer.Stop();
                         f.Close();
                     }
+                }
+                else if (++ticks > 50)
+                {
+                    timer.Stop();
+                    if (f != null)
+                        f.Close();
                 }
             };
             timer.Start();
@@ -182,7 +188,9 @@ namespace Libraries.Tests
                         Find<TextBox>(f, "textBox4").Text = "bernd-neu";
                         Find<Button>(f, "saveButton").PerformClick();
                     });
+                Log("click pw");
                 Click("buttonPassword");
+                Log("after click pw");
 
                 Assert.Single(SamStandIn.Gui.Errors);
                 Assert.NotNull(um.AuthenticateByPW(bernd, "bernd-neu"));
@@ -190,6 +198,8 @@ namespace Libraries.Tests
             }
             finally
             {
+                System.IO.File.WriteAllText("/tmp/h5/errs.txt", string.Join("\n----\n", SamStandIn.Gui.Errors));
+                Log("finally");
                 if (um.AuthenticateByPW(bernd, "bernd-neu") != null)
                     um.PasswordChange(bernd, "bernd-neu", "");
             }

@@ -19,12 +19,12 @@ Public Class PropertyLibraryTests
             "REGHKEYROOT=""HKEY_CURRENT_USER"" REGSUBKEY=""" & sSubKey & """ REGVALUE=""WorkDir"" />" &
             "</Children></Folder></Options><localization Source="""" /></root>")
         Try
-            Dim oLib As New PropertyLib(sFile, "")
+            Dim oLib As New PropertyLibrary.PropertyLib(sFile, "")
             Assert.Equal("", oLib.ErrorText)
             Assert.Equal("C:\Work", oLib.GetParameterValue("WORKDIR", 0))
             Assert.Equal(0L, oLib.SetParameterValue("WORKDIR", "/srv/work"))
 
-            Assert.Equal("/srv/work", New PropertyLib(sFile, "").GetParameterValue("WORKDIR", 0))
+            Assert.Equal("/srv/work", New PropertyLibrary.PropertyLib(sFile, "").GetParameterValue("WORKDIR", 0))
         Finally
             Registry.CurrentUser.DeleteSubKeyTree(sSubKey, False)
             Directory.Delete(sDir, True)

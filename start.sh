@@ -1,0 +1,54 @@
+#!/bin/bash
+# Start command of OperatorV3: builds the program and the stand-ins, starts the stand-ins in
+# stubs/ (SAM application server, device), maps appserver.example to this machine and runs
+# OperatorV3.exe under Mono. The stand-ins end when the program ends.
+# "./start.sh --offline" starts without the SAM stand-in and without the mapping, so the ping of
+# appserver.example fails and the program starts offline.
+set -e
+cd "$(dirname "$0")"
+ROOT="$PWD"
+
+dotnet build -v q -nologo 008_OperatorV3/src/OperatorV3.vbproj
+dotnet build -v q -nologo stubs/SAMServer/SAMServer.csproj
+if [ -f stubs/Device/Device.csproj ]; then
+  dotnet build -v q -nologo stubs/Device/Device.csproj
+fi
+
+# pty shim: lets Mono's SerialPort open a pseudo-terminal (modem-control ioctls)
+if [ -f stubs/Device/ptyshim.c ]; then
+  gcc -shared -fPIC -o stubs/Device/ptyshim.so stubs/Device/ptyshim.c -ldl
+  export LD_PRELOAD="$ROOT/stubs/Device/ptyshim.so"
+fi
+
+OFFLINE=0
+if [ "$1" = "--offline" ]; then OFFLINE=1; shift; fi
+
+export MONO_IOMAP=all
+PIDS=()
+MAPPED=0
+cleanup() {
+  for p in "${PIDS[@]}"; do kill "$p" 2>/dev/null || true; done
+  if [ $MAPPED = 1 ]; then
+    grep -v ' appserver.example # OperatorV3 start.sh$' /etc/hosts > /tmp/hosts.$$ || true
+    cat /tmp/hosts.$$ > /etc/hosts; rm -f /tmp/hosts.$$
+  fi
+}
+trap cleanup EXIT
+
+if [ $OFFLINE = 0 ]; then
+  # the program pings and calls appserver.example: point it at this machine unless it is mapped
+  if ! getent hosts appserver.example > /dev/null; then
+    echo "127.0.0.1 appserver.example # OperatorV3 start.sh" >> /etc/hosts
+    MAPPED=1
+  fi
+  mono stubs/SAMServer/bin/Debug/net48/SAMServer.exe &
+  PIDS+=($!)
+fi
+if [ -f stubs/Device/bin/Debug/net48/Device.exe ]; then
+  mono stubs/Device/bin/Debug/net48/Device.exe &
+  PIDS+=($!)
+fi
+sleep 2
+
+cd 008_OperatorV3/src/bin/Debug/net48
+mono OperatorV3.exe "$@"
