@@ -10,15 +10,13 @@ ROOT="$PWD"
 
 dotnet build -v q -nologo 008_OperatorV3/src/OperatorV3.vbproj
 dotnet build -v q -nologo stubs/SAMServer/SAMServer.csproj
-if [ -f stubs/Device/Device.csproj ]; then
-  dotnet build -v q -nologo stubs/Device/Device.csproj
-fi
+dotnet build -v q -nologo stubs/Device/DeviceStandIn.csproj
 
 # pty shim: lets Mono's SerialPort open a pseudo-terminal (modem-control ioctls)
-if [ -f stubs/Device/ptyshim.c ]; then
-  gcc -shared -fPIC -o stubs/Device/ptyshim.so stubs/Device/ptyshim.c -ldl
-  export LD_PRELOAD="$ROOT/stubs/Device/ptyshim.so"
-fi
+gcc -shared -fPIC -o stubs/Device/ptyshim.so stubs/Device/ptyshim.c -ldl
+export LD_PRELOAD="$ROOT/stubs/Device/ptyshim.so"
+# serial port of the device stand-in (the COMMUNICATIONPORT default in Options.xml)
+PORT=/dev/ttyUSB7
 
 OFFLINE=0
 if [ "$1" = "--offline" ]; then OFFLINE=1; shift; fi
@@ -28,6 +26,7 @@ PIDS=()
 MAPPED=0
 cleanup() {
   for p in "${PIDS[@]}"; do kill "$p" 2>/dev/null || true; done
+  if [ -L $PORT ]; then rm -f $PORT; fi
   if [ $MAPPED = 1 ]; then
     grep -v ' appserver.example # OperatorV3 start.sh$' /etc/hosts > /tmp/hosts.$$ || true
     cat /tmp/hosts.$$ > /etc/hosts; rm -f /tmp/hosts.$$
@@ -44,10 +43,8 @@ if [ $OFFLINE = 0 ]; then
   mono stubs/SAMServer/bin/Debug/net48/SAMServer.exe &
   PIDS+=($!)
 fi
-if [ -f stubs/Device/bin/Debug/net48/Device.exe ]; then
-  mono stubs/Device/bin/Debug/net48/Device.exe &
-  PIDS+=($!)
-fi
+(cd stubs/Device/bin/Debug/net48 && exec mono DeviceStandIn.exe --port $PORT) &
+PIDS+=($!)
 sleep 2
 
 cd 008_OperatorV3/src/bin/Debug/net48

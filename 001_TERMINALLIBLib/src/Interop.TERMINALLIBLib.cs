@@ -164,7 +164,7 @@ namespace TERMINALLIBLib {
     [TypeLibType(((short)(4160)))]
     [Guid("489B1C66-9DA1-40C9-8161-1F767FB51A7E")]
     [ComImport()]
-    public interface ITerminalCtrl {
+    public partial interface ITerminalCtrl {
         
         /// <summary>
         /// DispId -512 is the standard DISPID_FONT, so the control's font is set as an OLE font
@@ -222,7 +222,7 @@ namespace TERMINALLIBLib {
     [ComImport()]
     [TypeLibType(((short)(2)))]
     [Guid("E154F867-D463-42C1-92BE-BB6AB674A936")]
-    public class TerminalCtrlClass : ITerminalCtrl, TerminalCtrl, _ITerminalCtrlEvents_Event {
+    public partial class TerminalCtrlClass : ITerminalCtrl, TerminalCtrl, _ITerminalCtrlEvents_Event {
         
         [TypeLibFunc(((short)(12)))]
         [DispId(-512)]

@@ -78,6 +78,7 @@ namespace ATMISPWRAPPERLib
 		/// Subscribing here hooks the component's _IATMProgEvents source listed in
 		/// ComSourceInterfaces. The delivered value is the percentage passed to the handler.
 		/// </summary>
+		[method: System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
 		public virtual extern event ATMISPWRAPPERLib._IATMProgEvents_CompletionPercentChangedEventHandler CompletionPercentChanged;
 	}
 

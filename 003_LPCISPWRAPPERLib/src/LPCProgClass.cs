@@ -15,7 +15,7 @@ namespace LPCISPWRAPPERLib
 	[Guid("838523B9-3936-444A-8749-26BAC4C0054E")]
 	[TypeLibType(TypeLibTypeFlags.FCanCreate)]
 	[ClassInterface(ClassInterfaceType.None)]
-	public class LPCProgClass : ILPCProg, LPCProg, _ILPCProgEvents_Event
+	public partial class LPCProgClass : ILPCProg, LPCProg, _ILPCProgEvents_Event
 	{
 		/// <summary>
 		/// Every member is extern and virtual; the runtime routes each call through the interface,

@@ -11,6 +11,8 @@ using SAMServices.SAMClient;
 using SyviRen;
 using SyviRen.Tools;
 
+[assembly: System.Reflection.AssemblyVersion("1.0.0.0")]
+
 namespace LibraryExample
 {
     /// <summary>
@@ -30,6 +32,9 @@ namespace LibraryExample
         static void Main()
         {
             Application.EnableVisualStyles();
+            // Mono: a WCF call made while the WinForms SynchronizationContext is current can wait
+            // for its reply until the send timeout, so the UI thread keeps none.
+            WindowsFormsSynchronizationContext.AutoInstall = false;
 
             // The configuration of the application "dEndmontage" is kept per domain: the server asks
             // for the domain and dAppGUI's resolver offers the domain list.
@@ -75,7 +80,7 @@ namespace LibraryExample
         static void ShowForms()
         {
             // The toolbar arms its RFID scanner at its first paint, which a user's click follows.
-            _form.Refresh();
+            _toolbar.Refresh();
             Console.WriteLine("FormLogin: sign in with a password");
             _toolbar.StartLogin();
             if (AppServices.LoginUser == null)
@@ -94,7 +99,7 @@ namespace LibraryExample
             _toolbar.StartLogout(true);
             if (AppServices.LoginUser == null)
             {
-                Console.WriteLine("FormLogin: sign in with an ID code (button EID / Passwort)");
+                Console.WriteLine("FormLogin: sign in with an ID code (button E-ID)");
                 _toolbar.StartLogin();
             }
             if (AppServices.LoginUser == null)
