@@ -36,6 +36,16 @@ namespace AxTERMINALLIBLib
 		/// </summary>
 		public AxTerminalCtrl() : base("e154f867-d463-42c1-92be-bb6ab674a936") 
         { 
+			TerminalStandIn.TerminalCtrlStandIn.Attach(this);
+		}
+
+		/// <summary>
+		/// Mono's AxHost does not implement PropsValid (nor the OLE font and color conversions), so
+		/// there the ambient properties keep their base values.
+		/// </summary>
+		private new bool PropsValid()
+		{
+			return Type.GetType("Mono.Runtime") == null && base.PropsValid();
 		}
 
 		[Bindable(BindableSupport.Yes), Browsable(true), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), DispId(-512), ComAliasName("stdole.IFontDisp")]

@@ -93,6 +93,7 @@ namespace IspStandIn
                 m_Port.Handshake = Handshake.None;
                 m_Port.DtrEnable = true;
                 m_Port.RtsEnable = true;
+                m_Port.ReadTimeout = 1000;
                 m_Port.Open();
                 return 0;
             }
@@ -120,7 +121,7 @@ namespace IspStandIn
             int start = Environment.TickCount;
             while (Environment.TickCount - start < timeout)
             {
-                reply.Append(m_Port.ReadExisting());
+                if (m_Port.BytesToRead > 0) reply.Append(m_Port.ReadExisting());
                 string text = reply.ToString();
                 int end = text.IndexOf('\n');
                 if (end < 0) { Thread.Sleep(5); continue; }
@@ -128,9 +129,7 @@ namespace IspStandIn
                 if (line.Length == 0) { reply.Remove(0, end + 1); continue; }
                 if (line == "Synchronized" || line == "OK") { data = ""; return 0; }
                 if (line.StartsWith("OK ")) { data = line.Substring(3); return 0; }
-                int code = ErrTarget;
-                if (line.StartsWith("ERR ") && line.Length > 5) int.TryParse(line.Substring(4, line.IndexOf(' ', 4) > 0 ? line.IndexOf(' ', 4) - 4 : line.Length - 4), out code);
-                return Fail(code == ErrNotBlank ? ErrNotBlank : ErrTarget, "Target answered \"" + line + "\" to " + command.Trim());
+                return Fail(line.StartsWith("ERR 8 ") ? ErrNotBlank : ErrTarget, "Target answered \"" + line + "\" to " + command.Trim());
             }
             return Fail(ErrTimeout, "No answer from the target to " + (command.Trim().Length == 0 ? "sync" : command.Trim()) + " (is it in boot mode?)");
         }

@@ -20,13 +20,17 @@ namespace Libraries.Tests
 
         public DPlatformFormsTests()
         {
-            Log("ctor");
+            // As the host program: no WindowsFormsSynchronizationContext on the UI thread. Under Mono a
+            // synchronous WCF call made on a thread with that context now and then waits for its
+            // reply until the timeout (the reply is posted to the blocked thread).
+            WindowsFormsSynchronizationContext.AutoInstall = false;
             SamStandIn.Ensure();
             if (SAM.Hardware.Scanner.GetByName("RFIDReader") == null)
                 SAM.Hardware.Scanner.Create("RFIDReader", "");   // a host creates its scanners; no port: none attached
             if (AppServices.LoginUser != null)
                 AppServices.Logout(false);
             SamStandIn.Gui.Errors.Clear();
+            _stepError = null;
         }
 
         /// <summary>The host form with the toolbar, which shows the user signed in when it is created.</summary>
@@ -47,7 +51,6 @@ namespace Libraries.Tests
                 AppServices.Logout(false);
         }
 
-        internal static void Log(string m) { System.IO.File.AppendAllText("/tmp/h5/log.txt", DateTime.Now.ToString("HH:mm:ss.fff") + " T" + System.Threading.Thread.CurrentThread.ManagedThreadId + " ctx=" + (System.Threading.SynchronizationContext.Current == null ? "-" : System.Threading.SynchronizationContext.Current.GetType().Name) + " " + m + "\n"); }
         static void Pump()
         {
             for (int i = 0; i < 20; i++)
@@ -65,34 +68,35 @@ namespace Libraries.Tests
         }
 
         /// <summary>
-        /// Runs the steps one per timer tick while the modal form formName is open (the timer ticks
-        /// in its modal loop); after 10 s the form is closed, so a stuck test fails instead of hanging.
+        /// Runs the steps one per timer tick on the modal form formName once it is open (the timer
+        /// ticks in its modal loop); a form still open 10 s later is closed, so a stuck test fails
+        /// instead of hanging.
         /// </summary>
         static void OnForm(string formName, Func<Form, bool> ready, params Action<Form>[] steps)
         {
             var timer = new Timer() { Interval = 200 };
             int step = 0, ticks = 0;
+            Form seen = null;
             timer.Tick += (s, e) =>
             {
-                Form f = Application.OpenForms.Cast<Form>().FirstOrDefault(x => x.Name == formName && x.Visible);
-                if (f != null && ready(f))
+                Form f = Application.OpenForms.Cast<Form>().FirstOrDefault(x => x.Name == formName && x.Visible && (seen == null || x == seen));
+                if (step < steps.Length && f != null && ready(f))
                 {
+                    seen = f;
                     try
                     {
-                        Log(formName + " step " + step);
                         steps[step++](f);
-                        Log(formName + " step done");
-                        if (step == steps.Length)
-                            timer.Stop();
                     }
                     catch (Exception ex)
                     {
                         // an assertion inside the modal loop: end the dialog, Click reports it
                         _stepError = ex;
-                        timer.Stop();
+                        step = steps.Length;
                         f.Close();
                     }
                 }
+                else if (step == steps.Length && f == null)
+                    timer.Stop();
                 else if (++ticks > 50)
                 {
                     timer.Stop();
@@ -188,9 +192,7 @@ namespace Libraries.Tests
                         Find<TextBox>(f, "textBox4").Text = "bernd-neu";
                         Find<Button>(f, "saveButton").PerformClick();
                     });
-                Log("click pw");
                 Click("buttonPassword");
-                Log("after click pw");
 
                 Assert.Single(SamStandIn.Gui.Errors);
                 Assert.NotNull(um.AuthenticateByPW(bernd, "bernd-neu"));
@@ -198,11 +200,50 @@ namespace Libraries.Tests
             }
             finally
             {
-                System.IO.File.WriteAllText("/tmp/h5/errs.txt", string.Join("\n----\n", SamStandIn.Gui.Errors));
-                Log("finally");
                 if (um.AuthenticateByPW(bernd, "bernd-neu") != null)
                     um.PasswordChange(bernd, "bernd-neu", "");
             }
+        }
+
+        [Fact]
+        public void DAppGUIDomainResolver_FormDomainOffersTheServersDomains()
+        {
+            var config = new SyviRen.ConfigurationService();
+            string[] offered = null;
+            OnForm("FormDomain", f => true, f =>
+            {
+                var list = Find<ListBox>(f, "listBoxDomain");
+                offered = list.Items.Cast<ConfigurationLoader.IDomain>().Select(d => d.Name).ToArray();
+                list.SelectedIndex = 1;
+                Find<Button>(f, "okButton").PerformClick();
+            });
+            new ConfigurationLoader(config).Load("dEndmontage", new dAppGUI().GetDomainResolver());
+
+            Assert.Equal(new[] { "Werk Nord", "Werk Süd" }, offered);
+            Assert.Equal("ZEBRA-SUED-07", config.ReadString("dEndmontage.LabelPrinter"));
+        }
+
+        [Fact]
+        public void ExceptionReporterDialog_ShownFromWorkerThread_ShowsExceptionAndCloses()
+        {
+            string shown = null;
+            DialogResult result = DialogResult.None;
+            var worker = new System.Threading.Thread(() =>
+            {
+                OnForm("ExceptionReporterDialog", f => true, f =>
+                {
+                    shown = Find<TextBox>(f, "textBoxDetails").Text;
+                    Find<Button>(f, "okButton").PerformClick();
+                });
+                result = new ExceptionReporterDialog(new InvalidOperationException("Ifax-Abfrage gescheitert")).ShowDialog();
+            });
+            worker.Start();
+            while (worker.IsAlive)   // as frmMain waits for its Ifax thread
+                Pump();
+
+            Assert.Null(_stepError);
+            Assert.StartsWith("System.InvalidOperationException: Ifax-Abfrage gescheitert", shown);
+            Assert.Equal(DialogResult.Cancel, result);
         }
     }
 }

@@ -1,0 +1,194 @@
+Imports System.Windows.Forms
+Imports OperatorV3
+
+''' <summary>
+''' P5/P6: Service›Firmware download, the wizard and the old path, through the forms' own code
+''' against the ISP stand-ins and the device stand-in (stubs/Device). The .hex files under
+''' Firmware/ carry the version banners the device stand-in reports after programming.
+''' </summary>
+<Collection("Device")>
+Public Class FirmwareTests
+    Implements IDisposable
+
+    Private ReadOnly m_sDir As String = AppDomain.CurrentDomain.BaseDirectory
+    Private ReadOnly m_coSaved As New Dictionary(Of String, String)
+    Private m_oDevice As Process
+    Private m_sPort As String
+    Private m_iBoxesAnswered As Integer
+
+    Public Sub New()
+        Dim sDictionary As String = Path.Combine(m_sDir, "Dictionary.xml")
+        LanguageSupport.InitLanguageSupport(sDictionary)
+        LanguageSupport.SetLanguageFromFile(sDictionary, "1033")
+        Assert.True(PropertyLib.InitPropertyLib())
+    End Sub
+
+    ''' <summary>
+    ''' Wizard, DMC02 alone: step 1 detects it, step 2 takes FWDOWNLOADFILEDMC02, step 3 puts it
+    ''' in boot mode and programs it through ATMProg; then the board reports the new version.
+    ''' </summary>
+    <Fact>
+    Public Sub WizardProgramsDmc02()
+        StartDevice("dmc02")
+        SetParam("FWDOWNLOADFILEDMC02", HexFile("fw_v1_26.hex"))
+        Dim oWizard As New frmFWDownloadWizard()
+        AddHandler oWizard.Shown, Sub()
+                                      oWizard.BtnNext.PerformClick()
+                                      oWizard.BtnNext.PerformClick()
+                                      oWizard.Close()
+                                  End Sub
+        oWizard.ShowWizard()
+
+        Assert.Equal("DMC-02 V1.25", oWizard.m_sConnectedModuleFW)
+        Assert.Equal(100, oWizard.ProgressBar2.Value)
+        Assert.Equal(LanguageSupport.GetNLSString("FWDOWNLOADFINISHED"), LastLine(oWizard.lvJournal))
+        Assert.Equal("DMC-02 V1.26", BoardFirmware())
+    End Sub
+
+    ''' <summary>
+    ''' Wizard, DMC14: Cancel pressed when programming starts reaches LPCProg through
+    ''' ispAsyncCancel in the progress handler; programming fails and the journal ends with the abort.
+    ''' </summary>
+    <Fact>
+    Public Sub WizardCancelsDmc14Programming()
+        StartDevice("dmc14")
+        SetParam("FWDOWNLOADFILEDMC14", HexFile("fw_v1_27.hex"))
+        Dim oWizard As New frmFWDownloadWizard()
+        Dim iOffered As Integer = 0
+        AddHandler oWizard.Shown, Sub()
+                                      oWizard.BtnNext.PerformClick()
+                                      ' Step 3 offers Cancel twice: while syncing, then for programming.
+                                      AddHandler oWizard.BtnBack.EnabledChanged, Sub()
+                                                                                     If Not oWizard.BtnBack.Enabled Then Exit Sub
+                                                                                     iOffered += 1
+                                                                                     If iOffered = 2 Then oWizard.BtnBack.PerformClick()
+                                                                                 End Sub
+                                      oWizard.BtnNext.PerformClick()
+                                      oWizard.Close()
+                                  End Sub
+        oWizard.ShowWizard()
+
+        Dim sJournal As String = JournalText(oWizard.lvJournal)
+        Assert.Contains(LanguageSupport.GetNLSString("PROGRAMDEVICEFAILED"), sJournal)
+        Assert.DoesNotContain(LanguageSupport.GetNLSString("FWDOWNLOADFINISHED"), sJournal)
+        Assert.Equal(LanguageSupport.GetNLSString("USERABORT"), LastLine(oWizard.lvJournal))
+        Assert.DoesNotContain("1.27", BoardFirmware())
+    End Sub
+
+    ''' <summary>
+    ''' Old path, DMC02: the target is detected; frmFWDownloadStart finds no bootloader, reads the
+    ''' version over the terminal and, after Yes, sends the board to boot mode; DownloadDMC02 then
+    ''' programs it.
+    ''' </summary>
+    <Fact>
+    Public Sub OldPathProgramsDmc02()
+        StartDevice("dmc02")
+        Assert.Equal(2, New frmFWDownloadTarget().GetTarget())
+        Using oStart As New frmFWDownloadStart(), oAnswer As Timer = AnswerMessageBoxes("Yes")
+            Assert.True(oStart.GetFWVersion())
+            Assert.Equal(1, m_iBoxesAnswered)
+
+            Dim oForm As New frmFWDownload()
+            oForm.DownloadDMC02(HexFile("fw_v1_27.hex"))
+            Assert.Equal(1, m_iBoxesAnswered)
+            Assert.Equal(100, oForm.ProgressBar2.Value)
+            Assert.Equal(LanguageSupport.GetNLSString("FWDOWNLOADFINISHED"), LastLine(oForm.Journal))
+            oForm.Close()
+        End Using
+        Assert.Equal("DMC-02 V1.27", BoardFirmware())
+    End Sub
+
+    ''' <summary>
+    ''' Old path, DMC14: the target is detected and DownloadDMC14 programs it through LPCProg.
+    ''' </summary>
+    <Fact>
+    Public Sub OldPathProgramsDmc14()
+        StartDevice("dmc14")
+        Assert.Equal(14, New frmFWDownloadTarget().GetTarget())
+
+        Dim oForm As New frmFWDownload()
+        oForm.DownloadDMC14(HexFile("fw_v1_26.hex"))
+
+        Assert.Equal(100, oForm.ProgressBar2.Value)
+        Assert.Equal(LanguageSupport.GetNLSString("FWDOWNLOADFINISHED"), LastLine(oForm.Journal))
+        oForm.Close()
+        Assert.Equal("MaticC DMC14 FW Version 1.26", BoardFirmware())
+    End Sub
+
+    ''' <summary>
+    ''' A malformed .hex ends in the programmer's own error text in the journal, and the dialog
+    ''' can be closed.
+    ''' </summary>
+    <Fact>
+    Public Sub MalformedHexEndsInProgrammerError()
+        StartDevice("dmc14")
+        Dim oForm As New frmFWDownload()
+        oForm.DownloadDMC14(HexFile("fw_bad.hex"))
+
+        Assert.Contains(LanguageSupport.GetNLSString("PARSEHEXFILEFAILED"), JournalText(oForm.Journal))
+        Assert.Matches("^" & LanguageSupport.GetNLSString("DESCRIPTION") & " .*line 4", LastLine(oForm.Journal))
+        Assert.True(oForm.OK_Button.Enabled)
+        oForm.Close()
+    End Sub
+
+    Private Function HexFile(ByVal valName As String) As String
+        Return Path.Combine(m_sDir, "Firmware", valName)
+    End Function
+
+    ''' <summary>Starts the device stand-in as the given board on a port of its own.</summary>
+    Private Sub StartDevice(ByVal valBoard As String)
+        m_sPort = "/dev/ttyUSB4" & If(valBoard = "dmc02", "2", "4")
+        m_oDevice = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(m_sDir, "DeviceStandIn.exe") & """ --port " & m_sPort & " --board " & valBoard &
+                                                       " --state """ & Path.Combine(Path.GetTempPath(), "FirmwareTests.device.state") & """") With {
+                                      .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True})
+        m_oDevice.StandardOutput.ReadLine()
+        SetParam("COMMUNICATIONPORT", m_sPort)
+    End Sub
+
+    Private Sub SetParam(ByVal valId As String, ByVal valValue As String)
+        If Not m_coSaved.ContainsKey(valId) Then m_coSaved(valId) = PropertyLib.GetParameter(valId)
+        PropertyLib.SetParameter(valId, valValue)
+    End Sub
+
+    ''' <summary>The firmware text the board answers with now, as the wizard's step 1 reads it.</summary>
+    Private Function BoardFirmware() As String
+        Dim sVersion As String = ""
+        Dim iSpeed As Integer = CInt(PropertyLib.GetParameter("COMMUNICATIONSPEEDTERMINAL"))
+        SerialBusFunctions.SwitchToDMC(m_sPort, iSpeed, 14)
+        SerialBusFunctions.GetDMCType(m_sPort, iSpeed, sVersion)
+        Return sVersion
+    End Function
+
+    Private Shared Function JournalText(ByVal valJournal As ListView) As String
+        Return String.Join(vbLf, valJournal.Items.Cast(Of ListViewItem).Select(Function(o) o.Text))
+    End Function
+
+    Private Shared Function LastLine(ByVal valJournal As ListView) As String
+        Return valJournal.Items(valJournal.Items.Count - 1).Text
+    End Function
+
+    ''' <summary>Answers each message box that opens with valButton (or its last button) and counts them.</summary>
+    Private Function AnswerMessageBoxes(ByVal valButton As String) As Timer
+        Dim oTimer As New Timer() With {.Interval = 200}
+        AddHandler oTimer.Tick, Sub()
+                                    For Each oBox As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
+                                        Dim coButtons As List(Of Button) = oBox.Controls.OfType(Of Button).ToList()
+                                        m_iBoxesAnswered += 1
+                                        Call If(coButtons.FirstOrDefault(Function(b) b.Text = valButton), coButtons.Last()).PerformClick()
+                                    Next
+                                End Sub
+        oTimer.Start()
+        Return oTimer
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each oPair As KeyValuePair(Of String, String) In m_coSaved
+            PropertyLib.SetParameter(oPair.Key, oPair.Value)
+        Next
+        If m_oDevice IsNot Nothing Then
+            m_oDevice.StandardInput.WriteLine("quit")
+            If Not m_oDevice.WaitForExit(3000) Then m_oDevice.Kill()
+        End If
+    End Sub
+
+End Class

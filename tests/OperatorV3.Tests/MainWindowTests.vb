@@ -1,0 +1,257 @@
+Imports System.Runtime.InteropServices
+Imports System.Windows.Forms
+Imports Microsoft.Win32
+Imports OperatorV3
+
+''' <summary>
+''' Start, options, About and Exit of the program (008). The tests use the program's own registry
+''' key (as the program does) and put back the values they change.
+''' </summary>
+Public Class MainWindowTests
+
+    Private Const RegPath As String = "SOFTWARE\Pridatra GmbH\MaticCOperatorV3"
+    Private ReadOnly m_sBinDir As String = AppDomain.CurrentDomain.BaseDirectory
+
+    ''' <summary>
+    ''' P1 + P20: started the way a user starts it, the program puts the window where it was left
+    ''' and stores that place again when it is closed.
+    ''' </summary>
+    <Fact>
+    Public Sub StartRestoresWindowPositionAndExitStoresIt()
+        Using New SavedValues("Language", "COMMUNICATIONPORT", "WINDOWSTATE", "WINDOWPOSITION")
+            Dim sLink As String = Nothing
+            Dim asPorts() As String = IO.Ports.SerialPort.GetPortNames()
+            If asPorts.Length = 0 Then
+                ' no serial port on this machine: the start would stop at "port not found"
+                sLink = "/dev/ttyUSB97"
+                X11.symlink("/dev/null", sLink)
+                asPorts = {sLink}
+            End If
+            ' With appserver.example mapped to this machine (start.sh) the program starts online
+            ' against the SAM stand-in on the port of its exe.config; unmapped, it starts offline.
+            Dim bSam As Boolean = False
+            Try
+                SAMServer.Server.Start("http://127.0.0.1:8733/SAMService")
+                bSam = True
+            Catch ex As Exception
+                ' a SAM stand-in already listens there
+            End Try
+            Try
+                SavedValues.Write("Language", "1033")
+                SavedValues.Write("COMMUNICATIONPORT", asPorts(0))
+                SavedValues.Write("WINDOWSTATE", "0")
+                SavedValues.Write("WINDOWPOSITION", "130;70;640;480")
+
+                Dim oStart As New ProcessStartInfo("mono", "OperatorV3.exe") With {.WorkingDirectory = m_sBinDir, .UseShellExecute = False}
+                oStart.EnvironmentVariables("MONO_IOMAP") = "all"
+                Using oProcess As Process = Process.Start(oStart)
+                    Try
+                        Dim hWindow As IntPtr = X11.WaitForWindow("Pridatra - Matic C Operator", 60000)
+                        Assert.NotEqual(IntPtr.Zero, hWindow)
+                        X11.Close(hWindow)
+                        Assert.True(oProcess.WaitForExit(30000))
+                    Finally
+                        If Not oProcess.HasExited Then oProcess.Kill()
+                    End Try
+                End Using
+
+                Assert.Equal("130;70;640;480", SavedValues.Read("WINDOWPOSITION"))
+            Finally
+                If sLink IsNot Nothing Then File.Delete(sLink)
+                If bSam Then SAMServer.Server.Stop()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' P1/P2: every tagged text of the main window has an entry in Dictionary.xml in both
+    ''' languages (a missing one would show "#KEY").
+    ''' </summary>
+    <Fact>
+    Public Sub DictionaryTranslatesTheMainWindow()
+        Dim sDictionary As String = Path.Combine(m_sBinDir, "Dictionary.xml")
+        Assert.True(LanguageSupport.InitLanguageSupport(sDictionary))
+        For Each sLanguage As String In {"1033", "1031"}
+            Assert.True(LanguageSupport.SetLanguageFromFile(sDictionary, sLanguage))
+            Using oForm As New frmMain
+                LanguageSupport.GetNLSStrings(oForm, Nothing)
+                Dim coTexts As New List(Of String)
+                For Each oItem As ToolStripItem In oForm.MenuStrip.Items.Cast(Of ToolStripItem).Concat(oForm.ToolStrip.Items.Cast(Of ToolStripItem))
+                    CollectTexts(oItem, coTexts)
+                Next
+                Assert.NotEmpty(coTexts)
+                Assert.DoesNotContain(coTexts, Function(s) s.StartsWith("#"))
+            End Using
+        Next
+        Assert.Equal("&Beenden", LanguageSupport.GetNLSString("MNUFILEEXIT"))
+    End Sub
+
+    Private Shared Sub CollectTexts(ByVal valItem As ToolStripItem, ByVal refTexts As List(Of String))
+        If valItem.Tag IsNot Nothing Then refTexts.Add(If(valItem.Text = "", valItem.ToolTipText, valItem.Text))
+        If TypeOf valItem Is ToolStripMenuItem Then
+            For Each oSub As ToolStripItem In DirectCast(valItem, ToolStripMenuItem).DropDownItems
+                CollectTexts(oSub, refTexts)
+            Next
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' P2 through the program's PropertyLib module: the default comes from Options.xml, a stored
+    ''' value survives reloading the options.
+    ''' </summary>
+    <Fact>
+    Public Sub OptionIsStoredAndReadAfterReload()
+        Using New SavedValues("COMMUNICATIONSPEEDTERMINAL")
+            SavedValues.Delete("COMMUNICATIONSPEEDTERMINAL")
+            Assert.True(PropertyLib.InitPropertyLib())
+            Assert.Equal("19200", PropertyLib.GetParameter("COMMUNICATIONSPEEDTERMINAL"))
+
+            Assert.Equal(0L, PropertyLib.SetParameter("COMMUNICATIONSPEEDTERMINAL", "57600"))
+            Assert.True(PropertyLib.InitPropertyLib())
+            Assert.Equal("57600", PropertyLib.GetParameter("COMMUNICATIONSPEEDTERMINAL"))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The LANGUAGE option and the start of the main window (MyRegistry "Language") are one value.
+    ''' </summary>
+    <Fact>
+    Public Sub LanguageOptionIsWhatTheStartReads()
+        Using New SavedValues("Language")
+            Assert.True(PropertyLib.InitPropertyLib())
+            Assert.Equal(0L, PropertyLib.SetParameter("LANGUAGE", "1031"))
+            Assert.Equal("1031", MyRegistry.RegReadValue("Language", "1033"))
+            Assert.Equal(1031L, PropertyLib.GetLanguage())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' P19: Help›About shows the program's name and version.
+    ''' </summary>
+    <Fact>
+    Public Sub AboutShowsNameAndVersion()
+        Using oForm As New frmAbout
+            oForm.Show()
+            Assert.Equal("Matic C Operator", oForm.lblProductName.Text)
+            Assert.EndsWith(GetType(frmAbout).Assembly.GetName().Version.ToString(), oForm.lblVersion.Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Keeps the named values of the program's registry key and puts them back when disposed.
+    ''' </summary>
+    Private Class SavedValues
+        Implements IDisposable
+        Private ReadOnly m_coValues As New Dictionary(Of String, Object)
+
+        Public Sub New(ParamArray valNames() As String)
+            For Each sName As String In valNames
+                m_coValues(sName) = Registry.GetValue("HKEY_CURRENT_USER\" & RegPath, sName, Nothing)
+            Next
+        End Sub
+
+        Public Shared Function Read(ByVal valName As String) As String
+            Return CStr(Registry.GetValue("HKEY_CURRENT_USER\" & RegPath, valName, Nothing))
+        End Function
+
+        Public Shared Sub Write(ByVal valName As String, ByVal valValue As String)
+            Registry.SetValue("HKEY_CURRENT_USER\" & RegPath, valName, valValue)
+        End Sub
+
+        Public Shared Sub Delete(ByVal valName As String)
+            Using oKey As RegistryKey = Registry.CurrentUser.CreateSubKey(RegPath)
+                oKey.DeleteValue(valName, False)
+            End Using
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            For Each oPair In m_coValues
+                If oPair.Value Is Nothing Then Delete(oPair.Key) Else Write(oPair.Key, CStr(oPair.Value))
+            Next
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' Finds a top-level window by title on the X display and asks it to close (WM_DELETE_WINDOW),
+    ''' the way a window manager's close button does.
+    ''' </summary>
+    Private Class X11
+        <DllImport("libX11.so.6")> Private Shared Function XOpenDisplay(ByVal name As IntPtr) As IntPtr
+        End Function
+        <DllImport("libX11.so.6")> Private Shared Function XCloseDisplay(ByVal display As IntPtr) As Integer
+        End Function
+        <DllImport("libX11.so.6")> Private Shared Function XDefaultRootWindow(ByVal display As IntPtr) As IntPtr
+        End Function
+        <DllImport("libX11.so.6")> Private Shared Function XQueryTree(ByVal display As IntPtr, ByVal w As IntPtr, ByRef root As IntPtr, ByRef parent As IntPtr, ByRef children As IntPtr, ByRef count As Integer) As Integer
+        End Function
+        <DllImport("libX11.so.6")> Private Shared Function XFetchName(ByVal display As IntPtr, ByVal w As IntPtr, ByRef name As IntPtr) As Integer
+        End Function
+        <DllImport("libX11.so.6")> Private Shared Function XGetWindowAttributes(ByVal display As IntPtr, ByVal w As IntPtr, ByVal attributes() As Byte) As Integer
+        End Function
+        <DllImport("libX11.so.6")> Private Shared Function XFree(ByVal data As IntPtr) As Integer
+        End Function
+        <DllImport("libX11.so.6")> Private Shared Function XInternAtom(ByVal display As IntPtr, ByVal name As String, ByVal onlyIfExists As Boolean) As IntPtr
+        End Function
+        <DllImport("libX11.so.6")> Private Shared Function XSendEvent(ByVal display As IntPtr, ByVal w As IntPtr, ByVal propagate As Boolean, ByVal mask As IntPtr, ByVal ev() As IntPtr) As Integer
+        End Function
+        <DllImport("libX11.so.6")> Private Shared Function XFlush(ByVal display As IntPtr) As Integer
+        End Function
+        <DllImport("libc")> Public Shared Function symlink(ByVal target As String, ByVal linkpath As String) As Integer
+        End Function
+
+        Public Shared Function WaitForWindow(ByVal valTitle As String, ByVal valTimeout As Integer) As IntPtr
+            Dim iEnd As Integer = Environment.TickCount + valTimeout
+            Do
+                Dim hDisplay As IntPtr = XOpenDisplay(IntPtr.Zero)
+                Try
+                    Dim hWindow As IntPtr = Find(hDisplay, XDefaultRootWindow(hDisplay), valTitle)
+                    If hWindow <> IntPtr.Zero Then Return hWindow
+                Finally
+                    XCloseDisplay(hDisplay)
+                End Try
+                Threading.Thread.Sleep(500)
+            Loop While Environment.TickCount < iEnd
+            Return IntPtr.Zero
+        End Function
+
+        Private Shared Function Find(ByVal hDisplay As IntPtr, ByVal hWindow As IntPtr, ByVal valTitle As String) As IntPtr
+            Dim hName As IntPtr
+            If XFetchName(hDisplay, hWindow, hName) <> 0 AndAlso hName <> IntPtr.Zero Then
+                Dim sName As String = Marshal.PtrToStringAnsi(hName)
+                XFree(hName)
+                ' only a shown window (XWindowAttributes.map_state = IsViewable)
+                Dim aAttributes(255) As Byte
+                XGetWindowAttributes(hDisplay, hWindow, aAttributes)
+                If sName = valTitle AndAlso BitConverter.ToInt32(aAttributes, 92) = 2 Then Return hWindow
+            End If
+            Dim hRoot, hParent, hChildren As IntPtr
+            Dim iCount As Integer
+            If XQueryTree(hDisplay, hWindow, hRoot, hParent, hChildren, iCount) = 0 Then Return IntPtr.Zero
+            Try
+                For i As Integer = 0 To iCount - 1
+                    Dim hFound As IntPtr = Find(hDisplay, Marshal.ReadIntPtr(hChildren, i * IntPtr.Size), valTitle)
+                    If hFound <> IntPtr.Zero Then Return hFound
+                Next
+            Finally
+                If hChildren <> IntPtr.Zero Then XFree(hChildren)
+            End Try
+            Return IntPtr.Zero
+        End Function
+
+        Public Shared Sub Close(ByVal hWindow As IntPtr)
+            Dim hDisplay As IntPtr = XOpenDisplay(IntPtr.Zero)
+            ' XClientMessageEvent in an XEvent (24 longs): type, serial, send_event, display,
+            ' window, message_type, format, data.l(0..4)
+            Dim aEvent(23) As IntPtr
+            aEvent(0) = New IntPtr(33) ' ClientMessage
+            aEvent(4) = hWindow
+            aEvent(5) = XInternAtom(hDisplay, "WM_PROTOCOLS", False)
+            aEvent(6) = New IntPtr(32)
+            aEvent(7) = XInternAtom(hDisplay, "WM_DELETE_WINDOW", False)
+            XSendEvent(hDisplay, hWindow, False, IntPtr.Zero, aEvent)
+            XFlush(hDisplay)
+            XCloseDisplay(hDisplay)
+        End Sub
+    End Class
+
+End Class
