@@ -24,9 +24,10 @@ if [ "$1" = "--offline" ]; then OFFLINE=1; shift; fi
 export MONO_IOMAP=all
 PIDS=()
 MAPPED=0
+OWNPORT=0
 cleanup() {
   for p in "${PIDS[@]}"; do kill "$p" 2>/dev/null || true; done
-  if [ -L $PORT ]; then rm -f $PORT; fi
+  if [ $OWNPORT = 1 ] && [ -L $PORT ]; then rm -f $PORT; fi
   if [ $MAPPED = 1 ]; then
     grep -v ' appserver.example # OperatorV3 start.sh$' /etc/hosts > /tmp/hosts.$$ || true
     cat /tmp/hosts.$$ > /etc/hosts; rm -f /tmp/hosts.$$
@@ -43,8 +44,12 @@ if [ $OFFLINE = 0 ]; then
   mono stubs/SAMServer/bin/Debug/net48/SAMServer.exe &
   PIDS+=($!)
 fi
-(cd stubs/Device/bin/Debug/net48 && exec mono DeviceStandIn.exe --port $PORT) &
-PIDS+=($!)
+# a device already linked as $PORT (a running stand-in) is used as it is
+if [ ! -e $PORT ] && [ ! -L $PORT ]; then
+  (cd stubs/Device/bin/Debug/net48 && exec mono DeviceStandIn.exe --port $PORT) &
+  PIDS+=($!)
+  OWNPORT=1
+fi
 sleep 2
 
 cd 008_OperatorV3/src/bin/Debug/net48

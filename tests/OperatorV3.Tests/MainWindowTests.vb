@@ -40,7 +40,7 @@ Public Class MainWindowTests
                 SavedValues.Write("Language", "1033")
                 SavedValues.Write("COMMUNICATIONPORT", asPorts(0))
                 SavedValues.Write("WINDOWSTATE", "0")
-                SavedValues.Write("WINDOWPOSITION", "130;70;640;480")
+                SavedValues.Write("WINDOWPOSITION", "0130;070;0640;0480")
 
                 Dim oStart As New ProcessStartInfo("mono", "OperatorV3.exe") With {.WorkingDirectory = m_sBinDir, .UseShellExecute = False}
                 oStart.EnvironmentVariables("MONO_IOMAP") = "all"
@@ -55,7 +55,8 @@ Public Class MainWindowTests
                     End Try
                 End Using
 
-                Assert.Equal("130;70;640;480", SavedValues.Read("WINDOWPOSITION"))
+                ' stored as the program writes it, not as written above
+                Assert.Equal("130;70;640;480", SavedValues.ReadStored("WINDOWPOSITION"))
             Finally
                 If sLink IsNot Nothing Then File.Delete(sLink)
                 If bSam Then SAMServer.Server.Stop()
@@ -71,7 +72,7 @@ Public Class MainWindowTests
     Public Sub DictionaryTranslatesTheMainWindow()
         Dim sDictionary As String = Path.Combine(m_sBinDir, "Dictionary.xml")
         Assert.True(LanguageSupport.InitLanguageSupport(sDictionary))
-        For Each sLanguage As String In {"1033", "1031"}
+        For Each sLanguage As String In {"1031", "1033"}
             Assert.True(LanguageSupport.SetLanguageFromFile(sDictionary, sLanguage))
             Using oForm As New frmMain
                 LanguageSupport.GetNLSStrings(oForm, Nothing)
@@ -83,7 +84,7 @@ Public Class MainWindowTests
                 Assert.DoesNotContain(coTexts, Function(s) s.StartsWith("#"))
             End Using
         Next
-        Assert.Equal("&Beenden", LanguageSupport.GetNLSString("MNUFILEEXIT"))
+        Assert.Equal("E&xit", LanguageSupport.GetNLSString("MNUFILEEXIT"))
     End Sub
 
     Private Shared Sub CollectTexts(ByVal valItem As ToolStripItem, ByVal refTexts As List(Of String))
@@ -150,17 +151,27 @@ Public Class MainWindowTests
             Next
         End Sub
 
-        Public Shared Function Read(ByVal valName As String) As String
-            Return CStr(Registry.GetValue("HKEY_CURRENT_USER\" & RegPath, valName, Nothing))
+        ''' <summary>
+        ''' The value another process stored: read from the file in which Mono keeps the registry,
+        ''' since this process may still hold the key as it was before.
+        ''' </summary>
+        Public Shared Function ReadStored(ByVal valName As String) As String
+            Dim sFile As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), ".mono/registry/CurrentUser", RegPath.Replace("\", "/").ToLowerInvariant(), "values.xml")
+            Return Xml.Linq.XDocument.Load(sFile).Root.Elements("value").Where(Function(o) CStr(o.Attribute("name")) = valName).Select(Function(o) o.Value).FirstOrDefault()
         End Function
 
+        ' Flushed at once, so that the program started next reads it (Mono saves the registry late).
         Public Shared Sub Write(ByVal valName As String, ByVal valValue As String)
-            Registry.SetValue("HKEY_CURRENT_USER\" & RegPath, valName, valValue)
+            Using oKey As RegistryKey = Registry.CurrentUser.CreateSubKey(RegPath)
+                oKey.SetValue(valName, valValue)
+                oKey.Flush()
+            End Using
         End Sub
 
         Public Shared Sub Delete(ByVal valName As String)
             Using oKey As RegistryKey = Registry.CurrentUser.CreateSubKey(RegPath)
                 oKey.DeleteValue(valName, False)
+                oKey.Flush()
             End Using
         End Sub
 

@@ -9,6 +9,14 @@ Namespace My
             My.Forms.frmMain.BringToFront()
         End Sub
 
+        ''' <summary>
+        ''' Under Mono a synchronous SAM service call from the UI thread can wait for WinForms'
+        ''' synchronization context until its timeout, so that context is not installed.
+        ''' </summary>
+        Private Sub MyApplication_Startup(ByVal sender As Object, ByVal e As ApplicationServices.StartupEventArgs) Handles Me.Startup
+            System.Windows.Forms.WindowsFormsSynchronizationContext.AutoInstall = False
+        End Sub
+
     End Class
 
 End Namespace
