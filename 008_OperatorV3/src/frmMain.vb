@@ -441,6 +441,7 @@ Public Class frmMain
         ' nothing.
         If CInt(GetParameter("OLDFWDOWNLOAD")) = 0 Then
             frmFWDownloadWizard.ShowWizard()
+            frmFWDownloadWizard.Dispose()
         Else
             iDMCType = frmFWDownloadTarget.GetTarget()
 

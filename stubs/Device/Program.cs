@@ -6,6 +6,7 @@
 // programmer stand-ins (stubs/ISP/IspLink.cs).
 //
 //   mono DeviceStandIn.exe --port /dev/ttyUSB7 [--board dmc14|dmc02] [--data device.dat] [--state file]
+//   (default data file: device.dat beside the exe; default state file: /tmp/device-<port>.state)
 //
 // Lines typed on its standard input: "boot" (reset into the bootloader, as with the ISP jumper),
 // "reset" (power cycle), "state" (print the state), "quit".
@@ -31,6 +32,7 @@ namespace DeviceStandIn
         [DllImport("libc")] public static extern void cfmakeraw(byte[] termios);
         [DllImport("libc")] public static extern uint cfgetospeed(byte[] termios);
         [DllImport("libc", SetLastError = true)] public static extern int symlink(string target, string link);
+        [DllImport("libc")] public static extern IntPtr readlink(string path, byte[] buf, IntPtr size);
     }
 
     internal abstract class Board
@@ -432,7 +434,7 @@ namespace DeviceStandIn
                 }
             }
             if (data == null) data = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device.dat");
-            if (state == null) state = Path.Combine(Environment.CurrentDirectory, "device-" + Path.GetFileName(port) + ".state");
+            if (state == null) state = Path.Combine(Path.GetTempPath(), "device-" + Path.GetFileName(port) + ".state");
             var dev = new Device(data, state, board);
             int slave;
             if (Native.openpty(out dev.m_Master, out slave, IntPtr.Zero, IntPtr.Zero, IntPtr.Zero) != 0) { Console.Error.WriteLine("openpty failed"); return 1; }
@@ -441,11 +443,7 @@ namespace DeviceStandIn
             Native.cfmakeraw(termios);
             Native.tcsetattr(slave, 0, termios);
             string pts = Marshal.PtrToStringAnsi(Native.ptsname(dev.m_Master));
-            if (new FileInfo(port).Exists || Directory.Exists(port))
-            {
-                if ((File.GetAttributes(port) & FileAttributes.ReparsePoint) == 0) { Console.Error.WriteLine(port + " exists and is not a link"); return 1; }
-                File.Delete(port);
-            }
+            if ((long)Native.readlink(port, new byte[256], (IntPtr)256) > 0) File.Delete(port);   // an earlier link
             if (Native.symlink(pts, port) != 0) { Console.Error.WriteLine("cannot link " + port + " (errno " + Marshal.GetLastWin32Error() + ")"); return 1; }
             Console.WriteLine(board.ToUpperInvariant() + " stand-in on " + port + " -> " + pts + ", state in " + state);
             lock (dev) dev.Save();

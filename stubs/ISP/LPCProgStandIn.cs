@@ -4,6 +4,7 @@
 // New LPCProg then get this object through Mono's COM interop, and the program's calls reach it.
 using System;
 using System.Collections;
+using System.Linq;
 using System.Reflection;
 using System.Runtime.CompilerServices;
 using System.Runtime.InteropServices;
@@ -40,8 +41,7 @@ namespace IspStandIn
             int ret = m_Link.ParseHexFile(bstrHexFile, PageSize, out bstrResult);
             if (ret == 0)
             {
-                int first = 0, last = 0;
-                foreach (int a in m_Link.Image.Keys) { if (first == 0 && last == 0) first = a; last = a; }
+                int first = m_Link.Image.Keys.Min(), last = m_Link.Image.Keys.Max();
                 bstrResult = m_Link.Image.Count + " bytes, 0x" + first.ToString("X8") + "-0x" + last.ToString("X8");
             }
             return ret;

@@ -40,8 +40,7 @@ Public Class FirmwareTests
         oWizard.ShowWizard()
 
         Assert.Equal("DMC-02 V1.25", oWizard.m_sConnectedModuleFW)
-        Assert.Equal(100, oWizard.ProgressBar2.Value)
-        Assert.Equal(LanguageSupport.GetNLSString("FWDOWNLOADFINISHED"), LastLine(oWizard.lvJournal))
+        AssertSucceeded(oWizard.lvJournal, oWizard.ProgressBar2)
         Assert.Equal("DMC-02 V1.26", BoardFirmware())
     End Sub
 
@@ -68,10 +67,11 @@ Public Class FirmwareTests
                                   End Sub
         oWizard.ShowWizard()
 
-        Dim sJournal As String = JournalText(oWizard.lvJournal)
-        Assert.Contains(LanguageSupport.GetNLSString("PROGRAMDEVICEFAILED"), sJournal)
-        Assert.DoesNotContain(LanguageSupport.GetNLSString("FWDOWNLOADFINISHED"), sJournal)
-        Assert.Equal(LanguageSupport.GetNLSString("USERABORT"), LastLine(oWizard.lvJournal))
+        ' programming failed with the programmer's cancel text, then the abort is logged
+        Dim coFailed As List(Of String) = Lines(oWizard.lvJournal, 2)
+        Assert.Equal(3, coFailed.Count)
+        Assert.Contains("cancelled", coFailed(1))
+        Assert.Equal(2, oWizard.lvJournal.Items(oWizard.lvJournal.Items.Count - 1).ImageIndex)
         Assert.DoesNotContain("1.27", BoardFirmware())
     End Sub
 
@@ -91,8 +91,7 @@ Public Class FirmwareTests
             Dim oForm As New frmFWDownload()
             oForm.DownloadDMC02(HexFile("fw_v1_27.hex"))
             Assert.Equal(1, m_iBoxesAnswered)
-            Assert.Equal(100, oForm.ProgressBar2.Value)
-            Assert.Equal(LanguageSupport.GetNLSString("FWDOWNLOADFINISHED"), LastLine(oForm.Journal))
+            AssertSucceeded(oForm.Journal, oForm.ProgressBar2)
             oForm.Close()
         End Using
         Assert.Equal("DMC-02 V1.27", BoardFirmware())
@@ -109,26 +108,35 @@ Public Class FirmwareTests
         Dim oForm As New frmFWDownload()
         oForm.DownloadDMC14(HexFile("fw_v1_26.hex"))
 
-        Assert.Equal(100, oForm.ProgressBar2.Value)
-        Assert.Equal(LanguageSupport.GetNLSString("FWDOWNLOADFINISHED"), LastLine(oForm.Journal))
+        AssertSucceeded(oForm.Journal, oForm.ProgressBar2)
         oForm.Close()
         Assert.Equal("MaticC DMC14 FW Version 1.26", BoardFirmware())
     End Sub
 
     ''' <summary>
     ''' A malformed .hex ends in the programmer's own error text in the journal, and the dialog
-    ''' can be closed.
+    ''' can be closed: LPCProg parses it before the port is opened, ATMProg after the erase.
     ''' </summary>
     <Fact>
     Public Sub MalformedHexEndsInProgrammerError()
-        StartDevice("dmc14")
+        StartDevice("dmc02")
         Dim oForm As New frmFWDownload()
         oForm.DownloadDMC14(HexFile("fw_bad.hex"))
+        AssertEndsInParseError(oForm)
 
-        Assert.Contains(LanguageSupport.GetNLSString("PARSEHEXFILEFAILED"), JournalText(oForm.Journal))
-        Assert.Matches("^" & LanguageSupport.GetNLSString("DESCRIPTION") & " .*line 4", LastLine(oForm.Journal))
-        Assert.True(oForm.OK_Button.Enabled)
+        SerialBusFunctions.SwitchToBootmode(m_sPort, 19200)
+        oForm.DownloadDMC02(HexFile("fw_bad.hex"))
+        AssertEndsInParseError(oForm)
         oForm.Close()
+    End Sub
+
+    ''' <summary>The step, then the programmer's text naming the bad record, and OK enabled.</summary>
+    Private Shared Sub AssertEndsInParseError(ByVal valForm As frmFWDownload)
+        Dim coFailed As List(Of String) = Lines(valForm.Journal, 2)
+        Assert.Equal(2, coFailed.Count)
+        Assert.Contains("line 4", coFailed(1))
+        Assert.Equal(coFailed(1), valForm.Journal.Items(valForm.Journal.Items.Count - 1).Text)
+        Assert.True(valForm.OK_Button.Enabled)
     End Sub
 
     Private Function HexFile(ByVal valName As String) As String
@@ -137,12 +145,14 @@ Public Class FirmwareTests
 
     ''' <summary>Starts the device stand-in as the given board on a port of its own.</summary>
     Private Sub StartDevice(ByVal valBoard As String)
-        m_sPort = "/dev/ttyUSB4" & If(valBoard = "dmc02", "2", "4")
+        ' ports of their own: the test projects run at the same time
+        m_sPort = "/dev/ttyUSB6" & If(valBoard = "dmc02", "0", "1")
         m_oDevice = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(m_sDir, "DeviceStandIn.exe") & """ --port " & m_sPort & " --board " & valBoard &
-                                                       " --state """ & Path.Combine(Path.GetTempPath(), "FirmwareTests.device.state") & """") With {
+                                                       " --state """ & Path.Combine(Path.GetTempPath(), "FirmwareTests-" & valBoard & ".state") & """") With {
                                       .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True})
         m_oDevice.StandardOutput.ReadLine()
         SetParam("COMMUNICATIONPORT", m_sPort)
+        SetParam("COMMUNICATIONSPEEDTERMINAL", "19200")
     End Sub
 
     Private Sub SetParam(ByVal valId As String, ByVal valValue As String)
@@ -159,13 +169,17 @@ Public Class FirmwareTests
         Return sVersion
     End Function
 
-    Private Shared Function JournalText(ByVal valJournal As ListView) As String
-        Return String.Join(vbLf, valJournal.Items.Cast(Of ListViewItem).Select(Function(o) o.Text))
+    ''' <summary>The journal lines with the given icon (0 ok, 1 info, 2 fail).</summary>
+    Private Shared Function Lines(ByVal valJournal As ListView, ByVal valIcon As Integer) As List(Of String)
+        Return valJournal.Items.Cast(Of ListViewItem).Where(Function(o) o.ImageIndex = valIcon).Select(Function(o) o.Text).ToList()
     End Function
 
-    Private Shared Function LastLine(ByVal valJournal As ListView) As String
-        Return valJournal.Items(valJournal.Items.Count - 1).Text
-    End Function
+    ''' <summary>No failed step, the last line a success (the finish message) and both bars at 100.</summary>
+    Private Shared Sub AssertSucceeded(ByVal valJournal As ListView, ByVal valOverall As ProgressBar)
+        Assert.Empty(Lines(valJournal, 2))
+        Assert.Equal(0, valJournal.Items(valJournal.Items.Count - 1).ImageIndex)
+        Assert.Equal(100, valOverall.Value)
+    End Sub
 
     ''' <summary>Answers each message box that opens with valButton (or its last button) and counts them.</summary>
     Private Function AnswerMessageBoxes(ByVal valButton As String) As Timer

@@ -19,14 +19,11 @@ Public Class MainWindowTests
     <Fact>
     Public Sub StartRestoresWindowPositionAndExitStoresIt()
         Using New SavedValues("Language", "COMMUNICATIONPORT", "WINDOWSTATE", "WINDOWPOSITION")
-            Dim sLink As String = Nothing
-            Dim asPorts() As String = IO.Ports.SerialPort.GetPortNames()
-            If asPorts.Length = 0 Then
-                ' no serial port on this machine: the start would stop at "port not found"
-                sLink = "/dev/ttyUSB97"
-                X11.symlink("/dev/null", sLink)
-                asPorts = {sLink}
-            End If
+            ' a serial port that stays while the program runs (without one the start stops at
+            ' "port not found")
+            Dim sPort As String = "/dev/ttyUSB97"
+            File.Delete(sPort)
+            X11.symlink("/dev/null", sPort)
             ' With appserver.example mapped to this machine (start.sh) the program starts online
             ' against the SAM stand-in on the port of its exe.config; unmapped, it starts offline.
             Dim bSam As Boolean = False
@@ -37,8 +34,11 @@ Public Class MainWindowTests
                 ' a SAM stand-in already listens there
             End Try
             Try
+                ' Mono saves registry changes up to 3 s late: let earlier ones of this process land
+                ' before the program reads the key
+                Threading.Thread.Sleep(3500)
                 SavedValues.Write("Language", "1033")
-                SavedValues.Write("COMMUNICATIONPORT", asPorts(0))
+                SavedValues.Write("COMMUNICATIONPORT", sPort)
                 SavedValues.Write("WINDOWSTATE", "0")
                 SavedValues.Write("WINDOWPOSITION", "0130;070;0640;0480")
 
@@ -58,7 +58,7 @@ Public Class MainWindowTests
                 ' stored as the program writes it, not as written above
                 Assert.Equal("130;70;640;480", SavedValues.ReadStored("WINDOWPOSITION"))
             Finally
-                If sLink IsNot Nothing Then File.Delete(sLink)
+                File.Delete(sPort)
                 If bSam Then SAMServer.Server.Stop()
             End Try
         End Using
