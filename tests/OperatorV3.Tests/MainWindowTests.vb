@@ -28,7 +28,8 @@ Public Class MainWindowTests
             ' against the SAM stand-in on the port of its exe.config; unmapped, it starts offline.
             Dim bSam As Boolean = False
             Try
-                SAMServer.Server.Start("http://127.0.0.1:8733/SAMService")
+                ' opened off this thread, whose WinForms context would take the service calls
+                Threading.Tasks.Task.Run(Sub() SAMServer.Server.Start("http://127.0.0.1:8733/SAMService")).Wait()
                 bSam = True
             Catch ex As Exception
                 ' a SAM stand-in already listens there

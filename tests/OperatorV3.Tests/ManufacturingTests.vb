@@ -165,7 +165,7 @@ Public Class ManufacturingTests
 
         Public Const OrderFolder As String = "/tmp/OperatorV3/OrderParameters/Service"
         Private Const Port As String = "/dev/ttyUSB11"
-        Private Const RegKey As String = "HKEY_CURRENT_USER\SOFTWARE\Pridatra GmbH\MaticCOperatorV3"
+        Private Const RegKey As String = "SOFTWARE\Pridatra GmbH\MaticCOperatorV3"
         Private ReadOnly m_sBinDir As String = AppDomain.CurrentDomain.BaseDirectory
         Public ReadOnly DeviceState As String = Path.Combine(Path.GetTempPath(), "ManufacturingTests.device.state")
         Private ReadOnly m_oDevice As Process
@@ -200,11 +200,14 @@ Public Class ManufacturingTests
                 Thread.Sleep(100)
             Next
             ' the program's options this class sets (and the window place the program stores) are put back at the end
-            For Each sName As String In m_coOptions.Keys.ToArray()
-                Dim sValue As String = m_coOptions(sName)
-                m_coOptions(sName) = CStr(Registry.GetValue(RegKey, sName, Nothing))
-                If sValue IsNot Nothing Then Registry.SetValue(RegKey, sName, sValue)
-            Next
+            Using oKey As RegistryKey = Registry.CurrentUser.CreateSubKey(RegKey)
+                For Each sName As String In m_coOptions.Keys.ToArray()
+                    Dim sValue As String = m_coOptions(sName)
+                    m_coOptions(sName) = CStr(oKey.GetValue(sName))
+                    If sValue IsNot Nothing Then oKey.SetValue(sName, sValue)
+                Next
+                oKey.Flush()
+            End Using
             File.WriteAllText(Path.Combine(m_sBinDir, "teststation.dat"), "")
             Directory.CreateDirectory(OrderFolder)
 
@@ -237,10 +240,11 @@ Public Class ManufacturingTests
             Finally
                 mono_runtime_set_main_args(m_aArgs.Length, m_aArgs)
                 File.Delete(Path.Combine(m_sBinDir, "teststation.dat"))
-                Using oKey As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\Pridatra GmbH\MaticCOperatorV3")
+                Using oKey As RegistryKey = Registry.CurrentUser.CreateSubKey(RegKey)
                     For Each oPair In m_coOptions
                         If oPair.Value Is Nothing Then oKey.DeleteValue(oPair.Key, False) Else oKey.SetValue(oPair.Key, oPair.Value)
                     Next
+                    oKey.Flush()
                 End Using
                 m_oDevice.StandardInput.WriteLine("quit")
                 If Not m_oDevice.WaitForExit(5000) Then m_oDevice.Kill()

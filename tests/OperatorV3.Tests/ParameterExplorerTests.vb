@@ -1,0 +1,104 @@
+Imports System.Windows.Forms
+Imports OperatorV3
+
+''' <summary>
+''' P12/P13: DPV1›Offline... and DPV1›Online..., frmParameterExplorer with the parameter
+''' definitions of DMC14.bmd, through the form's and BMD_File's own code. The grid shows a group as
+''' a header row and then one row per parameter; row 1 of the group "Actuator" is "Nominal torque"
+''' (slot 2, index 1, 10..1000 Nm).
+''' </summary>
+<Collection("Device")>
+Public Class ParameterExplorerTests
+    Implements IDisposable
+
+    Private Const ActuatorGroup As Integer = 1
+    Private Const NominalTorqueRow As Integer = 1
+
+    Private ReadOnly m_sDir As String = AppDomain.CurrentDomain.BaseDirectory
+    Private ReadOnly m_coSaved As New Dictionary(Of String, String)
+    Private ReadOnly m_frmExplorer As New frmParameterExplorer
+    Private ReadOnly m_frmMdi As New Form With {.IsMdiContainer = True}
+    Private m_oDevice As Process
+
+    Public Sub New()
+        Assert.True(PropertyLib.InitPropertyLib())
+        ' The program looks for DMC14FILE beside its start path; under the test host that is the
+        ' host's folder, so the option names the shipped file from there.
+        Dim oStart As New Uri(Application.StartupPath & "/")
+        SetParam("DMC14FILE", Uri.UnescapeDataString(oStart.MakeRelativeUri(New Uri(Path.Combine(m_sDir, "DMC14.bmd"))).ToString))
+    End Sub
+
+    <Fact>
+    Public Sub OfflineEditStoresTheValueInTheFileAndRefusesAValueOutOfRange()
+        Dim sFile As String = Path.Combine(Path.GetTempPath(), "ParameterExplorerTests.mc2")
+        File.WriteAllLines(sFile, {"0215734", "S2I1SI0=""100""", "S2I2SI0=""30"""})
+
+        m_frmExplorer.ShowExplorer(sFile, False)
+        Dim dgv As DataGridView = SelectGroup(ActuatorGroup)
+        Assert.False(EditValue(dgv, NominalTorqueRow, "5000"))
+        Assert.True(EditValue(dgv, NominalTorqueRow, "480"))
+        Assert.True(m_frmExplorer.SaveChanges())
+
+        Assert.Contains("S2I1SI0=""480""", File.ReadAllLines(sFile))
+    End Sub
+
+    <Fact>
+    Public Sub OnlineEditWritesTheValueToTheDevice()
+        Dim sState As String = Path.Combine(Path.GetTempPath(), "ParameterExplorerTests.device.state")
+        m_oDevice = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(m_sDir, "DeviceStandIn.exe") & """ --port /dev/ttyUSB46 --state """ & sState & """") With {
+                                      .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True})
+        m_oDevice.StandardOutput.ReadLine()
+        SetParam("COMMUNICATIONPORT", "/dev/ttyUSB46")
+        SetParam("COMMUNICATIONSPEEDTERMINAL", "19200")
+
+        m_frmExplorer.ShowExplorer("", True)
+        Dim dgv As DataGridView = SelectGroup(ActuatorGroup)
+        Assert.True(EditValue(dgv, NominalTorqueRow, "480"))
+        Assert.True(m_frmExplorer.SaveChanges())
+
+        ' the stand-in writes its state file within 250 ms of a change
+        Dim iEnd As Integer = Environment.TickCount + 5000
+        While Not File.ReadAllText(sState).Contains("param 2 1 = 480") AndAlso Environment.TickCount < iEnd
+            Threading.Thread.Sleep(100)
+        End While
+        Assert.Contains("param 2 1 = 480", File.ReadAllText(sState))
+    End Sub
+
+    ''' <summary>Selects a parameter group in the tree, as the user does; the grid then shows it.</summary>
+    Private Function SelectGroup(ByVal valGroup As Integer) As DataGridView
+        ' the explorer is an MDI child of the main window, which is not shown here: it gets a shown one
+        m_frmMdi.Show()
+        m_frmExplorer.MdiParent = m_frmMdi
+        m_frmExplorer.Show()
+        m_frmExplorer.tvParameter.SelectedNode = m_frmExplorer.tvParameter.Nodes(0).Nodes(valGroup)
+        Return m_frmExplorer.dgvParameter
+    End Function
+
+    ''' <summary>Types a value into a parameter's value cell and leaves it; False when it is refused.</summary>
+    Private Shared Function EditValue(ByVal valGrid As DataGridView, ByVal valRow As Integer, ByVal valValue As String) As Boolean
+        If Not valGrid.IsCurrentCellInEditMode Then
+            valGrid.CurrentCell = valGrid(1, valRow)
+            valGrid.BeginEdit(True)
+        End If
+        valGrid.EditingControl.Text = valValue
+        Return valGrid.EndEdit()
+    End Function
+
+    Private Sub SetParam(ByVal valId As String, ByVal valValue As String)
+        If Not m_coSaved.ContainsKey(valId) Then m_coSaved(valId) = PropertyLib.GetParameter(valId)
+        PropertyLib.SetParameter(valId, valValue)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_frmExplorer.Close()
+        m_frmMdi.Close()
+        For Each oPair As KeyValuePair(Of String, String) In m_coSaved
+            PropertyLib.SetParameter(oPair.Key, oPair.Value)
+        Next
+        If m_oDevice IsNot Nothing Then
+            m_oDevice.StandardInput.WriteLine("quit")
+            If Not m_oDevice.WaitForExit(3000) Then m_oDevice.Kill()
+        End If
+    End Sub
+
+End Class
