@@ -19,6 +19,7 @@ Public Class DeviceJobTests
     Private ReadOnly m_coMessages As New List(Of String)
     Private m_coDevice As Process
     Private m_sPort As String
+    Private m_bActing As Boolean
 
     Public Sub New()
         Dim sProgDir As String = Path.GetDirectoryName(GetType(frmMain).Assembly.Location)
@@ -130,7 +131,7 @@ Public Class DeviceJobTests
     Public Sub DiagnosisOfflineShowsSavedFile()
         Dim sDiag As String = Path.Combine(m_sDir, "saved.DIAG")
         File.WriteAllLines(sDiag, {"DMC-02 V1.25 (01.01.2026)", "Sensor;000A1234;32768;000F5678;33059;5A;CW",
-            "i:01020422804500330F817E00F000123401020304", "o:", "e:0A1234F5EDCB800044452B12342D34562B56807FEM600004205", "d:", "k:"})
+            "i:01020422804500330F817E00F000123401020304", "o:", "e:0A1234F5EDCB80004445+12-34+56807FEM600004205", "d:", "k:"})
         Dim f As frmDiagnosis = Nothing
         Dim sShown As String = ""
         RunJob(AddressOf MainForm().tsiDiagnosisOffline.PerformClick, Enter(sDiag),
@@ -254,7 +255,7 @@ Public Class DeviceJobTests
         Dim sBin As String = Path.GetDirectoryName(GetType(DeviceJobTests).Assembly.Location)
         Dim sData As String = Path.Combine(m_sDir, "device.dat")
         File.WriteAllText(sData, File.ReadAllText(Path.Combine(sBin, "device.dat")).Replace("speed = 19200", "speed = " & iSpeed))
-        m_sPort = "/dev/ttyUSB70"
+        m_sPort = "/dev/ttyUSB" & (1000 + Process.GetCurrentProcess().Id Mod 9000)   ' a port of its own: test runs may overlap
         m_coDevice = Process.Start(New ProcessStartInfo("mono", String.Join(" ", """" & Path.Combine(sBin, "DeviceStandIn.exe") & """", "--port", m_sPort,
                                    "--board", sBoard, "--data", """" & sData & """", "--state", """" & Path.Combine(m_sDir, "device.state") & """")) With {
                                    .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True})
@@ -345,7 +346,7 @@ Public Class DeviceJobTests
         Finally
             tmr.Dispose()
         End Try
-        Assert.True(iNext >= steps.Length, "stopped at step " & iNext & "; messages: " & String.Join(" | ", m_coMessages))
+        Assert.True(iNext >= steps.Length AndAlso Not m_bActing, "stopped at step " & iNext & "; messages: " & String.Join(" | ", m_coMessages))
     End Sub
 
     Private Shared Function Modals() As List(Of Form)
@@ -376,9 +377,24 @@ Public Class DeviceJobTests
                End Function
     End Function
 
-    Private Shared Function Act(a As Action) As Func(Of Boolean)
+    ''' <summary>
+    ''' Runs an action (a click) from a timer of its own, so the step timer goes on answering the dialogs it opens;
+    ''' the next action waits until this one has returned.
+    ''' </summary>
+    Private Function Act(a As Action) As Func(Of Boolean)
         Return Function()
-                   a()
+                   If m_bActing Then Return False
+                   m_bActing = True
+                   Dim t As New Timer With {.Interval = 1}
+                   AddHandler t.Tick, Sub()
+                                          t.Dispose()
+                                          Try
+                                              a()
+                                          Finally
+                                              m_bActing = False
+                                          End Try
+                                      End Sub
+                   t.Start()
                    Return True
                End Function
     End Function

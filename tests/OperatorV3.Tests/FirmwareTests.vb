@@ -37,7 +37,10 @@ Public Class FirmwareTests
                                       oWizard.BtnNext.PerformClick()
                                       oWizard.Close()
                                   End Sub
-        oWizard.ShowWizard()
+        Using AnswerMessageBoxes("Cancel")
+            oWizard.ShowWizard()
+        End Using
+        Assert.Equal(0, m_iBoxesAnswered)
 
         Assert.Equal("DMC-02 V1.25", oWizard.m_sConnectedModuleFW)
         AssertSucceeded(oWizard.lvJournal, oWizard.ProgressBar2)
@@ -65,7 +68,10 @@ Public Class FirmwareTests
                                       oWizard.BtnNext.PerformClick()
                                       oWizard.Close()
                                   End Sub
-        oWizard.ShowWizard()
+        Using AnswerMessageBoxes("Cancel")
+            oWizard.ShowWizard()
+        End Using
+        Assert.Equal(0, m_iBoxesAnswered)
 
         ' programming failed with the programmer's cancel text, then the abort is logged
         Dim coFailed As List(Of String) = Lines(oWizard.lvJournal, 2)
@@ -106,7 +112,10 @@ Public Class FirmwareTests
         Assert.Equal(14, New frmFWDownloadTarget().GetTarget())
 
         Dim oForm As New frmFWDownload()
-        oForm.DownloadDMC14(HexFile("fw_v1_26.hex"))
+        Using AnswerMessageBoxes("Cancel")
+            oForm.DownloadDMC14(HexFile("fw_v1_26.hex"))
+        End Using
+        Assert.Equal(0, m_iBoxesAnswered)
 
         AssertSucceeded(oForm.Journal, oForm.ProgressBar2)
         oForm.Close()
@@ -181,7 +190,10 @@ Public Class FirmwareTests
         Assert.Equal(100, valOverall.Value)
     End Sub
 
-    ''' <summary>Answers each message box that opens with valButton (or its last button) and counts them.</summary>
+    ''' <summary>
+    ''' Answers each message box that opens with valButton (or its last button) and counts them,
+    ''' so an unexpected question fails the test instead of blocking it.
+    ''' </summary>
     Private Function AnswerMessageBoxes(ByVal valButton As String) As Timer
         Dim oTimer As New Timer() With {.Interval = 200}
         AddHandler oTimer.Tick, Sub()
