@@ -36,7 +36,7 @@ Public Class DeviceJobTests
         SetParameter("MANUFACTURINGENABLED", "0")
         SetParameter("ADVDIAGNOSTICPROTOCOL", "0")
         ' The program reads the BMD file from its own folder (Application.StartupPath), which is the test host's here.
-        SetParameter("DMC14FILE", FromStartup(Path.Combine(sProgDir, m_coSaved("DMC14FILE"))))
+        SetParameter("DMC14FILE", FromStartup(Path.Combine(sProgDir, Path.GetFileName(m_coSaved("DMC14FILE")))))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -63,6 +63,34 @@ Public Class DeviceJobTests
         Assert.Equal("19200", PropertyLib.GetParameter("COMMUNICATIONSPEEDTERMINAL"))
         Assert.Equal("19200", DeviceState("dmc02.speed"))
         Assert.EndsWith("19200,n,8,1", frm.StatusStrip.Items(0).Text)
+    End Sub
+
+    <Fact>
+    Public Sub TerminalSendsTypedTextAndMacrosShowsAnswers()
+        StartDevice("dmc02")
+        Dim f As frmTerminal = Nothing
+        Dim sShown As String = ""
+        Dim screen As Func(Of TextBox) = Function() AllControls(f.TerminalCtrl).OfType(Of TextBox)().First()
+        RunJob(AddressOf MainForm().tsiServiceTerminal.PerformClick,
+               Function()
+                   f = OpenForm(Of frmTerminal)()
+                   Return f IsNot Nothing AndAlso f.Visible
+               End Function,
+               Act(Sub() f.tsiOptions.PerformClick()),
+               Function()
+                   Dim o As frmTerminalOptions = OpenForm(Of frmTerminalOptions)()
+                   If o Is Nothing OrElse Not o.Visible Then Return False
+                   o.txtMacro0.Text = "Zy"
+                   o.OK_Button.PerformClick()
+                   Return True
+               End Function,
+               Act(Sub() GetType(Form).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {New KeyPressEventArgs("v"c)})),
+               Function() screen().Text.Contains("v:DMC-02 V1.25"),
+               Act(Sub() GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(screen(), {New KeyEventArgs(Keys.F1)})),
+               Function() screen().Text.Contains("OK"),
+               Act(Sub() f.tsiClose.PerformClick()))
+        Assert.Equal("Zy", PropertyLib.GetParameter("TERMINALMACRO01"))
+        Assert.Equal("00000000 0000 00000000 0000 00 CW", DeviceState("final"))
     End Sub
 
     <Fact>
@@ -102,7 +130,10 @@ Public Class DeviceJobTests
                    Return f IsNot Nothing AndAlso f.txtData.Text.StartsWith("i:")
                End Function,
                Act(Sub() sShown = f.lblVersion.Text & ";" & f.txtWegIstBit.Text & ";" & f.txtFinalPositionClose20Bit.Text),
-               Act(Sub() f.btnResetCounter.PerformClick()), Msg(DialogResult.Yes),
+               Act(Sub()
+                       f.TabControl.SelectedIndex = 3
+                       f.btnResetCounter.PerformClick()
+                   End Sub), Msg(DialogResult.Yes),
                Act(Sub() f.btnSaveAs.PerformClick()), Enter(sDiag), Msg(),
                Function()
                    Dim e As frmEM6Data = OpenForm(Of frmEM6Data)()

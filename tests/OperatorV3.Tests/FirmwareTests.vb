@@ -185,7 +185,7 @@ Public Class FirmwareTests
 
     ''' <summary>No failed step, the last line a success (the finish message) and both bars at 100.</summary>
     Private Shared Sub AssertSucceeded(ByVal valJournal As ListView, ByVal valOverall As ProgressBar)
-        Assert.Empty(Lines(valJournal, 2))
+        Assert.True(Lines(valJournal, 2).Count = 0, String.Join(vbLf, Lines(valJournal, 2)))
         Assert.Equal(0, valJournal.Items(valJournal.Items.Count - 1).ImageIndex)
         Assert.Equal(100, valOverall.Value)
     End Sub

@@ -38,8 +38,10 @@ Public Class ManufacturingTests
     Public Sub GenerateParameterFileWritesAndDownloadsTheActuatorsValues()
         For Each asCase As String() In {New String() {"1234567", "1234567", "Ventil 11", "VD 00371"},
                                         New String() {"12345|da200123", "0200123", "Schieber 7", "VD 01100"}}
+            Dim sFile As String = Path.Combine(RunningProgram.OrderFolder, asCase(1) & ".mc2")
+            File.Delete(sFile)
             Dim asLog() As String = m_oProgram.Run(AddressOf Jobs.GenerateParameterFile, asCase(0))
-            Dim asFile() As String = File.ReadAllLines(Path.Combine(RunningProgram.OrderFolder, asCase(1) & ".mc2"))
+            Dim asFile() As String = File.ReadAllLines(sFile)
             Assert.Contains("S1I16SI0=""" & asCase(2) & """", asFile)
             Assert.Contains("S1I75SI0=""" & asCase(3) & """", asFile)
             Assert.Contains("S1I77SI0=""" & asCase(1) & """", asFile)
