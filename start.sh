@@ -50,6 +50,8 @@ if [ ! -e $PORT ] && [ ! -L $PORT ]; then
   PIDS+=($!)
   OWNPORT=1
 fi
+# the folder that dPlatform.OrderParameterPathMC names in the SAM stand-in's data (Generate parameter file)
+mkdir -p /tmp/OperatorV3/OrderParameters/Service
 sleep 2
 
 cd 008_OperatorV3/src/bin/Debug/net48

@@ -7,4 +7,9 @@ if [ -f stubs/Device/ptyshim.c ]; then
   export LD_PRELOAD="$PWD/stubs/Device/ptyshim.so"
 fi
 export MONO_IOMAP=all
+# The tests keep the program's options in a Mono registry of their own (~/.mono/registry under a fresh HOME).
+export NUGET_PACKAGES="${NUGET_PACKAGES:-$HOME/.nuget/packages}" DOTNET_CLI_HOME="${DOTNET_CLI_HOME:-$HOME}"
+export HOME="$(mktemp -d)"
+# OperatorV3 is a single-instance program; its instance pipe lives in the temp folder
+export TMPDIR="$(mktemp -d)"
 xvfb-run -a dotnet test OperatorV3.sln "$@"

@@ -81,7 +81,7 @@ Public Class ManufacturingTests
 
         Public Shared Sub ReadStart()
             Dim oMain As OperatorV3.frmMain = MainWindow()
-            SetResult(CStr(oMain.Invoke(New Func(Of String)(Function() CStr(oMain.tsManufacturing.Visible)))),
+            SetResult(CStr(OnUi(oMain, Function() CStr(oMain.tsManufacturing.Visible))),
                       SAM.AppServices.Config.ReadString("dPlatform.OrderParameterPathMC"),
                       SAM.AppServices.Config.ReadString("dTopfprüfung.Station"))
         End Sub
@@ -89,9 +89,8 @@ Public Class ManufacturingTests
         Public Shared Sub ShowConfiguration()
             Click(Function(m) m.tsiGlobalConfiguration)
             Dim oDialog As Form = WaitForForm(Function(f) TypeOf f Is dPlatform.WindowsForms.ConfigParamDialog)
-            Dim asItems() As String = CType(oDialog.Invoke(New Func(Of String())(
-                Function() oDialog.Controls.OfType(Of ListView).Single().Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "=" & i.SubItems(1).Text).ToArray())), String())
-            oDialog.Invoke(New MethodInvoker(AddressOf oDialog.Close))
+            Dim asItems() As String = CType(OnUi(oDialog, Function() oDialog.Controls.OfType(Of ListView).Single().Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "=" & i.SubItems(1).Text).ToArray()), String())
+            OnUi(oDialog, Function() CloseForm(oDialog))
             SetResult(asItems)
         End Sub
 
@@ -106,22 +105,22 @@ Public Class ManufacturingTests
             For i As Integer = 0 To asSerials.Length - 1
                 Dim oInput As Form = WaitForForm(Function(f) f.Controls.OfType(Of TextBox).Any() AndAlso f.AcceptButton IsNot Nothing AndAlso f.Name <> "ExceptionReporterDialog")
                 Dim sSerial As String = asSerials(i)
-                oInput.Invoke(New MethodInvoker(Sub()
-                                                    oInput.Controls.OfType(Of TextBox).First().Text = sSerial
-                                                    oInput.AcceptButton.PerformClick()
-                                                End Sub))
+                OnUi(oInput, Function()
+                                 oInput.Controls.OfType(Of TextBox).First().Text = sSerial
+                                 oInput.AcceptButton.PerformClick()
+                                 Return Nothing
+                             End Function)
                 If i < asSerials.Length - 1 Then
                     Dim oWarning As Form = WaitForForm(Function(f) f.GetType().Name = "MessageBoxForm")
-                    oWarning.Invoke(New MethodInvoker(AddressOf oWarning.Close))
+                    OnUi(oWarning, Function() CloseForm(oWarning))
                 End If
             Next
             Dim oResult As Form = WaitForForm(Function(f) TypeOf f Is dPlatform.WindowsForms.ExceptionReporterDialog OrElse
                                                   (f.Name = "frmParameterTransfer" AndAlso DirectCast(f, OperatorV3.frmParameterTransfer).OK_Button.Enabled))
-            Dim asOut() As String = CType(oResult.Invoke(New Func(Of String())(
-                Function() If(TypeOf oResult Is dPlatform.WindowsForms.ExceptionReporterDialog,
+            Dim asOut() As String = CType(OnUi(oResult, Function() If(TypeOf oResult Is dPlatform.WindowsForms.ExceptionReporterDialog,
                               oResult.Controls.Cast(Of Control).Select(Function(c) c.Text).Where(Function(s) s <> "OK").ToArray(),
-                              DirectCast(oResult, OperatorV3.frmParameterTransfer).ListView.Items.Cast(Of ListViewItem).Select(Function(o) o.Text).ToArray()))), String())
-            oResult.Invoke(New MethodInvoker(AddressOf oResult.Close))
+                              DirectCast(oResult, OperatorV3.frmParameterTransfer).ListView.Items.Cast(Of ListViewItem).Select(Function(o) o.Text).ToArray())), String())
+            OnUi(oResult, Function() CloseForm(oResult))
             SetResult(asOut)
         End Sub
 
@@ -143,11 +142,28 @@ Public Class ManufacturingTests
         Private Shared Function WaitForForm(ByVal valFits As Func(Of Form, Boolean)) As Form
             For i As Integer = 1 To 600
                 For Each oForm As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                    If oForm.IsHandleCreated AndAlso oForm.Visible AndAlso CBool(oForm.Invoke(New Func(Of Boolean)(Function() valFits(oForm)))) Then Return oForm
+                    If oForm.IsHandleCreated AndAlso oForm.Visible AndAlso CBool(OnUi(oForm, Function() valFits(oForm), 1000)) Then Return oForm
                 Next
                 Thread.Sleep(100)
             Next
             Throw New TimeoutException("Open: " & String.Join(" | ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.Name & ": " & String.Join(" / ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))))
+        End Function
+
+        ''' <summary>
+        ''' Runs valCall on the form's thread. A thread that doesn't answer within valTimeout ms
+        ''' gives Nothing (a form being looked for) or, without valTimeout, a TimeoutException
+        ''' after 60 s.
+        ''' </summary>
+        Private Shared Function OnUi(ByVal valForm As Form, ByVal valCall As Func(Of Object), Optional ByVal valTimeout As Integer = 0) As Object
+            Dim oCall As IAsyncResult = valForm.BeginInvoke(valCall)
+            If oCall.AsyncWaitHandle.WaitOne(If(valTimeout = 0, 60000, valTimeout)) Then Return valForm.EndInvoke(oCall)
+            If valTimeout = 0 Then Throw New TimeoutException(valForm.Name & " does not answer")
+            Return Nothing
+        End Function
+
+        Private Shared Function CloseForm(ByVal valForm As Form) As Object
+            valForm.Close()
+            Return Nothing
         End Function
 
         Private Shared Sub SetResult(ParamArray valTexts() As String)
@@ -166,10 +182,10 @@ Public Class ManufacturingTests
         Implements IDisposable
 
         Public Const OrderFolder As String = "/tmp/OperatorV3/OrderParameters/Service"
-        Private Const Port As String = "/dev/ttyUSB11"
+        Private ReadOnly Port As String = "/dev/ttyUSB" & (Process.GetCurrentProcess().Id Mod 10000 + 10000)
         Private Const RegKey As String = "SOFTWARE\Pridatra GmbH\MaticCOperatorV3"
         Private ReadOnly m_sBinDir As String = AppDomain.CurrentDomain.BaseDirectory
-        Public ReadOnly DeviceState As String = Path.Combine(Path.GetTempPath(), "ManufacturingTests.device.state")
+        Public ReadOnly DeviceState As String = Path.Combine(Path.GetTempPath(), "ManufacturingTests." & Process.GetCurrentProcess().Id & ".state")
         Private ReadOnly m_oDevice As Process
         Private ReadOnly m_oDomain As AppDomain
         Private ReadOnly m_oThread As Thread
@@ -177,7 +193,7 @@ Public Class ManufacturingTests
         Private Const Mapping As String = " appserver.example # OperatorV3 start.sh"
         Private ReadOnly m_bMapped As Boolean
         Private ReadOnly m_aArgs() As String = Environment.GetCommandLineArgs()
-        Private ReadOnly m_coOptions As New Dictionary(Of String, String) From {{"COMMUNICATIONPORT", Port}, {"COMMUNICATIONSPEEDTERMINAL", "19200"},
+        Private ReadOnly m_coOptions As New Dictionary(Of String, String) From {{"COMMUNICATIONPORT", Nothing}, {"COMMUNICATIONSPEEDTERMINAL", "19200"},
             {"CONTINOUSCOMSPEEDDETECTION", "0"}, {"WINDOWSTATE", Nothing}, {"WINDOWPOSITION", Nothing}}
 
         <DllImport("__Internal")>
@@ -202,6 +218,7 @@ Public Class ManufacturingTests
                 Thread.Sleep(100)
             Next
             ' the program's options this class sets (and the window place the program stores) are put back at the end
+            m_coOptions("COMMUNICATIONPORT") = Port
             Using oKey As RegistryKey = Registry.CurrentUser.CreateSubKey(RegKey)
                 For Each sName As String In m_coOptions.Keys.ToArray()
                     Dim sValue As String = m_coOptions(sName)
@@ -236,9 +253,8 @@ Public Class ManufacturingTests
         Public Sub Dispose() Implements IDisposable.Dispose
             Try
                 m_oDomain.DoCallBack(AddressOf CloseMain)
-                m_oThread.Join(30000)
                 ' the program's domain writes its registry cache when unloaded, before the options are put back
-                AppDomain.Unload(m_oDomain)
+                If m_oThread.Join(30000) Then AppDomain.Unload(m_oDomain)
             Finally
                 mono_runtime_set_main_args(m_aArgs.Length, m_aArgs)
                 File.Delete(Path.Combine(m_sBinDir, "teststation.dat"))
