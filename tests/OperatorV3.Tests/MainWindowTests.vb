@@ -45,7 +45,11 @@ Public Class MainWindowTests
 
                 Dim oStart As New ProcessStartInfo("mono", "OperatorV3.exe") With {.WorkingDirectory = m_sBinDir, .UseShellExecute = False}
                 oStart.EnvironmentVariables("MONO_IOMAP") = "all"
-                Using oProcess As Process = Process.Start(oStart)
+                Dim oProcess As Process = Process.Start(oStart)
+                ' Mono 6.8 now and then dies while WindowsFormsApplicationBase.Run sets up its
+                ' one-instance listener (nested exception in a class initializer): start once more.
+                If oProcess.WaitForExit(3000) Then oProcess = Process.Start(oStart)
+                Using oProcess
                     Try
                         Dim hWindow As IntPtr = X11.WaitForWindow("Pridatra - Matic C Operator", 60000)
                         Assert.NotEqual(IntPtr.Zero, hWindow)
