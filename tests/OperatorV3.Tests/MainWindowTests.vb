@@ -45,18 +45,15 @@ Public Class MainWindowTests
 
                 Dim oStart As New ProcessStartInfo("mono", "OperatorV3.exe") With {.WorkingDirectory = m_sBinDir, .UseShellExecute = False}
                 oStart.EnvironmentVariables("MONO_IOMAP") = "all"
-                Dim oProcess As Process = Process.Start(oStart)
-                ' Mono 6.8 now and then dies while WindowsFormsApplicationBase.Run sets up its
-                ' one-instance listener (nested exception in a class initializer): start once more.
-                If oProcess.WaitForExit(3000) Then oProcess = Process.Start(oStart)
-                Using oProcess
+                ' a user name of its own: the one-instance pipe is named after the user, and a program
+                ' run earlier in this test process (ManufacturingTests) would take this start over
+                oStart.EnvironmentVariables("USER") = "operatorv3-start-test"
+                Using oProcess As Process = Process.Start(oStart)
                     Try
                         Dim hWindow As IntPtr = X11.WaitForWindow("Pridatra - Matic C Operator", 60000)
                         Assert.NotEqual(IntPtr.Zero, hWindow)
                         X11.Close(hWindow)
-                        ' Under Mono the process now and then lingers after the main form has closed (the
-                        ' one-instance listener of WindowsFormsApplicationBase): what counts is what it stored
-                        oProcess.WaitForExit(30000)
+                        Assert.True(oProcess.WaitForExit(30000))
                     Finally
                         If Not oProcess.HasExited Then oProcess.Kill()
                     End Try

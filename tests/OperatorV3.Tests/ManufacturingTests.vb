@@ -232,6 +232,9 @@ Public Class ManufacturingTests
 
             ' Application.StartupPath follows the process's first argument.
             mono_runtime_set_main_args(1, {Path.Combine(m_sBinDir, "OperatorV3.exe")})
+            ' a temp folder of its own: the one-instance pipe (CoreFxPipe_<user>... in the temp folder)
+            ' of an earlier run in this process may still listen and take this start over
+            Environment.SetEnvironmentVariable("TMPDIR", Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName)
             m_oDomain = AppDomain.CreateDomain("OperatorV3", Nothing, New AppDomainSetup With {.ApplicationBase = m_sBinDir, .ConfigurationFile = sConfig})
             m_oThread = New Thread(Sub() m_iExitCode = m_oDomain.ExecuteAssembly(Path.Combine(m_sBinDir, "OperatorV3.exe")))
             m_oThread.SetApartmentState(ApartmentState.STA)
