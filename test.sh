@@ -12,4 +12,5 @@ export NUGET_PACKAGES="${NUGET_PACKAGES:-$HOME/.nuget/packages}" DOTNET_CLI_HOME
 export HOME="$(mktemp -d)"
 # OperatorV3 is a single-instance program; its instance pipe lives in the temp folder
 export TMPDIR="$(mktemp -d)"
-xvfb-run -a dotnet test OperatorV3.sln "$@"
+# one test project after the other: both drive WinForms windows on the same X server
+xvfb-run -a dotnet test OperatorV3.sln -m:1 "$@"
