@@ -12,5 +12,6 @@ export NUGET_PACKAGES="${NUGET_PACKAGES:-$HOME/.nuget/packages}" DOTNET_CLI_HOME
 export HOME="$(mktemp -d)"
 # OperatorV3 is a single-instance program; its instance pipe lives in the temp folder
 export TMPDIR="$(mktemp -d)"
-# one test project after the other: both drive WinForms windows on the same X server
-xvfb-run -a dotnet test OperatorV3.sln -m:1 "$@"
+# one test project after the other: both drive WinForms windows on the same X server, which must
+# not reset when its last client leaves (a program connecting meanwhile would find no display)
+xvfb-run -a -s "-screen 0 1280x1024x24 -noreset" dotnet test OperatorV3.sln -m:1 "$@"

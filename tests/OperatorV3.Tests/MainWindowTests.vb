@@ -48,9 +48,11 @@ Public Class MainWindowTests
                 ' a user name of its own: the one-instance pipe is named after the user, and a program
                 ' run earlier in this test process (ManufacturingTests) would take this start over
                 oStart.EnvironmentVariables("USER") = "operatorv3-start-test"
+                ' a main window that a test of this process left on the display is not the started one's
+                Dim ahBefore As List(Of IntPtr) = X11.FindWindows("Pridatra - Matic C Operator")
                 Using oProcess As Process = Process.Start(oStart)
                     Try
-                        Dim hWindow As IntPtr = X11.WaitForWindow("Pridatra - Matic C Operator", 60000)
+                        Dim hWindow As IntPtr = X11.WaitForWindow("Pridatra - Matic C Operator", ahBefore, 60000)
                         Assert.NotEqual(IntPtr.Zero, hWindow)
                         X11.Close(hWindow)
                         Assert.True(oProcess.WaitForExit(30000))
@@ -214,22 +216,31 @@ Public Class MainWindowTests
         <DllImport("libc")> Public Shared Function symlink(ByVal target As String, ByVal linkpath As String) As Integer
         End Function
 
-        Public Shared Function WaitForWindow(ByVal valTitle As String, ByVal valTimeout As Integer) As IntPtr
+        Public Shared Function WaitForWindow(ByVal valTitle As String, ByVal valBefore As List(Of IntPtr), ByVal valTimeout As Integer) As IntPtr
             Dim iEnd As Integer = Environment.TickCount + valTimeout
             Do
-                Dim hDisplay As IntPtr = XOpenDisplay(IntPtr.Zero)
-                Try
-                    Dim hWindow As IntPtr = Find(hDisplay, XDefaultRootWindow(hDisplay), valTitle)
-                    If hWindow <> IntPtr.Zero Then Return hWindow
-                Finally
-                    XCloseDisplay(hDisplay)
-                End Try
+                Dim hWindow As IntPtr = FindWindows(valTitle).FirstOrDefault(Function(h) Not valBefore.Contains(h))
+                If hWindow <> IntPtr.Zero Then Return hWindow
                 Threading.Thread.Sleep(500)
             Loop While Environment.TickCount < iEnd
             Return IntPtr.Zero
         End Function
 
-        Private Shared Function Find(ByVal hDisplay As IntPtr, ByVal hWindow As IntPtr, ByVal valTitle As String) As IntPtr
+        ''' <summary>
+        ''' The shown windows with this title.
+        ''' </summary>
+        Public Shared Function FindWindows(ByVal valTitle As String) As List(Of IntPtr)
+            Dim ahFound As New List(Of IntPtr)
+            Dim hDisplay As IntPtr = XOpenDisplay(IntPtr.Zero)
+            Try
+                Find(hDisplay, XDefaultRootWindow(hDisplay), valTitle, ahFound)
+            Finally
+                XCloseDisplay(hDisplay)
+            End Try
+            Return ahFound
+        End Function
+
+        Private Shared Sub Find(ByVal hDisplay As IntPtr, ByVal hWindow As IntPtr, ByVal valTitle As String, ByVal refFound As List(Of IntPtr))
             Dim hName As IntPtr
             If XFetchName(hDisplay, hWindow, hName) <> 0 AndAlso hName <> IntPtr.Zero Then
                 Dim sName As String = Marshal.PtrToStringAnsi(hName)
@@ -237,21 +248,16 @@ Public Class MainWindowTests
                 ' only a shown window (XWindowAttributes.map_state = IsViewable)
                 Dim aAttributes(255) As Byte
                 XGetWindowAttributes(hDisplay, hWindow, aAttributes)
-                If sName = valTitle AndAlso BitConverter.ToInt32(aAttributes, 92) = 2 Then Return hWindow
+                If sName = valTitle AndAlso BitConverter.ToInt32(aAttributes, 92) = 2 Then refFound.Add(hWindow)
             End If
             Dim hRoot, hParent, hChildren As IntPtr
             Dim iCount As Integer
-            If XQueryTree(hDisplay, hWindow, hRoot, hParent, hChildren, iCount) = 0 Then Return IntPtr.Zero
-            Try
-                For i As Integer = 0 To iCount - 1
-                    Dim hFound As IntPtr = Find(hDisplay, Marshal.ReadIntPtr(hChildren, i * IntPtr.Size), valTitle)
-                    If hFound <> IntPtr.Zero Then Return hFound
-                Next
-            Finally
-                If hChildren <> IntPtr.Zero Then XFree(hChildren)
-            End Try
-            Return IntPtr.Zero
-        End Function
+            If XQueryTree(hDisplay, hWindow, hRoot, hParent, hChildren, iCount) = 0 Then Return
+            For i As Integer = 0 To iCount - 1
+                Find(hDisplay, Marshal.ReadIntPtr(hChildren, i * IntPtr.Size), valTitle, refFound)
+            Next
+            If hChildren <> IntPtr.Zero Then XFree(hChildren)
+        End Sub
 
         Public Shared Sub Close(ByVal hWindow As IntPtr)
             Dim hDisplay As IntPtr = XOpenDisplay(IntPtr.Zero)

@@ -121,6 +121,11 @@ Public Class ManufacturingTests
                               oResult.Controls.Cast(Of Control).Select(Function(c) c.Text).Where(Function(s) s <> "OK").ToArray(),
                               DirectCast(oResult, OperatorV3.frmParameterTransfer).ListView.Items.Cast(Of ListViewItem).Select(Function(o) o.Text).ToArray())), String())
             OnUi(oResult, Function() CloseForm(oResult))
+            ' the program goes on: the wait dialog closes once the worker has ended
+            For i As Integer = 1 To 600
+                If Not Application.OpenForms.OfType(Of dPlatform.WindowsForms.WaitDialogWorker).Any() Then Exit For
+                Thread.Sleep(100)
+            Next
             SetResult(asOut)
         End Sub
 
