@@ -158,6 +158,30 @@ Public Class DeviceJobTests
         Assert.True(File.ReadAllLines(sCsv).Length >= 13)
     End Sub
 
+    ''' <summary>
+    ''' With the DMC14 in front (no dial-through) the board doesn't answer the monitor commands: the
+    ''' diagnosis opens without values once its reads have timed out. A read that waits forever would
+    ''' hang here, so the board goes away after 60 s.
+    ''' </summary>
+    <Fact>
+    Public Sub DiagnosisThroughDmc14EndsItsReadsAtTheTimeout()
+        StartDevice("dmc14")
+        Dim oBoard As Process = m_coDevice
+        Dim f As frmDiagnosis = Nothing
+        Dim sShown As String = Nothing
+        Using New Threading.Timer(Sub(o) oBoard.Kill(), Nothing, 60000, Threading.Timeout.Infinite)
+            RunJob(AddressOf MainForm().tsiDiagnosisOnline.PerformClick,
+                   Function()
+                       f = OpenForm(Of frmDiagnosis)()
+                       Return f IsNot Nothing AndAlso f.UpdateViewTimer.Enabled
+                   End Function,
+                   Act(Sub() sShown = f.lblVersion.Text & ";" & f.btnSaveAs.Enabled & ";" & f.gbRecording.Enabled),
+                   Act(Sub() f.btnOK.PerformClick()))
+        End Using
+        Assert.Equal(";True;False", sShown)
+        Assert.Empty(m_coMessages)
+    End Sub
+
     <Fact>
     Public Sub DiagnosisOfflineShowsSavedFile()
         Dim sDiag As String = Path.Combine(m_sDir, "saved.DIAG")
