@@ -31,7 +31,7 @@ namespace dPlatform.WindowsForms
         public void ShowError(Exception exc)
         {
             // User-relevant errors: the message is enough.
-            MessageBox.Show(exc.Message, "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Error);
+            ShowError(exc.Message, null);
         }
         public void ShowError(string errMessage, Exception exc)
         {

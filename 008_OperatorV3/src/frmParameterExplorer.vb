@@ -4,9 +4,9 @@
 ''' </summary>
 Public Class frmParameterExplorer
 
-    Public m_coBMDFile As BMD_File
-    Public m_coDevice As Object             'MC2_File (offline) or DMC14Module (online)
-    Public m_coCompareFile As MC2_File
+    Private m_coBMDFile As BMD_File
+    Private m_coDevice As Object             'MC2_File (offline) or DMC14Module (online)
+    Private m_coCompareFile As MC2_File
 
     '**************************************************************************
     'Method:    ShowExplorer
@@ -104,7 +104,7 @@ Public Class frmParameterExplorer
     'Method:    CompareWith
     'Decription_EN: Compare the shown parameters with a .mc2 file
     '**************************************************************************
-    Public Sub CompareWith(ByVal valFileName As String)
+    Private Sub CompareWith(ByVal valFileName As String)
         Dim coCompareFile As New MC2_File
         If Not coCompareFile.LoadFromFile(valFileName) Then Exit Sub
 

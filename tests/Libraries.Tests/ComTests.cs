@@ -12,7 +12,6 @@ namespace Libraries.Tests
     /// frmTerminal, frmEM6Data), against the device stand-in. The serial ports need the pty shim
     /// (LD_PRELOAD=stubs/Device/ptyshim.so, set by test.sh).
     /// </summary>
-    [Collection("Device stand-in")]
     public class ComTests
     {
         [Fact]

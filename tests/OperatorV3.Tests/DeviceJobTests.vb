@@ -7,17 +7,16 @@ Imports OperatorV3
 ''' Issue 8: the device jobs of the main window, each started from its menu item as a user does, against the
 ''' boards' stand-in (stubs/Device); then the parsing rules the jobs rest on.
 ''' </summary>
-<Collection("Device")>
 Public Class DeviceJobTests
     Implements IDisposable
 
     Private Shared ReadOnly s_asOptions() As String = {"COMMUNICATIONPORT", "COMMUNICATIONSPEEDTERMINAL", "COMMUNICATIONTIMEOUT",
         "COMMUNICATIONRETRIES", "CONTINOUSCOMSPEEDDETECTION", "DMC14FILE", "PROTOCOLFILE", "PARAMUPLOADFILE", "PARAMDOWNLOADFILE",
         "TERMINALMACRO01", "MANUFACTURINGENABLED", "ADVDIAGNOSTICPROTOCOL", "COMMUNICATIONSPEEDFIRMWAREDMC02"}
-    Private ReadOnly m_coSaved As New Dictionary(Of String, String)
+    Private m_oOptions As SavedOptions
     Private ReadOnly m_sDir As String = Path.Combine(Path.GetTempPath(), "devjobs" & Guid.NewGuid().ToString("N"))
     Private ReadOnly m_coMessages As New List(Of String)
-    Private m_coDevice As Process
+    Private m_coDevice As DeviceProcess
     Private m_sPort As String
     Private m_bActing As Boolean
 
@@ -27,23 +26,19 @@ Public Class DeviceJobTests
         Assert.True(LanguageSupport.InitLanguageSupport(Path.Combine(sProgDir, "Dictionary.xml")))
         Assert.True(LanguageSupport.SetLanguageFromFile(Path.Combine(sProgDir, "Dictionary.xml"), "1033"))
         Assert.True(PropertyLib.InitPropertyLib())
-        For Each sID In s_asOptions
-            m_coSaved(sID) = PropertyLib.GetParameter(sID)
-        Next
+        m_oOptions = New SavedOptions(s_asOptions)
         SetParameter("COMMUNICATIONTIMEOUT", "500")
         SetParameter("COMMUNICATIONRETRIES", "1")
         SetParameter("CONTINOUSCOMSPEEDDETECTION", "0")
         SetParameter("MANUFACTURINGENABLED", "0")
         SetParameter("ADVDIAGNOSTICPROTOCOL", "0")
         ' The program reads the BMD file from its own folder (Application.StartupPath), which is the test host's here.
-        SetParameter("DMC14FILE", FromStartup(Path.Combine(sProgDir, Path.GetFileName(m_coSaved("DMC14FILE")))))
+        SetParameter("DMC14FILE", FromStartup(Path.Combine(sProgDir, Path.GetFileName(PropertyLib.GetParameter("DMC14FILE")))))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         StopDevice()
-        For Each kv In m_coSaved
-            PropertyLib.SetParameter(kv.Key, kv.Value)
-        Next
+        m_oOptions.Dispose()
         Try
             Directory.Delete(m_sDir, True)
         Catch
@@ -69,7 +64,6 @@ Public Class DeviceJobTests
     Public Sub TerminalSendsTypedTextAndMacrosShowsAnswers()
         StartDevice("dmc02")
         Dim f As frmTerminal = Nothing
-        Dim sShown As String = ""
         Dim screen As Func(Of TextBox) = Function() AllControls(f.TerminalCtrl).OfType(Of TextBox)().First()
         RunJob(AddressOf MainForm().tsiServiceTerminal.PerformClick,
                Function()
@@ -166,7 +160,7 @@ Public Class DeviceJobTests
     <Fact>
     Public Sub DiagnosisThroughDmc14EndsItsReadsAtTheTimeout()
         StartDevice("dmc14")
-        Dim oBoard As Process = m_coDevice
+        Dim oBoard As Process = m_coDevice.Board
         Dim f As frmDiagnosis = Nothing
         Dim sShown As String = Nothing
         Using New Threading.Timer(Sub(o) oBoard.Kill(), Nothing, 60000, Threading.Timeout.Infinite)
@@ -252,7 +246,7 @@ Public Class DeviceJobTests
     <Fact>
     Public Sub SilentBoardSaysConnectionError()
         StartDevice("dmc14")
-        Process.Start("kill", "-STOP " & m_coDevice.Id).WaitForExit()
+        Process.Start("kill", "-STOP " & m_coDevice.Board.Id).WaitForExit()
         Dim frm As frmMain = MainForm()
         For Each it In {frm.tsiServiceAdvParameterization, frm.tsiDiagnosisOnline, frm.tsiParameterUpload, frm.tsiParameterDownload}
             RunJob(AddressOf it.PerformClick, Msg())
@@ -307,22 +301,17 @@ Public Class DeviceJobTests
 
     ''' <summary>Starts the boards' stand-in (stubs/Device) on a port of its own and points COMMUNICATIONPORT at it.</summary>
     Private Sub StartDevice(sBoard As String, Optional iSpeed As Integer = 19200)
-        Dim sBin As String = Path.GetDirectoryName(GetType(DeviceJobTests).Assembly.Location)
         Dim sData As String = Path.Combine(m_sDir, "device.dat")
-        File.WriteAllText(sData, File.ReadAllText(Path.Combine(sBin, "device.dat")).Replace("speed = 19200", "speed = " & iSpeed))
+        File.WriteAllText(sData, File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device.dat")).Replace("speed = 19200", "speed = " & iSpeed))
         m_sPort = "/dev/ttyUSB" & (1000 + Process.GetCurrentProcess().Id Mod 9000)   ' a port of its own: test runs may overlap
-        m_coDevice = Process.Start(New ProcessStartInfo("mono", String.Join(" ", """" & Path.Combine(sBin, "DeviceStandIn.exe") & """", "--port", m_sPort,
-                                   "--board", sBoard, "--data", """" & sData & """", "--state", """" & Path.Combine(m_sDir, "device.state") & """")) With {
-                                   .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True})
-        m_coDevice.StandardOutput.ReadLine()
+        m_coDevice = New DeviceProcess(String.Join(" ", "--port", m_sPort, "--board", sBoard, "--data", """" & sData & """", "--state", """" & Path.Combine(m_sDir, "device.state") & """"))
         SetParameter("COMMUNICATIONPORT", m_sPort)
     End Sub
 
     Private Sub StopDevice()
         If m_coDevice Is Nothing Then Return
-        Process.Start("kill", "-CONT " & m_coDevice.Id).WaitForExit()
-        m_coDevice.StandardInput.WriteLine("quit")
-        m_coDevice.WaitForExit(5000)
+        Process.Start("kill", "-CONT " & m_coDevice.Board.Id).WaitForExit()
+        m_coDevice.Dispose()
         m_coDevice = Nothing
     End Sub
 
@@ -338,12 +327,6 @@ Public Class DeviceJobTests
         Assert.True(f.OK_Button.Enabled)
         f.OK_Button.PerformClick()
     End Sub
-
-    ''' <summary>A path the program can reach from its start folder (it joins Application.StartupPath and a name).</summary>
-    Private Shared Function FromStartup(sPath As String) As String
-        Dim coFrom As New Uri(Application.StartupPath.TrimEnd("/"c) & "/")
-        Return Uri.UnescapeDataString(coFrom.MakeRelativeUri(New Uri(sPath)).ToString())
-    End Function
 
     ''' <summary>An EM6 EEPROM image with valid check bytes, amplitudes 512 and zero offsets.</summary>
     Private Shared Function Eeprom() As Byte()

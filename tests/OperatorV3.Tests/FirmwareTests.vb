@@ -6,13 +6,12 @@ Imports OperatorV3
 ''' against the ISP stand-ins and the device stand-in (stubs/Device). The .hex files under
 ''' Firmware/ carry the version banners the device stand-in reports after programming.
 ''' </summary>
-<Collection("Device")>
 Public Class FirmwareTests
     Implements IDisposable
 
     Private ReadOnly m_sDir As String = AppDomain.CurrentDomain.BaseDirectory
-    Private ReadOnly m_coSaved As New Dictionary(Of String, String)
-    Private m_oDevice As Process
+    Private ReadOnly m_oOptions As New SavedOptions()
+    Private m_oDevice As DeviceProcess
     Private m_sPort As String
     Private m_iBoxesAnswered As Integer
 
@@ -30,7 +29,7 @@ Public Class FirmwareTests
     <Fact>
     Public Sub WizardProgramsDmc02()
         StartDevice("dmc02")
-        SetParam("FWDOWNLOADFILEDMC02", HexFile("fw_v1_26.hex"))
+        m_oOptions.SetParam("FWDOWNLOADFILEDMC02", HexFile("fw_v1_26.hex"))
         Dim oWizard As New frmFWDownloadWizard()
         AddHandler oWizard.Shown, Sub()
                                       oWizard.BtnNext.PerformClick()
@@ -54,7 +53,7 @@ Public Class FirmwareTests
     <Fact>
     Public Sub WizardCancelsDmc14Programming()
         StartDevice("dmc14")
-        SetParam("FWDOWNLOADFILEDMC14", HexFile("fw_v1_27.hex"))
+        m_oOptions.SetParam("FWDOWNLOADFILEDMC14", HexFile("fw_v1_27.hex"))
         Dim oWizard As New frmFWDownloadWizard()
         Dim iOffered As Integer = 0
         AddHandler oWizard.Shown, Sub()
@@ -156,17 +155,9 @@ Public Class FirmwareTests
     Private Sub StartDevice(ByVal valBoard As String)
         ' ports of their own: the test projects run at the same time
         m_sPort = "/dev/ttyUSB6" & If(valBoard = "dmc02", "0", "1")
-        m_oDevice = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(m_sDir, "DeviceStandIn.exe") & """ --port " & m_sPort & " --board " & valBoard &
-                                                       " --state """ & Path.Combine(Path.GetTempPath(), "FirmwareTests-" & valBoard & ".state") & """") With {
-                                      .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True})
-        m_oDevice.StandardOutput.ReadLine()
-        SetParam("COMMUNICATIONPORT", m_sPort)
-        SetParam("COMMUNICATIONSPEEDTERMINAL", "19200")
-    End Sub
-
-    Private Sub SetParam(ByVal valId As String, ByVal valValue As String)
-        If Not m_coSaved.ContainsKey(valId) Then m_coSaved(valId) = PropertyLib.GetParameter(valId)
-        PropertyLib.SetParameter(valId, valValue)
+        m_oDevice = New DeviceProcess("--port " & m_sPort & " --board " & valBoard & " --state """ & Path.Combine(Path.GetTempPath(), "FirmwareTests-" & valBoard & ".state") & """")
+        m_oOptions.SetParam("COMMUNICATIONPORT", m_sPort)
+        m_oOptions.SetParam("COMMUNICATIONSPEEDTERMINAL", "19200")
     End Sub
 
     ''' <summary>The firmware text the board answers with now, as the wizard's step 1 reads it.</summary>
@@ -208,13 +199,8 @@ Public Class FirmwareTests
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each oPair As KeyValuePair(Of String, String) In m_coSaved
-            PropertyLib.SetParameter(oPair.Key, oPair.Value)
-        Next
-        If m_oDevice IsNot Nothing Then
-            m_oDevice.StandardInput.WriteLine("quit")
-            If Not m_oDevice.WaitForExit(3000) Then m_oDevice.Kill()
-        End If
+        m_oOptions.Dispose()
+        If m_oDevice IsNot Nothing Then m_oDevice.Dispose()
     End Sub
 
 End Class

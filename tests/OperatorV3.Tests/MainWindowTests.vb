@@ -1,6 +1,5 @@
 Imports System.Runtime.InteropServices
 Imports System.Windows.Forms
-Imports Microsoft.Win32
 Imports OperatorV3
 
 ''' <summary>
@@ -9,7 +8,6 @@ Imports OperatorV3
 ''' </summary>
 Public Class MainWindowTests
 
-    Private Const RegPath As String = "SOFTWARE\Pridatra GmbH\MaticCOperatorV3"
     Private ReadOnly m_sBinDir As String = AppDomain.CurrentDomain.BaseDirectory
 
     ''' <summary>
@@ -143,50 +141,6 @@ Public Class MainWindowTests
             Assert.EndsWith(GetType(frmAbout).Assembly.GetName().Version.ToString(), oForm.lblVersion.Text)
         End Using
     End Sub
-
-    ''' <summary>
-    ''' Keeps the named values of the program's registry key and puts them back when disposed.
-    ''' </summary>
-    Private Class SavedValues
-        Implements IDisposable
-        Private ReadOnly m_coValues As New Dictionary(Of String, Object)
-
-        Public Sub New(ParamArray valNames() As String)
-            For Each sName As String In valNames
-                m_coValues(sName) = Registry.GetValue("HKEY_CURRENT_USER\" & RegPath, sName, Nothing)
-            Next
-        End Sub
-
-        ''' <summary>
-        ''' The value another process stored: read from the file in which Mono keeps the registry,
-        ''' since this process may still hold the key as it was before.
-        ''' </summary>
-        Public Shared Function ReadStored(ByVal valName As String) As String
-            Dim sFile As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), ".mono/registry/CurrentUser", RegPath.Replace("\", "/").ToLowerInvariant(), "values.xml")
-            Return Xml.Linq.XDocument.Load(sFile).Root.Elements("value").Where(Function(o) CStr(o.Attribute("name")) = valName).Select(Function(o) o.Value).FirstOrDefault()
-        End Function
-
-        ' Flushed at once, so that the program started next reads it (Mono saves the registry late).
-        Public Shared Sub Write(ByVal valName As String, ByVal valValue As String)
-            Using oKey As RegistryKey = Registry.CurrentUser.CreateSubKey(RegPath)
-                oKey.SetValue(valName, valValue)
-                oKey.Flush()
-            End Using
-        End Sub
-
-        Public Shared Sub Delete(ByVal valName As String)
-            Using oKey As RegistryKey = Registry.CurrentUser.CreateSubKey(RegPath)
-                oKey.DeleteValue(valName, False)
-                oKey.Flush()
-            End Using
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            For Each oPair In m_coValues
-                If oPair.Value Is Nothing Then Delete(oPair.Key) Else Write(oPair.Key, CStr(oPair.Value))
-            Next
-        End Sub
-    End Class
 
     ''' <summary>
     ''' Finds a top-level window by title on the X display and asks it to close (WM_DELETE_WINDOW),

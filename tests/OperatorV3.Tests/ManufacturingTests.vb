@@ -3,7 +3,6 @@ Imports System.Net.Sockets
 Imports System.Runtime.InteropServices
 Imports System.Threading
 Imports System.Windows.Forms
-Imports Microsoft.Win32
 
 ''' <summary>
 ''' P1 online, P15, P16: OperatorV3.exe runs as the start command runs it (from this folder, with its
@@ -188,10 +187,10 @@ Public Class ManufacturingTests
 
         Public Const OrderFolder As String = "/tmp/OperatorV3/OrderParameters/Service"
         Private ReadOnly Port As String = "/dev/ttyUSB" & (Process.GetCurrentProcess().Id Mod 10000 + 10000)
-        Private Const RegKey As String = "SOFTWARE\Pridatra GmbH\MaticCOperatorV3"
         Private ReadOnly m_sBinDir As String = AppDomain.CurrentDomain.BaseDirectory
         Public ReadOnly DeviceState As String = Path.Combine(Path.GetTempPath(), "ManufacturingTests." & Process.GetCurrentProcess().Id & ".state")
-        Private ReadOnly m_oDevice As Process
+        Private ReadOnly m_oDevice As DeviceProcess
+        Private ReadOnly m_oSaved As SavedValues
         Private ReadOnly m_oDomain As AppDomain
         Private ReadOnly m_oThread As Thread
         Private m_iExitCode As Integer
@@ -217,21 +216,13 @@ Public Class ManufacturingTests
             Dim sConfig As String = Path.Combine(Path.GetTempPath(), "ManufacturingTests.exe.config")
             File.WriteAllText(sConfig, File.ReadAllText(Path.Combine(m_sBinDir, "OperatorV3.exe.config")).Replace("appserver.example:8733", "appserver.example:" & iPort))
 
-            m_oDevice = Process.Start(New ProcessStartInfo("mono", String.Join(" ", "DeviceStandIn.exe", "--port", Port, "--state", DeviceState)) With {.WorkingDirectory = m_sBinDir, .UseShellExecute = False, .RedirectStandardInput = True})
-            For i As Integer = 1 To 100
-                If File.Exists(Port) Then Exit For
-                Thread.Sleep(100)
-            Next
+            m_oDevice = New DeviceProcess(String.Join(" ", "--port", Port, "--state", DeviceState))
             ' the program's options this class sets (and the window place the program stores) are put back at the end
             m_coOptions("COMMUNICATIONPORT") = Port
-            Using oKey As RegistryKey = Registry.CurrentUser.CreateSubKey(RegKey)
-                For Each sName As String In m_coOptions.Keys.ToArray()
-                    Dim sValue As String = m_coOptions(sName)
-                    m_coOptions(sName) = CStr(oKey.GetValue(sName))
-                    If sValue IsNot Nothing Then oKey.SetValue(sName, sValue)
-                Next
-                oKey.Flush()
-            End Using
+            m_oSaved = New SavedValues(m_coOptions.Keys.ToArray())
+            For Each oPair In m_coOptions.Where(Function(o) o.Value IsNot Nothing)
+                SavedValues.Write(oPair.Key, oPair.Value)
+            Next
             File.WriteAllText(Path.Combine(m_sBinDir, "teststation.dat"), "")
             Directory.CreateDirectory(OrderFolder)
 
@@ -266,14 +257,8 @@ Public Class ManufacturingTests
             Finally
                 mono_runtime_set_main_args(m_aArgs.Length, m_aArgs)
                 File.Delete(Path.Combine(m_sBinDir, "teststation.dat"))
-                Using oKey As RegistryKey = Registry.CurrentUser.CreateSubKey(RegKey)
-                    For Each oPair In m_coOptions
-                        If oPair.Value Is Nothing Then oKey.DeleteValue(oPair.Key, False) Else oKey.SetValue(oPair.Key, oPair.Value)
-                    Next
-                    oKey.Flush()
-                End Using
-                m_oDevice.StandardInput.WriteLine("quit")
-                If Not m_oDevice.WaitForExit(5000) Then m_oDevice.Kill()
+                m_oSaved.Dispose()
+                m_oDevice.Dispose()
                 SAMServer.Server.Stop()
                 If m_bMapped Then File.WriteAllLines("/etc/hosts", File.ReadAllLines("/etc/hosts").Where(Function(s) Not s.EndsWith(Mapping)).ToArray())
             End Try

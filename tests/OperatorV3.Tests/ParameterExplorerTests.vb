@@ -7,7 +7,6 @@ Imports OperatorV3
 ''' a header row and then one row per parameter; row 1 of the group "Actuator" is "Nominal torque"
 ''' (slot 2, index 1, 10..1000 Nm).
 ''' </summary>
-<Collection("Device")>
 Public Class ParameterExplorerTests
     Implements IDisposable
 
@@ -15,17 +14,16 @@ Public Class ParameterExplorerTests
     Private Const NominalTorqueRow As Integer = 1
 
     Private ReadOnly m_sDir As String = AppDomain.CurrentDomain.BaseDirectory
-    Private ReadOnly m_coSaved As New Dictionary(Of String, String)
+    Private ReadOnly m_oOptions As New SavedOptions()
     Private ReadOnly m_frmExplorer As New frmParameterExplorer
     Private ReadOnly m_frmMdi As New Form With {.IsMdiContainer = True}
-    Private m_oDevice As Process
+    Private m_oDevice As DeviceProcess
 
     Public Sub New()
         Assert.True(PropertyLib.InitPropertyLib())
         ' The program looks for DMC14FILE beside its start path; under the test host that is the
         ' host's folder, so the option names the shipped file from there.
-        Dim oStart As New Uri(Application.StartupPath & "/")
-        SetParam("DMC14FILE", Uri.UnescapeDataString(oStart.MakeRelativeUri(New Uri(Path.Combine(m_sDir, "DMC14.bmd"))).ToString))
+        m_oOptions.SetParam("DMC14FILE", FromStartup(Path.Combine(m_sDir, "DMC14.bmd")))
     End Sub
 
     <Fact>
@@ -45,11 +43,9 @@ Public Class ParameterExplorerTests
     <Fact>
     Public Sub OnlineEditWritesTheValueToTheDevice()
         Dim sState As String = Path.Combine(Path.GetTempPath(), "ParameterExplorerTests.device.state")
-        m_oDevice = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(m_sDir, "DeviceStandIn.exe") & """ --port /dev/ttyUSB46 --state """ & sState & """") With {
-                                      .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True})
-        m_oDevice.StandardOutput.ReadLine()
-        SetParam("COMMUNICATIONPORT", "/dev/ttyUSB46")
-        SetParam("COMMUNICATIONSPEEDTERMINAL", "19200")
+        m_oDevice = New DeviceProcess("--port /dev/ttyUSB46 --state """ & sState & """")
+        m_oOptions.SetParam("COMMUNICATIONPORT", "/dev/ttyUSB46")
+        m_oOptions.SetParam("COMMUNICATIONSPEEDTERMINAL", "19200")
 
         m_frmExplorer.ShowExplorer("", True)
         Dim dgv As DataGridView = SelectGroup(ActuatorGroup)
@@ -84,21 +80,11 @@ Public Class ParameterExplorerTests
         Return valGrid.EndEdit()
     End Function
 
-    Private Sub SetParam(ByVal valId As String, ByVal valValue As String)
-        If Not m_coSaved.ContainsKey(valId) Then m_coSaved(valId) = PropertyLib.GetParameter(valId)
-        PropertyLib.SetParameter(valId, valValue)
-    End Sub
-
     Public Sub Dispose() Implements IDisposable.Dispose
         m_frmExplorer.Close()
         m_frmMdi.Close()
-        For Each oPair As KeyValuePair(Of String, String) In m_coSaved
-            PropertyLib.SetParameter(oPair.Key, oPair.Value)
-        Next
-        If m_oDevice IsNot Nothing Then
-            m_oDevice.StandardInput.WriteLine("quit")
-            If Not m_oDevice.WaitForExit(3000) Then m_oDevice.Kill()
-        End If
+        m_oOptions.Dispose()
+        If m_oDevice IsNot Nothing Then m_oDevice.Dispose()
     End Sub
 
 End Class
