@@ -44,9 +44,9 @@ if [ $OFFLINE = 0 ]; then
   mono stubs/SAMServer/bin/Debug/net48/SAMServer.exe &
   PIDS+=($!)
 fi
-# a device already linked as $PORT (a running stand-in) is used as it is; a link left by one that ended is not
-if [ -L $PORT ] && [ ! -e $PORT ]; then rm -f $PORT; fi
-if [ ! -e $PORT ] && [ ! -L $PORT ]; then
+# a device already linked as $PORT (a running stand-in) is used as it is; a link left by one that ended
+# is replaced by the stand-in started here
+if [ ! -e $PORT ]; then
   (cd stubs/Device/bin/Debug/net48 && exec mono DeviceStandIn.exe --port $PORT) &
   PIDS+=($!)
   OWNPORT=1

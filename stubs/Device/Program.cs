@@ -8,8 +8,7 @@
 //   mono DeviceStandIn.exe --port /dev/ttyUSB7 [--board dmc14|dmc02] [--data device.dat] [--state file]
 //   (default data file: device.dat beside the exe; default state file: /tmp/device-<port>.state)
 //
-// Lines typed on its standard input: "boot" (reset into the bootloader, as with the ISP jumper),
-// "reset" (power cycle), "state" (print the state), "quit".
+// A line "quit" on its standard input ends it.
 using System;
 using System.Collections.Generic;
 using System.Globalization;
@@ -171,7 +170,7 @@ namespace DeviceStandIn
                 case 'K':
                     Out(Dev.Get("sensor") == "EM6" ? "\r\nK:EM6-Sensor " + Dev.Get("final") + "\r\n" : "\r\nK:WS-Unit\r\n"); break;
                 case 's': Out("\r\ns:" + Dev.Get("norm") + "\r\n"); break;
-                case 'E': Out("\r\nE:\r\n" + string.Concat(Enumerable.Range(0, 16).Select(r => string.Join(" ", Dev.Eeprom.Skip(r * 16).Take(16).Select(b => b.ToString("X2")).ToArray()) + "\r\n"))); break;
+                case 'E': Out("\r\nE:\r\n" + string.Concat(Enumerable.Range(0, 16).Select(r => Dev.EepromRow(r) + "\r\n"))); break;
                 case 'm': Out("\r\n" + Dev.Dump().Replace("\n", "\r\n")); break;
                 case 'D': Out("\r\nBootloader " + BootVersion + "\r\n"); break;
                 case 'x': case '\r': case '\n': case ' ': break;
@@ -236,7 +235,7 @@ namespace DeviceStandIn
             return "\r\n" + c + ":" + data + "\x1b\r\n";
         }
 
-        private static byte[] Hex(string text) { return text.Split(' ').Select(h => byte.Parse(h, NumberStyles.HexNumber)).ToArray(); }
+        internal static byte[] Hex(string text) { return text.Split(' ').Select(h => byte.Parse(h, NumberStyles.HexNumber)).ToArray(); }
     }
 
     internal sealed class Dmc14 : Board
@@ -331,7 +330,7 @@ namespace DeviceStandIn
                 int eq = line.IndexOf('=');
                 if (line.Length == 0 || line[0] == '#' || eq < 0) continue;
                 string key = line.Substring(0, eq).Trim(), value = line.Substring(eq + 1).Trim();
-                if (key == "eeprom") { rows.AddRange(value.Split(' ').Select(h => byte.Parse(h, NumberStyles.HexNumber))); continue; }
+                if (key == "eeprom") { rows.AddRange(Dmc02.Hex(value)); continue; }
                 if (key.StartsWith("param ") && value.EndsWith(" readonly")) { value = value.Substring(0, value.Length - 9); ReadOnly.Add(key.Substring(6)); }
                 m_Values[key] = value;
             }
@@ -351,6 +350,9 @@ namespace DeviceStandIn
             m_Dmc02.Reset(false);
             if (m_Dmc14 != null) m_Dmc14.Reset(false);
         }
+
+        /// <summary>Row r (16 bytes) of the EEPROM as uppercase hex bytes.</summary>
+        public string EepromRow(int r) { return string.Join(" ", Eeprom.Skip(r * 16).Take(16).Select(b => b.ToString("X2")).ToArray()); }
 
         public string Get(string key) { string v; return m_Values.TryGetValue(key, out v) ? v : ""; }
         public void Set(string key, string value) { m_Values[key] = value; Dirty = true; }
@@ -407,7 +409,7 @@ namespace DeviceStandIn
             }
             if (m_Dmc14 != null) sb.Append("dmc14.transparent = " + m_Dmc14.Transparent + "\n");
             foreach (var kv in m_Values.Where(kv => !kv.Key.EndsWith("version") && kv.Key != "speed")) sb.Append(kv.Key + " = " + kv.Value + "\n");
-            for (int r = 0; r < 16; r++) sb.Append("eeprom = " + string.Join(" ", Eeprom.Skip(r * 16).Take(16).Select(x => x.ToString("X2")).ToArray()) + "\n");
+            for (int r = 0; r < 16; r++) sb.Append("eeprom = " + EepromRow(r) + "\n");
             return sb.ToString();
         }
 
@@ -456,7 +458,6 @@ namespace DeviceStandIn
                     lock (dev)
                     {
                         if (dev.m_Dmc02.Monitor != '\0' && !dev.m_Dmc02.Boot) dev.m_Dmc02.Out(dev.m_Dmc02.Frame(dev.m_Dmc02.Monitor));
-                        dev.Save();
                     }
                 }
             }) { IsBackground = true }.Start();
@@ -468,10 +469,7 @@ namespace DeviceStandIn
                 {
                     lock (dev)
                     {
-                        if (line == "boot" || line == "reset") { dev.m_Top.Reset(line == "boot"); if (dev.m_Dmc14 != null && line == "reset") dev.m_Dmc02.Reset(false); }
-                        else if (line == "state") Console.Write(dev.Dump());
-                        else if (line == "quit") { File.Delete(port); Environment.Exit(0); }
-                        dev.Save();
+                        if (line == "quit") { File.Delete(port); Environment.Exit(0); }
                     }
                 }
             }) { IsBackground = true }.Start();

@@ -2,9 +2,6 @@
 // B2807B8B-DB7E-4ECD-918E-4DDE30535F33). Under Mono there is no COM class factory, so a module
 // initializer registers an object creation callback for ATMProgClass: New ATMProgClass() and
 // New ATMProg then get this object through Mono's COM interop, and the program's calls reach it.
-using System;
-using System.Collections;
-using System.Reflection;
 using System.Runtime.CompilerServices;
 using System.Runtime.InteropServices;
 using ATMISPWRAPPERLib;
@@ -21,9 +18,7 @@ namespace IspStandIn
         [ModuleInitializer]
         internal static void Register()
         {
-            if (Type.GetType("Mono.Runtime") == null) return;
-            var table = (Hashtable)typeof(ExtensibleClassFactory).GetField("hashtable", BindingFlags.NonPublic | BindingFlags.Static).GetValue(null);
-            table[typeof(ATMProgClass)] = new ObjectCreationDelegate(aggregator => Marshal.GetIUnknownForObject(new ATMProgStandIn()));
+            IspLink.RegisterOnMono(typeof(ATMProgClass), () => new ATMProgStandIn());
         }
 
         public int ispInit() { return 0; }

@@ -11,9 +11,12 @@
 // The real LPC programmer resets the board through DTR/RTS, which a pseudo-terminal cannot carry;
 // the byte 0x1F stands for "reset into the bootloader" and 0x1E for "reset into the application".
 using System;
+using System.Collections;
 using System.Collections.Generic;
 using System.IO;
 using System.IO.Ports;
+using System.Reflection;
+using System.Runtime.InteropServices;
 using System.Text;
 using System.Threading;
 
@@ -34,6 +37,17 @@ namespace IspStandIn
         private readonly Dictionary<int, string> m_Errors = new Dictionary<int, string>();
         internal SortedDictionary<int, byte> Image;
         internal volatile bool Cancel;
+
+        /// <summary>
+        /// Under Mono, which has no COM class factory, New of coClass then gets the object that create
+        /// makes: an object creation callback goes into ExtensibleClassFactory's private table.
+        /// </summary>
+        internal static void RegisterOnMono(Type coClass, Func<object> create)
+        {
+            if (Type.GetType("Mono.Runtime") == null) return;
+            var table = (Hashtable)typeof(ExtensibleClassFactory).GetField("hashtable", BindingFlags.NonPublic | BindingFlags.Static).GetValue(null);
+            table[coClass] = new ObjectCreationDelegate(aggregator => Marshal.GetIUnknownForObject(create()));
+        }
 
         internal int Fail(int code, string text) { m_Errors[code] = text; return code; }
 
@@ -131,7 +145,7 @@ namespace IspStandIn
                 if (line.StartsWith("OK ")) { data = line.Substring(3); return 0; }
                 return Fail(line.StartsWith("ERR 8 ") ? ErrNotBlank : ErrTarget, "Target answered \"" + line + "\" to " + command.Trim());
             }
-            return Fail(ErrTimeout, "No answer from the target to " + (command.Trim().Length == 0 ? "sync" : command.Trim()) + " (is it in boot mode?)");
+            return Fail(ErrTimeout, "No answer from the target to " + command.Trim() + " (is it in boot mode?)");
         }
 
         internal int Sync(int oscillator)

@@ -2,10 +2,7 @@
 // 838523B9-3936-444A-8749-26BAC4C0054E). Under Mono there is no COM class factory, so a module
 // initializer registers an object creation callback for LPCProgClass: New LPCProgClass() and
 // New LPCProg then get this object through Mono's COM interop, and the program's calls reach it.
-using System;
-using System.Collections;
 using System.Linq;
-using System.Reflection;
 using System.Runtime.CompilerServices;
 using System.Runtime.InteropServices;
 using LPCISPWRAPPERLib;
@@ -23,9 +20,7 @@ namespace IspStandIn
         [ModuleInitializer]
         internal static void Register()
         {
-            if (Type.GetType("Mono.Runtime") == null) return;
-            var table = (Hashtable)typeof(ExtensibleClassFactory).GetField("hashtable", BindingFlags.NonPublic | BindingFlags.Static).GetValue(null);
-            table[typeof(LPCProgClass)] = new ObjectCreationDelegate(aggregator => Marshal.GetIUnknownForObject(new LPCProgStandIn()));
+            IspLink.RegisterOnMono(typeof(LPCProgClass), () => new LPCProgStandIn());
         }
 
         public int ispInit() { return 0; }

@@ -11,25 +11,6 @@ using System.Xml.Linq;
 
 namespace SAMServer
 {
-    public static partial class Server
-    {
-        static PpsOrdersystem _ordersystem;
-
-        // the order system is served beside the SAM service, at <scheme://host:port of the SAM URL>/OrderSystem
-        static partial void OnStart(string url)
-        {
-            _ordersystem = new PpsOrdersystem(new Uri(new Uri(url), "/OrderSystem").ToString());
-            _ordersystem.Start();
-        }
-
-        static partial void OnStop()
-        {
-            if (_ordersystem != null)
-                _ordersystem.Stop();
-            _ordersystem = null;
-        }
-    }
-
     public class PpsOrdersystem
     {
         static readonly XNamespace Soap = "http://schemas.xmlsoap.org/soap/envelope/";

@@ -7,9 +7,10 @@ namespace SAMServer
 {
     // Stand-in for the SAM application server: hosts the SAM WCF service (BasicHttpBinding) on
     // loopback. Run as "mono SAMServer.exe [url]"; tests call Server.Start(url) in-process.
-    public static partial class Server
+    public static class Server
     {
         static ServiceHost _host;
+        static PpsOrdersystem _ordersystem;
 
         public static void Main(string[] args)
         {
@@ -29,19 +30,19 @@ namespace SAMServer
             _host = new ServiceHost(new SAMService(), new Uri(url));
             _host.AddServiceEndpoint(typeof(SAMServices.SAMClient.ISAMService), binding, "");
             _host.Open();
-            OnStart(url);
+            // the order system is served beside the SAM service, at <scheme://host:port of the SAM URL>/OrderSystem
+            _ordersystem = new PpsOrdersystem(new Uri(new Uri(url), "/OrderSystem").ToString());
+            _ordersystem.Start();
         }
 
         public static void Stop()
         {
-            OnStop();
+            if (_ordersystem != null)
+                _ordersystem.Stop();
+            _ordersystem = null;
             if (_host != null)
                 _host.Close();
             _host = null;
         }
-
-        // further services of the same stand-in (order system) start and stop with it
-        static partial void OnStart(string url);
-        static partial void OnStop();
     }
 }

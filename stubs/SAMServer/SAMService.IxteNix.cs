@@ -7,6 +7,7 @@ using System.IO;
 using System.Linq;
 using System.Xml.Linq;
 using SAMServices.SAMClient;
+using SyviRen;
 
 namespace SAMServer
 {
@@ -80,11 +81,10 @@ namespace SAMServer
                     var values = new List<KeyValuePair<string, string>>();
                     if (measureValues != null) values.AddRange(measureValues);
                     if (configParams != null) values.AddRange(configParams);
-                    lock (IxteNixData.Actions)
-                        IxteNixData.Actions.Add(new IxteNixData.ActionRecord
-                        {
-                            Serial = serialNumber, Type = actionType, Number = actionNumber, Values = values,
-                        });
+                    IxteNixData.Actions.Add(new IxteNixData.ActionRecord
+                    {
+                        Serial = serialNumber, Type = actionType, Number = actionNumber, Values = values,
+                    });
                 }
                 return result;
             });
@@ -108,7 +108,7 @@ namespace SAMServer
                 var process = IxteNixData.Doc.Root.Element("Processes").Elements("Process")
                     .FirstOrDefault(p => (string)p.Attribute("Article") == article && (string)p.Attribute("Type") == actionType.ToString());
                 if (process == null)
-                    throw new SAMService.UserError("Kein Prozess " + actionType + " für Artikel " + article);
+                    throw new UserException("Kein Prozess " + actionType + " für Artikel " + article);
                 return new ProcessDO { Parameters = process.Elements("P").Select(p => new SerialPropDO { Name = (string)p.Attribute("N"), Value = (string)p.Attribute("V") }).ToArray() };
             });
         }
@@ -121,7 +121,7 @@ namespace SAMServer
                 IxteNixData.CheckIfaxServer(ifaxServer);
                 var tr = IxteNixData.Position(orderNumber, positionNumber).Elements("Transformation").FirstOrDefault(t => (string)t.Attribute("Name") == transformationName);
                 if (tr == null)
-                    throw new SAMService.UserError("Transformation " + transformationName + " für Auftrag " + orderNumber + "/" + positionNumber + " nicht vorhanden");
+                    throw new UserException("Transformation " + transformationName + " für Auftrag " + orderNumber + "/" + positionNumber + " nicht vorhanden");
                 return new ORD_PositionCharsTransformed { Characteristics = IxteNixData.Chars(tr) };
             });
         }
@@ -192,7 +192,7 @@ namespace SAMServer
                 var list = IxteNixData.Doc.Root.Element("PartLists").Elements("PartList").FirstOrDefault(l => (string)l.Attribute("Source") == source.ToString()
                     && (int)l.Attribute("Order") == orderNumber && (int)l.Attribute("Position") == positionNumber && (string)l.Attribute("Component") == component);
                 if (list == null)
-                    throw new SAMService.UserError("Keine Stückliste für " + component + " in Auftrag " + orderNumber + "/" + positionNumber);
+                    throw new UserException("Keine Stückliste für " + component + " in Auftrag " + orderNumber + "/" + positionNumber);
                 return new STL_PartList
                 {
                     Parts = list.Elements("Part").Select(p => new STL_Part
@@ -245,8 +245,7 @@ namespace SAMServer
 
         public static ActionRecord[] ActionsOf(string serial)
         {
-            lock (Actions)
-                return Actions.Where(a => a.Serial == serial).ToArray();
+            return Actions.Where(a => a.Serial == serial).ToArray();
         }
 
         /// <summary>
@@ -263,7 +262,7 @@ namespace SAMServer
         {
             var s = Doc.Root.Element("Serials").Elements("Serial").FirstOrDefault(e => (string)e.Attribute("Number") == serialNumber);
             if (s == null)
-                throw new SAMService.UserError("Gerätenummer " + serialNumber + " ist nicht vorhanden");
+                throw new UserException("Gerätenummer " + serialNumber + " ist nicht vorhanden");
             return s;
         }
 
@@ -271,7 +270,7 @@ namespace SAMServer
         {
             var o = Doc.Root.Element("Orders").Elements("Order").FirstOrDefault(e => (int)e.Attribute("Number") == orderNumber);
             if (o == null)
-                throw new SAMService.UserError("Auftrag " + orderNumber + " ist nicht vorhanden");
+                throw new UserException("Auftrag " + orderNumber + " ist nicht vorhanden");
             return o;
         }
 
@@ -279,7 +278,7 @@ namespace SAMServer
         {
             var p = Order(orderNumber).Elements("Position").FirstOrDefault(e => (int)e.Attribute("Number") == positionNumber);
             if (p == null)
-                throw new SAMService.UserError("Position " + positionNumber + " im Auftrag " + orderNumber + " ist nicht vorhanden");
+                throw new UserException("Position " + positionNumber + " im Auftrag " + orderNumber + " ist nicht vorhanden");
             return p;
         }
 

@@ -10,6 +10,7 @@ using System.Xml.Linq;
 
 using Pridatra.ServiceInterface;
 using SAMServices.SAMClient;
+using SyviRen;
 
 namespace SAMServer
 {
@@ -25,12 +26,6 @@ namespace SAMServer
 
         readonly XElement _data = XDocument.Load(Path.Combine(DataFolder, "SAMData.xml")).Root;
 
-        /// <summary>An error the caller has to act on; reaches the client as ET_User.</summary>
-        internal class UserError : Exception
-        {
-            public UserError(string message) : base(message) { }
-        }
-
         /// <summary>Runs an operation and turns its exceptions into the service's typed fault.</summary>
         internal static T Call<T>(Func<T> operation)
         {
@@ -40,7 +35,7 @@ namespace SAMServer
             }
             catch (Exception ex)
             {
-                var typ = ex is UserError ? ServiceErrorDetail.ExceptionTyp.ET_User : ServiceErrorDetail.ExceptionTyp.ET_Tech;
+                var typ = ex is UserException ? ServiceErrorDetail.ExceptionTyp.ET_User : ServiceErrorDetail.ExceptionTyp.ET_Tech;
                 var err = new ServiceError() { ServiceName = "SAM", ErrorDetails = new List<ServiceErrorDetail>() };
                 for (Exception e = ex; e != null; e = e.InnerException)
                     err.ErrorDetails.Add(new ServiceErrorDetail() { ExClass = e.GetType().FullName, ExMessage = e.Message, ExSource = e.Source, ExStacktrace = e.StackTrace, Typ = typ });
@@ -135,9 +130,9 @@ namespace SAMServer
             {
                 var u = ActiveUsers.FirstOrDefault(x => (int)x.Attribute("Id") == userId);
                 if (u == null)
-                    throw new UserError(string.Format("Benutzer {0} ist unbekannt oder nicht aktiv", userId));
+                    throw new UserException(string.Format("Benutzer {0} ist unbekannt oder nicht aktiv", userId));
                 if (Hash((string)u.Attribute("Salt"), oldPassword) != (string)u.Attribute("PasswordHash"))
-                    throw new UserError("Das bisherige Kennwort ist falsch");
+                    throw new UserException("Das bisherige Kennwort ist falsch");
                 string salt = NewSalt();
                 string hash = Hash(salt, newPassword);
                 u.SetAttributeValue("Salt", salt);
@@ -167,7 +162,7 @@ namespace SAMServer
                 var app = _data.Element("Applications").Elements("Application")
                     .FirstOrDefault(a => string.Equals((string)a.Attribute("Name"), name, StringComparison.OrdinalIgnoreCase));
                 if (app == null)
-                    throw new UserError(string.Format("Die Applikation '{0}' ist nicht konfiguriert", name));
+                    throw new UserException(string.Format("Die Applikation '{0}' ist nicht konfiguriert", name));
                 ret.Add(app);
             }
             return ret;
@@ -219,7 +214,7 @@ namespace SAMServer
             {
                 var apps = Applications(applicationNames);
                 if (!_data.Element("Domains").Elements("Domain").Any(d => (int)d.Attribute("Id") == domainId))
-                    throw new UserError(string.Format("Die Domäne {0} ist unbekannt", domainId));
+                    throw new UserException(string.Format("Die Domäne {0} ist unbekannt", domainId));
                 return new ACO_ApplicationConfiguration() { ParameterList = Collect(apps, null, domainId) };
             });
         }

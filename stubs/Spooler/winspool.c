@@ -1,6 +1,6 @@
 /* Stand-in for the Windows print spooler (winspool.Drv) under Mono: the SyviRen.dll.config dllmap
    maps winspool.Drv to this library. A RAW job's bytes are appended to spool/<printer>.prn beside
-   this library (or in $SPOOLER_DIR); a printer name with a path separator is refused. */
+   this library; a printer name with a path separator is refused. */
 #define _GNU_SOURCE
 #include <dlfcn.h>
 #include <errno.h>
@@ -15,8 +15,6 @@ typedef struct { FILE *file; int in_doc; int in_page; } printer;
 
 static void spool_dir(char *out, size_t size)
 {
-    const char *env = getenv("SPOOLER_DIR");
-    if (env && *env) { snprintf(out, size, "%s", env); return; }
     Dl_info info;
     char self[PATH_MAX] = ".";
     if (dladdr((void *)spool_dir, &info) && info.dli_fname) snprintf(self, sizeof self, "%s", info.dli_fname);

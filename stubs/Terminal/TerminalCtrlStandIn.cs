@@ -24,6 +24,7 @@ namespace TerminalStandIn
     [ClassInterface(ClassInterfaceType.None)]
     public sealed class TerminalCtrlStandIn : ITerminalCtrl, _ITerminalCtrlEvents_Event, IMessageFilter
     {
+        private const string EscapeSequence = "\x1b(\\[[0-9;]*[A-Za-z])?";
         private readonly AxTerminalCtrl m_Host;
         private readonly AxTerminalCtrlEventMulticaster m_Events;
         private readonly TextBox m_Screen = new TextBox();
@@ -47,10 +48,7 @@ namespace TerminalStandIn
         {
             m_Host = host;
             m_Events = new AxTerminalCtrlEventMulticaster(host);
-            DeviceName = "COM1";
-            CommDCB = "9600,n,8,1";
             TerminalLines = 25;
-            TerminalColumns = 80;
             m_Screen.Multiline = true;
             m_Screen.ReadOnly = true;
             m_Screen.ScrollBars = ScrollBars.Vertical;
@@ -156,7 +154,7 @@ namespace TerminalStandIn
 
         private void Show(string text)
         {
-            m_Screen.AppendText(Regex.Replace(text, "\x1b(\\[[0-9;]*[A-Za-z])?", "").Replace("\r\n", "\n").Replace("\r", TreadCrAsCrLf != 0 ? "\n" : "").Replace("\n", Environment.NewLine));
+            m_Screen.AppendText(Regex.Replace(text, EscapeSequence, "").Replace("\r\n", "\n").Replace("\r", TreadCrAsCrLf != 0 ? "\n" : "").Replace("\n", Environment.NewLine));
             string[] lines = m_Screen.Lines;
             if (lines.Length > TerminalLines * 4) m_Screen.Lines = lines.Skip(lines.Length - TerminalLines * 4).ToArray();
         }
@@ -192,7 +190,7 @@ namespace TerminalStandIn
                     int end = TreadCrAsCrLf != 0 ? all.IndexOfAny(new[] { '\r', '\n' }) : all.IndexOf('\n');
                     if (end < 0) break;
                     m_Received.Remove(0, end + 1);
-                    string line = Regex.Replace(all.Substring(0, end), "\x1b(\\[[0-9;]*[A-Za-z])?|\r", "");
+                    string line = Regex.Replace(all.Substring(0, end), EscapeSequence + "|\r", "");
                     if (line.Length > 0) _LineReceived(line);
                     if (m_Port == null) break;
                 }
