@@ -31,14 +31,16 @@ namespace dPlatform.WindowsForms
         public static ConfigurationLoader.IDomain Display(IEnumerable<ConfigurationLoader.IDomain> domains)
         {
             // Returns the selected domain, or null on Cancel, on close or with nothing selected.
-            var _this = new FormDomain();
-            foreach (var domain in domains)
-                _this.listBoxDomain.Items.Add(domain);
-            if (_this.listBoxDomain.Items.Count > 0)
-                _this.listBoxDomain.SelectedIndex = 0;
-            if (_this.ShowDialog() != DialogResult.OK)
-                return null;
-            return (ConfigurationLoader.IDomain)_this.listBoxDomain.SelectedItem;
+            using (var _this = new FormDomain())
+            {
+                foreach (var domain in domains)
+                    _this.listBoxDomain.Items.Add(domain);
+                if (_this.listBoxDomain.Items.Count > 0)
+                    _this.listBoxDomain.SelectedIndex = 0;
+                if (_this.ShowDialog() != DialogResult.OK)
+                    return null;
+                return (ConfigurationLoader.IDomain)_this.listBoxDomain.SelectedItem;
+            }
         }
         // ---------------------------------------------------------------------
         // Designer

@@ -31,10 +31,12 @@ namespace dPlatform.WindowsForms
         // ---------------------------------------------------------------------
         public static void Display()
         {
-            var _this = new FormInformation();
-            _this.linkLabelHelp.Text = AppServices.HelpURL;
-            _this.labelVersionValue.Text = AppServices.GetApplicationVersion();
-            _this.ShowDialog();
+            using (var _this = new FormInformation())
+            {
+                _this.linkLabelHelp.Text = AppServices.HelpURL;
+                _this.labelVersionValue.Text = AppServices.GetApplicationVersion();
+                _this.ShowDialog();
+            }
         }
         // ---------------------------------------------------------------------
         // Ereignisse

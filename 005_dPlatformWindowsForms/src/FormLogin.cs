@@ -61,6 +61,7 @@ namespace dPlatform.WindowsForms
             // when loading fails.
             var _this = new FormLogin();
             _this.ShowDialog();
+            _this.Dispose();
             return _this.Success;
         }
         // ---------------------------------------------------------------------

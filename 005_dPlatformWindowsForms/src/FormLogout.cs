@@ -50,6 +50,7 @@ namespace dPlatform.WindowsForms
                 FormLogout _this = new FormLogout { TopMost = true };
                 _this.ShowDialog();
                 doLogout = _this.DoLogout;
+                _this.Dispose();
             }
             bool success = false;
             if (doLogout)

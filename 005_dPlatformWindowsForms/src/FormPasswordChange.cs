@@ -98,6 +98,7 @@ namespace dPlatform.WindowsForms
                 throw new InvalidOperationException();
             FormPasswordChange _this = new FormPasswordChange();
             _this.ShowDialog();
+            _this.Dispose();
         }
 
         // ---------------------------------------------------------------------

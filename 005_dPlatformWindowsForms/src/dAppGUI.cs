@@ -40,7 +40,8 @@ namespace dPlatform.WindowsForms
                 MessageBox.Show(errMessage, "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Error);
                 return;
             }
-            new ExceptionReporterDialog(errMessage, exc).ShowDialog();
+            using (var dialog = new ExceptionReporterDialog(errMessage, exc))
+                dialog.ShowDialog();
         }
     }
 }

@@ -147,6 +147,7 @@ Public Class frmMain
             ' Any exception during the startup block closes the form after it is reported.
             Dim edgui = New dPlatform.WindowsForms.ExceptionReporterDialog(ex)
             edgui.ShowDialog()
+            edgui.Dispose()
             Me.Close()
             Exit Sub
         End Try
@@ -226,6 +227,7 @@ Public Class frmMain
                 If bOnline Then
                     Dim edgui = New dPlatform.WindowsForms.ExceptionReporterDialog(ex)
                     edgui.ShowDialog()
+                    edgui.Dispose()
                 End If
             End Try
         End If
@@ -979,6 +981,7 @@ Public Class frmMain
         Catch ex As Exception
             Dim edgui = New dPlatform.WindowsForms.ExceptionReporterDialog(ex)
             edgui.ShowDialog()
+            edgui.Dispose()
         End Try
 
 
@@ -1016,6 +1019,7 @@ Public Class frmMain
         Catch ex As Exception
             Dim edgui = New dPlatform.WindowsForms.ExceptionReporterDialog(ex)
             edgui.ShowDialog()
+            edgui.Dispose()
         End Try
 
         Return blnRetVal
@@ -1029,6 +1033,7 @@ Public Class frmMain
         Dim configDlg As New dPlatform.WindowsForms.ConfigParamDialog
 
         configDlg.ShowDialog(Me, SAM.AppServices.Config)
+        configDlg.Dispose()
 
     End Sub
 
