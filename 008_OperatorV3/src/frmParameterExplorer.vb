@@ -85,7 +85,7 @@ Public Class frmParameterExplorer
     'Method:    SaveChanges
     'Decription_EN: Offline save the file, online write the changed values to the DMC14
     '**************************************************************************
-    Public Function SaveChanges() As Boolean
+    Private Function SaveChanges() As Boolean
         If TypeOf m_coDevice Is DMC14Module Then
             If m_coBMDFile.m_coChangedData.Count = 0 Then Return True
             frmWait.ShowWait()

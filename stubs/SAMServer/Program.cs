@@ -1,3 +1,5 @@
+// Stand-in for the SAM application server: hosts the SAM WCF service (BasicHttpBinding) on
+// loopback. Run as "mono SAMServer.exe [url]"; tests call Server.Start(url) in-process.
 using System;
 using System.Configuration;
 using System.ServiceModel;
@@ -5,8 +7,6 @@ using System.Threading;
 
 namespace SAMServer
 {
-    // Stand-in for the SAM application server: hosts the SAM WCF service (BasicHttpBinding) on
-    // loopback. Run as "mono SAMServer.exe [url]"; tests call Server.Start(url) in-process.
     public static class Server
     {
         static ServiceHost _host;

@@ -1,3 +1,7 @@
+// Stand-in for the SAM application server's service: users and rights (AUR_*) and application
+// configurations (ACO_*) answered from SAMData.xml. Password changes are kept in memory.
+// Unknown items and refused changes give a ServiceError fault of type ET_User, every other
+// failure one of type ET_Tech.
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -14,10 +18,6 @@ using SyviRen;
 
 namespace SAMServer
 {
-    // Stand-in for the SAM application server's service: users and rights (AUR_*) and application
-    // configurations (ACO_*) answered from SAMData.xml. Password changes are kept in memory.
-    // Unknown items and refused changes give a ServiceError fault of type ET_User, every other
-    // failure one of type ET_Tech.
     [ServiceBehavior(InstanceContextMode = InstanceContextMode.Single, ConcurrencyMode = ConcurrencyMode.Single)]
     public partial class SAMService : ISAMService
     {

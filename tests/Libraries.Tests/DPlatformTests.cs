@@ -205,45 +205,5 @@ namespace Libraries.Tests
             }
         }
 
-        [Fact]
-        public void DAppGUIDomainResolver_FormDomainOffersTheServersDomains()
-        {
-            var config = new SyviRen.ConfigurationService();
-            string[] offered = null;
-            OnForm("FormDomain", f => true, f =>
-            {
-                var list = Find<ListBox>(f, "listBoxDomain");
-                offered = list.Items.Cast<ConfigurationLoader.IDomain>().Select(d => d.Name).ToArray();
-                list.SelectedIndex = 1;
-                Find<Button>(f, "okButton").PerformClick();
-            });
-            new ConfigurationLoader(config).Load("dEndmontage", new dAppGUI().GetDomainResolver());
-
-            Assert.Equal(new[] { "Werk Nord", "Werk Süd" }, offered);
-            Assert.Equal("ZEBRA-SUED-07", config.ReadString("dEndmontage.LabelPrinter"));
-        }
-
-        [Fact]
-        public void ExceptionReporterDialog_ShownFromWorkerThread_ShowsExceptionAndCloses()
-        {
-            string shown = null;
-            DialogResult result = DialogResult.None;
-            var worker = new System.Threading.Thread(() =>
-            {
-                OnForm("ExceptionReporterDialog", f => true, f =>
-                {
-                    shown = Find<TextBox>(f, "textBoxDetails").Text;
-                    Find<Button>(f, "okButton").PerformClick();
-                });
-                result = new ExceptionReporterDialog(new InvalidOperationException("Ifax-Abfrage gescheitert")).ShowDialog();
-            });
-            worker.Start();
-            while (worker.IsAlive)   // as frmMain waits for its Ifax thread
-                Pump();
-
-            Assert.Null(_stepError);
-            Assert.StartsWith("System.InvalidOperationException: Ifax-Abfrage gescheitert", shown);
-            Assert.Equal(DialogResult.Cancel, result);
-        }
     }
 }

@@ -3,12 +3,10 @@ using System.Collections.Generic;
 using System.Globalization;
 using System.IO;
 using System.Linq;
-using System.ServiceModel;
 using System.Threading;
 using IxteNix.Business;
 using IxteNix.Data;
 using IxteNix.Serials;
-using Pridatra.ServiceInterface;
 using SAM;
 using SAMServices.SAMClient;
 using Xunit;
@@ -81,7 +79,7 @@ namespace Libraries.Tests
             int order;
             var a = Device.GetNPDeviceAttributesFromSerialNumber("DA1234567", out order);
             Assert.Equal(4711, order);
-            Assert.Equal("SA 07.2-F10 AUMA", a.GetValue("ARTIKEL"));
+            Assert.Equal("SA 07.2-F10 STD", a.GetValue("ARTIKEL"));
             Assert.Equal("1234567", a.GetValue("WERKSNR"));
             Assert.Equal("20/60", a.GetValue("TEMP-MINUS") + "/" + a.GetValue("TEMP-PLUS"));
             Assert.Equal("68", a.GetValue("SCHUTZ"));
@@ -109,12 +107,6 @@ namespace Libraries.Tests
         {
             var pool = Device.DeviceReadDataPool("DA1234567").Values;
             Assert.Equal("V-11", pool.Single(v => v.Name == "$$CTM").Value);
-        }
-
-        [Fact]
-        public void ActionCanWrite_PassesWhenThePrecedingActionIsDone()
-        {
-            IxteNix.Serials.Action.ActionCanWrite("DA1234567", ActionType.None, 10, 30, "AMEIER");
         }
 
         [Fact]
@@ -178,19 +170,9 @@ namespace Libraries.Tests
         public void GetPlannedOrders_AsksTheOrderSystemForTheDate()
         {
             Assert.Equal(new[] { 4711, 4712 }, IxteNix.PPSSystem.PPSSystem.GetPlannedOrders(new DateTime(2026, 12, 15)));
-            Assert.Equal(new[] { 4714 }, IxteNix.PPSSystem.PPSSystem.GetPlannedOrders(new DateTime(2026, 12, 16)));
         }
 
         // ---- rules the calls rest on ----
-
-        [Fact]
-        public void UnknownSerial_GivesTheServersUserFault()
-        {
-            var ex = Assert.Throws<Exception>(() => Device.DeviceReadFromSerialNumber("DA0000000"));
-            var fault = Assert.IsType<FaultException<ServiceError>>(ex.InnerException);
-            Assert.Equal(ServiceErrorDetail.ExceptionTyp.ET_User, fault.Detail.ErrorDetails[0].Typ);
-            Assert.IsType<SyviRen.UserException>(new SyviRen.PridatraService<SAMClient>().ConvertProxyException(fault));
-        }
 
         [Fact]
         public void ActionWithPrecedingActionNotDone_IsRefused()

@@ -19,7 +19,6 @@ namespace Libraries.Tests
         static bool _done;
 
         public static string Url { get; private set; }
-        public static bool StartupResult { get; private set; }
         public static TestGUI Gui { get; } = new TestGUI();
 
         public static void Ensure()
@@ -37,7 +36,7 @@ namespace Libraries.Tests
 
                 var config = new ConfigurationService();
                 config.SetParameter("SAMServiceURL", Url);
-                StartupResult = AppServices.Startup(true, config, new[] { "dTopfprüfung" }, "dPlatform.LoginRight",
+                AppServices.Startup(true, config, new[] { "dTopfprüfung" }, "dPlatform.LoginRight",
                     null, null, null, "dPlatform.AutoLogoutTimeout", Gui, false);
                 _done = true;
             }

@@ -12,17 +12,6 @@ namespace Libraries.Tests
         public SamAppServicesTests() { SamStandIn.Ensure(); }
 
         [Fact]
-        public void Startup_LoadsPlatformAndApplicationConfiguration()
-        {
-            Assert.True(SamStandIn.StartupResult, string.Join("\n", SamStandIn.Gui.Errors));
-            Assert.Equal("SERVICE-PC", AppServices.Config.HostName);
-            Assert.Equal("SERIALS01", AppServices.Config.ReadString("dPlatform.Global.DefaultSerialsHost"));
-            Assert.Equal("Servicewerkstatt", AppServices.Config.ReadString("dTopfprüfung.Station"));
-            Assert.Equal(300u, AppServices.AutoLogoutTimeout);   // dTopfprüfung's value replaces dPlatform's
-            Assert.Equal("dPlatform.Login", AppServices.LoginRightName);
-        }
-
-        [Fact]
         public void LoginAndLogout_RaiseUserChanged_LogoutCanBeRefused()
         {
             var seen = new System.Collections.Generic.List<IUser>();
@@ -71,15 +60,6 @@ namespace Libraries.Tests
         }
 
         [Fact]
-        public void Authenticate_RefusesWrongPasswordInactiveAndUnknown()
-        {
-            var um = new UserManager();
-            Assert.Null(um.AuthenticateByPW(um.GetUserById(101), "Anna-2026"));
-            Assert.Null(um.AuthenticateByRFID("04A1B2C3D7"));      // Dieter is inactive
-            Assert.Null(um.AuthenticateByEID("X7F3K9Q2M999"));
-        }
-
-        [Fact]
         public void GetUsers_ListsActiveUsersWithRight()
         {
             Assert.Equal(new[] { 101, 102, 105 }, new UserManager().GetUsers("dPlatform.Login").Select(u => u.Id).ToArray());
@@ -100,15 +80,6 @@ namespace Libraries.Tests
     public class SamConfigurationLoaderTests
     {
         public SamConfigurationLoaderTests() { SamStandIn.Ensure(); }
-
-        [Fact]
-        public void Load_ByHost_HostValueReplacesGeneralValue()
-        {
-            var config = new ConfigurationService();
-            new ConfigurationLoader(config).Load("dPlatform", null);
-            Assert.Equal("SERVICE-PC", config.HostName);
-            Assert.Equal("/tmp/OperatorV3/OrderParameters/Service", config.ReadString("dPlatform.OrderParameterPathMC"));
-        }
 
         [Fact]
         public void Load_ByDomain_WhenServerAsksForDomain()

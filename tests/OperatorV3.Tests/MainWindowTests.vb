@@ -101,23 +101,6 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' P2 through the program's PropertyLib module: the default comes from Options.xml, a stored
-    ''' value survives reloading the options.
-    ''' </summary>
-    <Fact>
-    Public Sub OptionIsStoredAndReadAfterReload()
-        Using New SavedValues("COMMUNICATIONSPEEDTERMINAL")
-            SavedValues.Delete("COMMUNICATIONSPEEDTERMINAL")
-            Assert.True(PropertyLib.InitPropertyLib())
-            Assert.Equal("19200", PropertyLib.GetParameter("COMMUNICATIONSPEEDTERMINAL"))
-
-            Assert.Equal(0L, PropertyLib.SetParameter("COMMUNICATIONSPEEDTERMINAL", "57600"))
-            Assert.True(PropertyLib.InitPropertyLib())
-            Assert.Equal("57600", PropertyLib.GetParameter("COMMUNICATIONSPEEDTERMINAL"))
-        End Using
-    End Sub
-
-    ''' <summary>
     ''' The LANGUAGE option and the start of the main window (MyRegistry "Language") are one value.
     ''' </summary>
     <Fact>

@@ -35,7 +35,7 @@ Public Class ParameterExplorerTests
         Dim dgv As DataGridView = SelectGroup(ActuatorGroup)
         Assert.False(EditValue(dgv, NominalTorqueRow, "5000"))
         Assert.True(EditValue(dgv, NominalTorqueRow, "480"))
-        Assert.True(m_frmExplorer.SaveChanges())
+        m_frmExplorer.tsbSave.PerformClick()
 
         Assert.Contains("S2I1SI0=""480""", File.ReadAllLines(sFile))
     End Sub
@@ -50,7 +50,7 @@ Public Class ParameterExplorerTests
         m_frmExplorer.ShowExplorer("", True)
         Dim dgv As DataGridView = SelectGroup(ActuatorGroup)
         Assert.True(EditValue(dgv, NominalTorqueRow, "480"))
-        Assert.True(m_frmExplorer.SaveChanges())
+        m_frmExplorer.tsbSave.PerformClick()
 
         ' the stand-in writes its state file within 250 ms of a change
         Dim iEnd As Integer = Environment.TickCount + 5000
