@@ -107,7 +107,6 @@ namespace IspStandIn
                 m_Port.Handshake = Handshake.None;
                 m_Port.DtrEnable = true;
                 m_Port.RtsEnable = true;
-                m_Port.ReadTimeout = 1000;
                 m_Port.Open();
                 return 0;
             }

@@ -153,7 +153,7 @@ Public Class FirmwareTests
 
     ''' <summary>Starts the device stand-in as the given board on a port of its own.</summary>
     Private Sub StartDevice(ByVal valBoard As String)
-        ' ports of their own: the test projects run at the same time
+        ' a port of each board's own, apart from the start command's /dev/ttyUSB7
         m_sPort = "/dev/ttyUSB6" & If(valBoard = "dmc02", "0", "1")
         m_oDevice = New DeviceProcess("--port " & m_sPort & " --board " & valBoard & " --state """ & Path.Combine(Path.GetTempPath(), "FirmwareTests-" & valBoard & ".state") & """")
         m_oOptions.SetParam("COMMUNICATIONPORT", m_sPort)
