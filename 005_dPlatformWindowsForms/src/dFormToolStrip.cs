@@ -148,6 +148,8 @@ namespace dPlatform.WindowsForms {
         }
 
         protected override void Dispose(bool disposing) {
+            if (disposing)
+                SAM.AppServices.UserChanged -= new EventHandler<SAM.AppServices.UserChangedEventArgs>(zApp_UserChanged);
             if (disposing && (components != null)) {
                 components.Dispose();
             }
@@ -562,6 +564,7 @@ namespace dPlatform.WindowsForms {
         public dScanner Scanner {
             get { return _scanner; }
             set {
+                DisconnectScanner();
                 _scanner = value;
 
                 if (value == null)

@@ -205,5 +205,27 @@ namespace Libraries.Tests
             }
         }
 
+        [Fact]
+        public void ToolbarScanner_ReplacedOrCleared_LoginByScanMovesWithTheDevice()
+        {
+            ShowHost();   // shown, nobody signed in: the toolbar arms a scanner it is given
+            var first = new dScanner() { ScannerName = "SCAN_A" };
+            var second = new dScanner() { ScannerName = "SCAN_B" };
+            foreach (var device in new[] { first, second })
+            {
+                if (SAM.Hardware.Scanner.GetByName(device.ScannerName) == null)
+                    SAM.Hardware.Scanner.Create(device.ScannerName, "");
+                _host.Controls.Add(device);
+            }
+
+            _toolStrip.Scanner = first;
+            Assert.Equal(dScanner.State.Started, first.ProxyState);
+            _toolStrip.Scanner = second;
+            Assert.Equal(dScanner.State.Stopped, first.ProxyState);
+            Assert.Equal(dScanner.State.Started, second.ProxyState);
+            _toolStrip.Scanner = null;
+            Assert.Equal(dScanner.State.Stopped, second.ProxyState);
+        }
+
     }
 }
