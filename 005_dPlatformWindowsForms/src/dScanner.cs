@@ -40,6 +40,8 @@ namespace dPlatform.WindowsForms {
 
         protected override void Dispose(bool disposing) {
             if (!_disposed) {
+                if (_proxyState == State.Started)
+                    _scanner.Stop();
                 _scanner = null;
                 _formClosedHandler = null;
                 _proxyState = State.Stopped;
