@@ -275,7 +275,7 @@ namespace SyviRen.Pridatra.Tools
         public static string IntegerToArray(string s, int Offset, short Value)
         {
             string sValue;
-            sValue = HexString(Value, 4);
+            sValue = HexString((ushort)Value, 4);
             return (s.Substring(0, Offset * 2) + sValue + s.Substring(Offset * 2 + 4));
         }
 
@@ -373,7 +373,7 @@ namespace SyviRen.Pridatra.Tools
         public static string LongToArray(string s, int Offset, int Value)
         {
             string sValue;
-            sValue = HexString(Value, 8);
+            sValue = HexString((uint)Value, 8);
             return (s.Substring(0, Offset * 2) + sValue + s.Substring(Offset * 2 + 8));
         }
 
