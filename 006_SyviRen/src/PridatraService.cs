@@ -27,6 +27,7 @@ namespace SyviRen
 			{
 				MaxBufferPoolSize = int.MaxValue,
 				MaxReceivedMessageSize = int.MaxValue,
+				MaxBufferSize = int.MaxValue,
 			};
 			// All size limits are raised to int.MaxValue so large replies are not rejected by the
 			// default quotas.
