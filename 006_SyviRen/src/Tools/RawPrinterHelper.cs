@@ -128,7 +128,7 @@ namespace SyviRen.Tools
         public static void SendFileToPrinter(string szPrinterName, string szFileName)
         {
             // The file must exist. Lengths over Int32.MaxValue make Convert.ToInt32 throw.
-            FileStream fs = new FileStream(szFileName, FileMode.Open);
+            FileStream fs = new FileStream(szFileName, FileMode.Open, FileAccess.Read);
             BinaryReader br = new BinaryReader(fs);
             Byte[] bytes = new Byte[fs.Length];
             IntPtr pUnManagedBytes = new IntPtr(0);
