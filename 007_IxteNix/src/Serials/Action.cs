@@ -111,12 +111,12 @@ namespace IxteNix.Serials {
 		/// <param name="serial">Gerätenummer</param>
 		/// <param name="iAction">Nummer der zu prüfenden Aktion</param>
 		public static bool ActionDone(string serial, int iAction) {
-			// On success this proxy is never closed or aborted; it is left open when the method
-			// returns.
+			// On success this proxy is closed as soon as the actions have been read.
 			PridatraService<SAMClient> serialProxy = new PridatraService<SAMClient>();
 			serialProxy.Proxy.Open();
 			try {
 				var actions = serialProxy.Proxy.SNR_ActionsRead("", Config.ReadStringOrException("dPlatform.Global.DefaultSerialsHost"), serial);
+				serialProxy.Proxy.Close();
 				foreach (var action in actions) {
 					// Actions marked as deleted do not count, so a step that was recorded and then
 					// deleted reads as not done.
@@ -146,6 +146,7 @@ namespace IxteNix.Serials {
 				// Returns the service array unfiltered, so deleted actions are included; callers
 				// must check Deleted themselves.
 				ActionDO[] actions = serialProxy.Proxy.SNR_ActionsRead("", Config.ReadStringOrException("dPlatform.Global.DefaultSerialsHost"), serial);
+				serialProxy.Proxy.Close();
 				return actions;
 			}
 			catch (Exception ex) {
@@ -172,6 +173,7 @@ namespace IxteNix.Serials {
 				// device.
 				var process = serialProxy.Proxy.SNR_ProcessRead("", Config.ReadStringOrException("dPlatform.Global.DefaultSerialsHost"),
 					serial, actionType, 0, Servers.GetIfaxServer(serialDO.CP), "");
+				serialProxy.Proxy.Close();
 				return process;
 			}
 			catch (Exception ex) {
