@@ -238,14 +238,25 @@ namespace Libraries.Tests
         [Fact]
         public void MotorConvert_StarDeltaSplitsVoltageAndCurrent()
         {
-            var d = new NVPDictionary();
-            foreach (var kv in new[] { "MOT-SCH-ART=ST.-DR.", "MOT-SPANNUNG=400", "MOT-N-STROM=2.0", "MOT-N-CPHI=0.8", "MOT-FREQ=50",
-                "MOT-N-LEIST=0.37", "MOT-ART=3~", "MOT-IDISO=B", "MOT-TSCHUTZ=TK" })
-                d.Add(kv.Split('=')[0], kv.Split('=')[1]);
+            var d = MotorData("3~");
             Motor.Convert(d);
             Assert.Equal(new[] { "400", "230", "2.0/3.5", "B", "PTC/TC" },
                 new[] { d.GetValue("MOT-SPANS"), d.GetValue("MOT-SPAND"), d.GetValue("MOT-N-STROM"), d.GetValue("tMOT-IDISO"), d.GetValue("tMOT-TSCHUTZ") });
             Assert.Equal("", d.GetValue("MOT-SPANNUNG", false));
+
+            // a motor type of one character is valid as well
+            d = MotorData("1");
+            Motor.Convert(d);
+            Assert.Equal("1", d.GetValue("tMOT-ART"));
+        }
+
+        static NVPDictionary MotorData(string motorType)
+        {
+            var d = new NVPDictionary();
+            foreach (var kv in new[] { "MOT-SCH-ART=ST.-DR.", "MOT-SPANNUNG=400", "MOT-N-STROM=2.0", "MOT-N-CPHI=0.8", "MOT-FREQ=50",
+                "MOT-N-LEIST=0.37", "MOT-ART=" + motorType, "MOT-IDISO=B", "MOT-TSCHUTZ=TK" })
+                d.Add(kv.Split('=')[0], kv.Split('=')[1]);
+            return d;
         }
 
         // ---- rules ----

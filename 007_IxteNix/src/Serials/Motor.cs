@@ -95,9 +95,9 @@ namespace IxteNix.Serials
             //********** Motorart-Typ konvertieren *****
             //******************************************
             sValue = oMerkmale.GetValue("MOT-ART");
-            // A value of exactly one character is rejected with the "empty" message, since an
-            // empty value would already have thrown in GetValue.
-            if (sValue.Length > 1)
+            // An empty value is rejected with the "empty" message, though an empty value would
+            // normally already have thrown in GetValue.
+            if (sValue.Length > 0)
             {
                 // The first character is stored in every case, so "DC" gives "D".
                 oMerkmale.SetValue("tMOT-ART", sValue.Substring(0, 1));
