@@ -138,11 +138,11 @@ namespace SAM.Hardware
 
                     if (rxChar == '\n' || rxChar == '\r') // end of received line? → finish line and call button-press function
                     {
-                        // Leaving the loop on an empty line also drops the rest of this read. For
-                        // example, "\r\nABC" read in one chunk loses "ABC".
+                        // An empty line is skipped and the rest of this read is still handled. For
+                        // example, "\r\nABC" read in one chunk keeps "ABC".
                         if (_rxString == "")
                         {
-                            break; // ignore empty lines (e.g. CR after LF as line end)
+                            continue; // ignore empty lines (e.g. CR after LF as line end)
                         }
 
                         tmpCallback = _callback;
