@@ -110,27 +110,27 @@ namespace dPlatform.WindowsForms {
         /// Scanner callbacks may arrive on another thread, so BeginInvoke moves them to the UI
         /// thread; this needs a created handle.
         /// </summary>
-        private void ScanError1(Exception exc) {
+        private void ScannerErrorCallback(Exception exc) {
             object[] parms = new object[] { exc };
-            BeginInvoke(new Scanner.ScanError(ScanError2), parms);
+            BeginInvoke(new Scanner.ScanError(ScanErrorOnUIThread), parms);
         }
 
-        private void ScanError2(Exception exc) {
+        private void ScanErrorOnUIThread(Exception exc) {
             if (!_disposed) {
                 SAM.AppServices.DisplayException(exc);
             }
         }
 
-        private void ScanResult1(string result) {
+        private void ScannerResultCallback(string result) {
             object[] parms = new object[] { result };
-            BeginInvoke(new Scanner.ScanResult(ScanResult2), parms);
+            BeginInvoke(new Scanner.ScanResult(ScanResultOnUIThread), parms);
         }
 
         /// <summary>
         /// The control stops after each scan, so each Start gives one result; callers must call
         /// Start again for the next one.
         /// </summary>
-        private void ScanResult2(string result) {
+        private void ScanResultOnUIThread(string result) {
             if (!_disposed) {
                 LocalStop();
                 _numberScans++;
@@ -157,7 +157,7 @@ namespace dPlatform.WindowsForms {
 
                     HandleDestroyed += new EventHandler(dScanner_HandleDestroyed);
                 }
-                scanner.Start(new Scanner.ScanResult(ScanResult1), new Scanner.ScanError(ScanError1));
+                scanner.Start(new Scanner.ScanResult(ScannerResultCallback), new Scanner.ScanError(ScannerErrorCallback));
 
                 _scanner = scanner;
                 _proxyState = State.Started;
