@@ -186,12 +186,12 @@ namespace SAM
         /// <returns></returns>
         public static bool Login(string encrypedId)
         {
-            IUser tmp = _userMgr.AuthenticateByEID(encrypedId); // may throw a dedicated exception if authentication fails
-            if (tmp == null)
+            IUser authenticatedUser = _userMgr.AuthenticateByEID(encrypedId); // may throw a dedicated exception if authentication fails
+            if (authenticatedUser == null)
             {
                 return false; // user doesn't exist or isn't active
             }
-            if (!UserHasLoginRight(tmp))
+            if (!UserHasLoginRight(authenticatedUser))
             {
                 return false; // user doesn't provide right for login
             }
@@ -202,7 +202,7 @@ namespace SAM
                 return false; // current user (e.g. UI) refused to logout
             }
 
-            _loginUser = tmp; // ok – set new user
+            _loginUser = authenticatedUser; // ok – set new user
 
             FireUserChanged();
 
@@ -217,12 +217,12 @@ namespace SAM
         /// <returns></returns>
         public static bool Login(IUser user, string password)
         {
-            IUser tmp = _userMgr.AuthenticateByPW(user, password); // may throw a dedicated exception if authentication fails
-            if (tmp == null)
+            IUser authenticatedUser = _userMgr.AuthenticateByPW(user, password); // may throw a dedicated exception if authentication fails
+            if (authenticatedUser == null)
             {
                 return false; // user doesn't exist or isn't active
             }
-            if (!UserHasLoginRight(tmp))
+            if (!UserHasLoginRight(authenticatedUser))
             {
                 return false; // user doesn't provide right for login
             }
@@ -231,7 +231,7 @@ namespace SAM
                 return false; // current user (e.g. UI) refused to logout
             }
 
-            _loginUser = tmp; // ok – set new user
+            _loginUser = authenticatedUser; // ok – set new user
 
             FireUserChanged();
 
@@ -245,12 +245,12 @@ namespace SAM
         /// <returns></returns>
         public static bool LoginByRFID(string rfid)
         {
-            IUser tmp = _userMgr.AuthenticateByRFID(rfid); // may throw a dedicated exception if authentication fails
-            if (tmp == null)
+            IUser authenticatedUser = _userMgr.AuthenticateByRFID(rfid); // may throw a dedicated exception if authentication fails
+            if (authenticatedUser == null)
             {
                 return false; // user doesn't exist or isn't active
             }
-            if (!UserHasLoginRight(tmp))
+            if (!UserHasLoginRight(authenticatedUser))
             {
                 return false; // user doesn't provide right for login
             }
@@ -259,7 +259,7 @@ namespace SAM
                 return false; // current user (e.g. UI) refused to logout
             }
 
-            _loginUser = tmp; // ok – set new user
+            _loginUser = authenticatedUser; // ok – set new user
 
             FireUserChanged();
 

@@ -207,12 +207,12 @@ namespace SAM.Hardware
         /// <returns>instance</returns>
         public static Scanner Create(string name, string comPortName)
         {
-            string nam = ""; // trimmed name
+            string trimmedName = "";
             if (name != null)
             {
-                nam = name.Trim();
+                trimmedName = name.Trim();
             }
-            if (nam == "")
+            if (trimmedName == "")
             {
                 throw new ArgumentException();
             }
@@ -220,7 +220,7 @@ namespace SAM.Hardware
             // check name being unique
             foreach (Scanner dev in _scannerList)
             {
-                if (dev.Name == nam)
+                if (dev.Name == trimmedName)
                 {
                     throw new ScannerException("can't create scanner twice with same name");
                 }
@@ -236,7 +236,7 @@ namespace SAM.Hardware
             }
 
 
-            Scanner device = new Scanner(nam, comPort, specScan); // create new device
+            Scanner device = new Scanner(trimmedName, comPort, specScan); // create new device
             _scannerList.Add(device); // add new device
 
             return device; // give new device
