@@ -82,8 +82,7 @@ namespace dPlatform.WindowsForms
                 // start a second login. Every failure path in LoginByEID starts them again.
                 ScannerStop();
                 // Only a typed ID is trimmed; a scanned ID reaches LoginByEID unchanged.
-                string eID = textBoxEID.Text.Trim();
-                LoginByEID(eID);
+                LoginByEID(textBoxEID.Text.Trim());
             }
             else
             {
@@ -339,8 +338,7 @@ namespace dPlatform.WindowsForms
 
         private void dScannerRFID_Scan(object sender, dScanner.ScanEventArgs e)
         {
-            string result = e.ScanResult;
-            LoginByRFID(result);
+            LoginByRFID(e.ScanResult);
         }
         // ---------------------------------------------------------------------
         // Designer
