@@ -150,23 +150,23 @@ namespace SyviRen
 		/// </summary>
 		public string ReadStringOrNullNoTrim(string name)
 		{
-			string test = (name == null) ? "" : name.Trim();
-			if (test == "")
+			string key = (name == null) ? "" : name.Trim();
+			if (key == "")
 				throw new ArgumentException();
 
 			// first check params
 			string val = null;
 			lock (_params)
-				_params.TryGetValue(test, out val);
+				_params.TryGetValue(key, out val);
 
 			// read from config file
 			if (val == null)
 			{
 				// Only values that were found get cached, so a missing key goes back to
 				// appSettings on every call.
-				val = System.Configuration.ConfigurationManager.AppSettings[test];
+				val = System.Configuration.ConfigurationManager.AppSettings[key];
 				if (val != null)
-					SetParameter(test, val);	// cache it
+					SetParameter(key, val);	// cache it
 			}
 
 			return val;
@@ -178,12 +178,12 @@ namespace SyviRen
 		/// </summary>
 		public void SetParameter(string name, string value)
 		{
-			string test = (name == null) ? "" : name.Trim();
-			if ((test == "") || (value == null))
+			string key = (name == null) ? "" : name.Trim();
+			if ((key == "") || (value == null))
 				throw new ArgumentException();
 
 			lock (_params)
-				_params[test] = value;
+				_params[key] = value;
 		}
 
 		void ThrowInvalidFormat(string name)
