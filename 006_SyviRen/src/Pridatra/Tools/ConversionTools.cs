@@ -52,12 +52,12 @@ namespace SyviRen.Pridatra.Tools
             if (Value == true)
             {
                 // Sets the bit. For example, 0x0E with bit 0 gives 0x0F.
-                b = (byte)((long)b | (long)Math.Round(Math.Pow(2, bit)));
+                b = (byte)(b | (long)Math.Round(Math.Pow(2, bit)));
             }
             else
             {
                 // Clears the bit. For example, 0x0F with bit 0 gives 0x0E.
-                b = (byte)((long)b & ~(long)Math.Round(Math.Pow(2, bit)));
+                b = (byte)(b & ~(long)Math.Round(Math.Pow(2, bit)));
             }
             hex = HexString(b, 2);
             return s.Substring(0, Offset * 2) + hex + s.Substring(Offset * 2 + 2);
@@ -417,7 +417,7 @@ namespace SyviRen.Pridatra.Tools
                 for (int i = 0; i < sIn.Length / 2; i++)
                 {
                     b = (byte)int.Parse(sIn.Substring(i * 2, 2), System.Globalization.NumberStyles.AllowHexSpecifier);
-                    if (b == (byte)0)
+                    if (b == 0)
                     {
                         return sOut;
                     }
