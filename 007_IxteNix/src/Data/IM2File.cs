@@ -24,10 +24,10 @@ namespace IxteNix.Data
 
             try
             {
-                System.IO.StreamReader swFile = new System.IO.StreamReader(sFileName, System.Text.Encoding.Default);
-                while (!swFile.EndOfStream)
+                System.IO.StreamReader srFile = new System.IO.StreamReader(sFileName, System.Text.Encoding.Default);
+                while (!srFile.EndOfStream)
                 {
-                    String currentLine = swFile.ReadLine().Trim();
+                    String currentLine = srFile.ReadLine().Trim();
                     // Text after '#' is a comment and is cut off.
                     if (currentLine.IndexOf('#') >= 0)
                         currentLine = currentLine.Substring(0, currentLine.IndexOf('#')).Trim();
@@ -39,7 +39,7 @@ namespace IxteNix.Data
                         break;
                     }
                 }
-                swFile.Close();
+                srFile.Close();
             }
             catch (Exception ex)
             {
@@ -65,10 +65,10 @@ namespace IxteNix.Data
 
             try
             {
-                System.IO.StreamReader swFile = new System.IO.StreamReader(sFileName, System.Text.Encoding.Default);
-                while (!swFile.EndOfStream)
+                System.IO.StreamReader srFile = new System.IO.StreamReader(sFileName, System.Text.Encoding.Default);
+                while (!srFile.EndOfStream)
                 {
-                    String currentLine = swFile.ReadLine();
+                    String currentLine = srFile.ReadLine();
                     // Only lines with a '#' are trimmed here; sKey and sValue are trimmed
                     // separately below.
                     if (currentLine.IndexOf('#') >= 0)
@@ -97,7 +97,7 @@ namespace IxteNix.Data
                         }
                     }
                 }
-                swFile.Close();
+                srFile.Close();
             }
             catch (Exception ex)
             {
