@@ -14,20 +14,20 @@ namespace IxteNix.Data
         /// </summary>
         public static NVP[] MergeNVPArray(NVP[] nvpin)
         {
-            List<NVP> nvpin2 = new List<NVP>();
+            List<NVP> ilNVPSorted = new List<NVP>();
             List<NVP> ilNVPOut = new List<NVP>();
 
-            nvpin2.AddRange(nvpin);
+            ilNVPSorted.AddRange(nvpin);
             // A null Name throws here.
-            nvpin2.Sort(delegate (NVP n1, NVP n2) { return n1.Name.CompareTo(n2.Name); });
+            ilNVPSorted.Sort(delegate (NVP n1, NVP n2) { return n1.Name.CompareTo(n2.Name); });
 
-            foreach (NVP nvp in nvpin2)
+            foreach (NVP nvp in ilNVPSorted)
             {
                 if (nvp.Name.Length > 5 && nvp.Name.Substring(5, 1) != "0")
                 {
                     try
                     {
-                        NVP oNVP = (NVP)ilNVPOut.Find(delegate (NVP n) { return n.Name.Length > 5 && n.Name.Substring(0, 5).CompareTo(nvp.Name.Substring(0, 5)) == 0; });
+                        NVP oNVP = ilNVPOut.Find(delegate (NVP n) { return n.Name.Length > 5 && n.Name.Substring(0, 5).CompareTo(nvp.Name.Substring(0, 5)) == 0; });
                         if (oNVP != null)
                         {
                             if (nvp.Value.Length > 0)
