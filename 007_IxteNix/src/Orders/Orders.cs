@@ -48,7 +48,7 @@ namespace IxteNix.Orders
 
                 SAMServices.SAMClient.ORD_PositionChars posChars = service.Proxy.ORD_ERP_PositionChars("", hostMaster, iOrderNumber, iPosition, true, true);
 
-                SAMServices.SAMClient.ORD_PositionMotorData posMaterData = service.Proxy.ORD_ERP_PositionMotorData("", hostAssembly, iOrderNumber, iPosition, true, true);
+                SAMServices.SAMClient.ORD_PositionMotorData posMotorData = service.Proxy.ORD_ERP_PositionMotorData("", hostAssembly, iOrderNumber, iPosition, true, true);
 
                 SAMServices.SAMClient.ORD_PositionCharsTransformed posCharsTransformed = service.Proxy.ORD_ERP_PositionCharsTransformed("", hostAssembly, iOrderNumber, iPosition, "TR1100", true, true);
 
@@ -61,7 +61,7 @@ namespace IxteNix.Orders
                     throw new NullReferenceException("PositionChars data is null or empty");
                 }
 
-                if (posMaterData == null && isStandard)
+                if (posMotorData == null && isStandard)
                 {
                     throw new NullReferenceException("Motor data is null or empty");
                 }
@@ -85,7 +85,7 @@ namespace IxteNix.Orders
 
                 if (isStandard)
                 {
-                    foreach (SAMServices.SAMClient.ORD_Char ifxTmp in posMaterData.Characteristics)
+                    foreach (SAMServices.SAMClient.ORD_Char ifxTmp in posMotorData.Characteristics)
                     {
                         ord_Chars.Add(ifxTmp);
                     }

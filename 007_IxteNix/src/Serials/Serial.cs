@@ -52,12 +52,12 @@ namespace IxteNix.Serials
                     _props = new List<SerialProperty>();
                     if (_do.Properties != null)
                     {
-                        foreach (SAMServices.SAMClient.SerialPropDO dolsp in _do.Properties)
+                        foreach (SAMServices.SAMClient.SerialPropDO propDO in _do.Properties)
                         {
                             // Entries with an empty value are dropped, so GetProperty returns ""
                             // for them just as for a missing name.
-                            if(dolsp.Value!="")
-                                _props.Add(new SerialProperty(dolsp));
+                            if(propDO.Value!="")
+                                _props.Add(new SerialProperty(propDO));
                         }
                     }
                 }
