@@ -119,8 +119,7 @@ namespace IxteNix.Serials {
 						// EXZULINT; the ZSART rule below reads EXZULINT.
 						r.Add(key + "INT", c.VT);
 					} else if (key.Equals("ZSART2")) {
-						string val2 = c.VT;
-						r.Add(key, val2);
+						r.Add(key, c.VT);
 					} else if (key.Equals("SBAUC")) {
 						r.Add(key, c.VT);
 					} else if (key.Equals("BSNR")) {
@@ -455,15 +454,15 @@ namespace IxteNix.Serials {
                 }
 
                 if (daten.GetValue("EX").ToUpper().Contains("JA")) {
-                    string rather = daten.GetValue("REGELM", false);
+                    string regelm = daten.GetValue("REGELM", false);
                     string btrlm = daten.GetValue("BETRLM", false);
                     int nreg = 0, nbtr = 0;
-                    int.TryParse(rather, out nreg);
+                    int.TryParse(regelm, out nreg);
                     int.TryParse(btrlm, out nbtr);
                     if (!string.IsNullOrEmpty(btrlm)) {
                         // For EX devices the smaller of BETRLM and REGELM is kept; values that do
                         // not parse count as 0.
-                        if (nbtr < nreg || string.IsNullOrEmpty(rather)) {
+                        if (nbtr < nreg || string.IsNullOrEmpty(regelm)) {
                             daten.SetValue("REGELM", btrlm);
                         }
                     }
@@ -493,8 +492,7 @@ namespace IxteNix.Serials {
             serialProxy.Proxy.Open();
             try {
                 // hole Daten-Pool aus SAM
-                DataPoolDO datapool = serialProxy.Proxy.SNR_DataPoolRead("", Config.ReadStringOrException("dPlatform.Global.DefaultSerialsHost"), sSerialNumber, ActionType.None, 0);
-                return datapool;
+                return serialProxy.Proxy.SNR_DataPoolRead("", Config.ReadStringOrException("dPlatform.Global.DefaultSerialsHost"), sSerialNumber, ActionType.None, 0);
             }
             catch (Exception ex) {
                 if (serialProxy != null) {
@@ -603,8 +601,7 @@ namespace IxteNix.Serials {
                 dcPL.Add("d31700", DateTime.Now.ToString("yyyy-MM-dd"));
                 dcPL.Add("d31800", DateTime.Now.ToString("yyyy-MM-dd"));
                 dcPL.Add("d33300", DateTime.Now.ToString("yyyy-MM-dd"));
-                var result = dcPL.ToArray();
-                return result;
+                return dcPL.ToArray();
             }
             catch (Exception ex) {
                 throw new Exception("Error retrieving Parameter from SAM server!", ex);
