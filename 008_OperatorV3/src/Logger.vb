@@ -105,20 +105,20 @@ Public Class Logger
         End Select
 
         If valDisplayMessages Then
-            If (eMode And 2) > 0 Then
+            If (eMode And MessageMode.ListView) > 0 Then
                 ' Carriage returns become spaces so a multi-line message stays one list item. The
                 ' type name is the image key, so the image list needs keys named after the
                 ' EventType members.
                 LogToListView("[" & Now.ToString & "] " & eNewEvent.m_sLogMessage.Replace(ControlChars.Cr, " "), eNewEvent.m_eLogType.ToString)
             End If
 
-            If (eMode And 1) > 0 Then
+            If (eMode And MessageMode.Message) > 0 Then
                 ' The box is modal, so the caller waits until the user closes it.
                 MsgBox(eNewEvent.m_sLogMessage, MsgBoxStyle.OkOnly Or eBoxStyle)
             End If
         End If
 
-        If (eMode And 4) > 0 Then
+        If (eMode And MessageMode.File) > 0 Then
             WriteToLogfile(valFunctionName, eNewEvent.m_eLogType, eNewEvent.m_sLogMessage.Replace(ControlChars.Cr, " "))
         End If
     End Sub

@@ -6,7 +6,7 @@ Option Explicit On
 ''' </summary>
 Public Class Logger
 
-    Public Sub New(ByVal valListView As System.Windows.Forms.ListView, ByVal valFileName As String, Optional ByVal valLogFileLineCount As Integer = 1000, Optional ByVal valOkayEvents As Integer = 0, Optional ByVal valInfoEvents As Integer = 0, Optional ByVal valWarnEvents As Integer = 0, Optional ByVal valSoftFailEvents As Integer = 0, Optional ByVal valHardFailEvents As Integer = 0, Optional ByVal valInputEvents As Integer = 0, Optional ByVal valOutputEvents As Integer = 0)
+    Public Sub New(ByVal valListView As System.Windows.Forms.ListView, ByVal valFileName As String, Optional ByVal valLogFileLineCount As Integer = CONST_LOGFILELINECOUNT, Optional ByVal valOkayEvents As Integer = 0, Optional ByVal valInfoEvents As Integer = 0, Optional ByVal valWarnEvents As Integer = 0, Optional ByVal valSoftFailEvents As Integer = 0, Optional ByVal valHardFailEvents As Integer = 0, Optional ByVal valInputEvents As Integer = 0, Optional ByVal valOutputEvents As Integer = 0)
         m_coListView = valListView
         m_sLogFileName = valFileName
         Dim lvTempSW As System.IO.StreamWriter = Nothing
@@ -119,16 +119,16 @@ Public Class Logger
         End Select
 
         If valDisplayMessages Then
-            If (lvSelectedLogMode And 2) > 0 Then
+            If (lvSelectedLogMode And MessageMode.ListView) > 0 Then
                 Me.LogToListView("[" & Now.ToString & "] " & lvNewLogEvent.m_sLogMessage, lvNewLogEvent.m_eLogType.ToString) ''' logging whereever it has to go
             End If
-            If (lvSelectedLogMode And 1) > 0 Then
+            If (lvSelectedLogMode And MessageMode.Message) > 0 Then
                 ' MsgBox is modal, so the caller waits here until it is dismissed. The list view
                 ' entry has already been added by then.
                 MsgBox(lvNewLogEvent.m_sLogMessage, MsgBoxStyle.OkOnly Or lvMessageboxType)
             End If
         End If
-        If (lvSelectedLogMode And 4) > 0 Then
+        If (lvSelectedLogMode And MessageMode.File) > 0 Then
             Call WriteToLogfile(valFunctionName, lvNewLogEvent.m_eLogType, lvNewLogEvent.m_sLogMessage)
         End If
     End Sub
