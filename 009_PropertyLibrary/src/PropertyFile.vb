@@ -262,13 +262,13 @@ Public Class PropertyFile
             Next
 
             ' create localization node
-            Dim oCustomViewNode As Xml.XmlNode = oXMLDoc.CreateNode(Xml.XmlNodeType.Element, "", CONST_NODE_LOCALIZATION, "")
-            oRootNode.AppendChild(oCustomViewNode)
+            Dim oLocalizationNode As Xml.XmlNode = oXMLDoc.CreateNode(Xml.XmlNodeType.Element, "", CONST_NODE_LOCALIZATION, "")
+            oRootNode.AppendChild(oLocalizationNode)
 
             Dim oSourceAttribute As Xml.XmlAttribute = oXMLDoc.CreateAttribute(CONST_ATTRIBUTE_SOURCE)
             ' Written even when empty, because LoadFromFile requires the Source attribute.
             oSourceAttribute.Value = m_coLocalization.Source
-            oCustomViewNode.Attributes.Append(oSourceAttribute)
+            oLocalizationNode.Attributes.Append(oSourceAttribute)
 
             oXMLDoc.Save(valFileName)
 
@@ -658,8 +658,8 @@ Public Class PropertyFile
                 m_coCurrentParameterList = oPropertyFolder.Parameters
 
             ElseIf TypeOf valNode.Data Is PropertyLocalization Then
-                Dim optCustomView As PropertyLocalization = CType(valNode.Data, PropertyLocalization)
-                optCustomView.DrawToGridView(valGridView)
+                Dim oLocalization As PropertyLocalization = CType(valNode.Data, PropertyLocalization)
+                oLocalization.DrawToGridView(valGridView)
 
             End If
 

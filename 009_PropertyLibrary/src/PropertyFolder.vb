@@ -149,12 +149,11 @@ Public Class PropertyFolder
     ''' parameter's Folder reference is not set here.
     ''' </summary>
     Public Function AddParameter(ByVal valPropertyParameter As PropertyParameter) As PropertyParameter
-        Dim coReturn As PropertyParameter = Nothing
         If valPropertyParameter IsNot Nothing Then
             m_coParameterList.Add(valPropertyParameter)
             Return valPropertyParameter
         End If
-        Return coReturn
+        Return Nothing
     End Function
 
     ''' <summary>
