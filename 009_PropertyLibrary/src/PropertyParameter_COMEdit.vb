@@ -81,9 +81,9 @@ Public Class PropertyParameter_COMEdit
         'get all serial port names with matching friendly name, return names and friendly name
         Dim oSpecificWmiQuery As String = "Select * from Win32_PnPEntity Where ClassGuid='{4D36E978-E325-11CE-BFC1-08002BE10318}'"
         ' Only devices of the setup class in this query are examined.
-        Dim bWmi As New ManagementObjectSearcher(oSpecificWmiQuery)
+        Dim oSearcher As New ManagementObjectSearcher(oSpecificWmiQuery)
         'get friendly name
-        Dim oCol As ManagementObjectCollection = bWmi.Get()
+        Dim oCol As ManagementObjectCollection = oSearcher.Get()
         Dim oManagementObject As System.Management.ManagementObject
         Dim sFriendlyName As String
         For Each oManagementObject In oCol

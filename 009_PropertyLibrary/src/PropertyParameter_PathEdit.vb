@@ -25,19 +25,19 @@ Public Class PropertyParameter_PathEdit
 
     Private Sub ButtonSelectDirectory_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonSelectDirectory.Click
         'Open a folder browser dialog.
-        Dim sOFD As New FolderBrowserDialog()
+        Dim oDlg As New FolderBrowserDialog()
 
         'Receive the Path from the TextBox.
         If System.IO.Directory.Exists(Me.TextBoxInput.Text) Then
             ' A path that does not exist is not passed on, and the dialog then opens at its own
             ' default.
-            sOFD.SelectedPath = Me.TextBoxInput.Text
+            oDlg.SelectedPath = Me.TextBoxInput.Text
         End If
 
         'Show Dialog for changing the Path.
-        If sOFD.ShowDialog = System.Windows.Forms.DialogResult.OK Then
+        If oDlg.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             ' Cancelling leaves the text as it was.
-            Me.TextBoxInput.Text = sOFD.SelectedPath
+            Me.TextBoxInput.Text = oDlg.SelectedPath
         End If
     End Sub
 
