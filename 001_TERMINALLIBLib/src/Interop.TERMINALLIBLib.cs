@@ -54,7 +54,7 @@ namespace TERMINALLIBLib {
             // _ITerminalCtrlEvents. Connection points are looked up by that IID.
             g = new System.Guid(new byte[] {78, 155, 200, 206, 18, 227, 162, 65, 167, 65, 11, 233, 26, 84, 68, 153});
             this.m_ConnectionPointContainer.FindConnectionPoint(ref g, out pCP);
-            this.m_ConnectionPoint = ((System.Runtime.InteropServices.ComTypes.IConnectionPoint)(pCP));
+            this.m_ConnectionPoint = pCP;
             this.m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
         public void add_LineReceived(_ITerminalCtrlEvents_LineReceivedEventHandler h) {

@@ -38,9 +38,9 @@ namespace ATMISPWRAPPERLib
 			// The connection point is looked up by this interface ID. The byte order must match
 			// the ID of the events interface the component exposes, or FindConnectionPoint finds
 			// nothing.
-			System.Guid eventsIid = new System.Guid(new byte[]{(byte) 108, (byte) 250, (byte) 104, (byte) 138, (byte) 122, (byte) 149, (byte) 15, (byte) 79, (byte) 179, (byte) 214, (byte) 180, (byte) 119, (byte) 233, (byte) 209, (byte) 240, (byte) 255});
+			System.Guid eventsIid = new System.Guid(new byte[]{108, 250, 104, 138, 122, 149, 15, 79, 179, 214, 180, 119, 233, 209, 240, 255});
 			this.m_ConnectionPointContainer.FindConnectionPoint(ref eventsIid, out connectionPoint);
-			this.m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint) connectionPoint;
+			this.m_ConnectionPoint = connectionPoint;
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
 		}
 

@@ -43,7 +43,7 @@ namespace LPCISPWRAPPERLib
 				32
 			});
 			m_ConnectionPointContainer.FindConnectionPoint(ref riid, out ppCP);
-			m_ConnectionPoint = (IConnectionPoint)ppCP;
+			m_ConnectionPoint = ppCP;
 			// A fresh list starts each time the connection point is re-acquired after the last
 			// handler was removed.
 			m_aEventSinkHelpers = new ArrayList();

@@ -639,8 +639,7 @@ namespace AxTERMINALLIBLib
 			{
 				throw new AxHost.InvalidActiveXStateException("OpenDevice", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retVal = ocx.OpenDevice();
-			return retVal;
+			return ocx.OpenDevice();
 
 		}
 
@@ -660,8 +659,7 @@ namespace AxTERMINALLIBLib
 			{
 				throw new AxHost.InvalidActiveXStateException("GetErrorText", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retVal = ocx.GetErrorText();
-			return retVal;
+			return ocx.GetErrorText();
 
 		}
 
