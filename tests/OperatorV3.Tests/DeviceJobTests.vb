@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports OperatorV3
 
 ''' <summary>
-''' Issue 8: the device jobs of the main window, each started from its menu item as a user does, against the
+''' The device jobs of the main window, each started from its menu item as a user does, against the
 ''' boards' stand-in (stubs/Device); then the parsing rules the jobs rest on.
 ''' </summary>
 Public Class DeviceJobTests

@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports OperatorV3
 
 ''' <summary>
-''' P5/P6: Service›Firmware download, the wizard and the old path, through the forms' own code
+''' Service›Firmware download, the wizard and the old path, through the forms' own code
 ''' against the ISP stand-ins and the device stand-in (stubs/Device). The .hex files under
 ''' Firmware/ carry the version banners the device stand-in reports after programming.
 ''' </summary>

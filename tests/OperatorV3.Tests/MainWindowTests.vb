@@ -11,7 +11,7 @@ Public Class MainWindowTests
     Private ReadOnly m_sBinDir As String = AppDomain.CurrentDomain.BaseDirectory
 
     ''' <summary>
-    ''' P1 + P20: started the way a user starts it, the program puts the window where it was left
+    ''' Started the way a user starts it, the program puts the window where it was left
     ''' and stores that place again when it is closed.
     ''' </summary>
     <Fact>
@@ -69,7 +69,7 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' P1/P2: every tagged text of the main window has an entry in Dictionary.xml in both
+    ''' Every tagged text of the main window has an entry in Dictionary.xml in both
     ''' languages (a missing one would show "#KEY").
     ''' </summary>
     <Fact>
@@ -114,7 +114,7 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' P19: Help›About shows the program's name and version.
+    ''' Help›About shows the program's name and version.
     ''' </summary>
     <Fact>
     Public Sub AboutShowsNameAndVersion()

@@ -5,7 +5,7 @@ Imports System.Threading
 Imports System.Windows.Forms
 
 ''' <summary>
-''' P1 online, P15, P16: OperatorV3.exe runs as the start command runs it (from this folder, with its
+''' OperatorV3.exe runs as the start command runs it (from this folder, with its
 ''' OperatorV3.exe.config naming appserver.example, in manufacturing mode through teststation.dat)
 ''' against the SAM stand-in and the device stand-in; the tests use its menu items as a user does.
 ''' </summary>
@@ -19,7 +19,7 @@ Public Class ManufacturingTests
     End Sub
 
     ''' <summary>
-    ''' P1: with appserver.example answering, the start loads the "dPlatform" and "dTopfprüfung"
+    ''' With appserver.example answering, the start loads the "dPlatform" and "dTopfprüfung"
     ''' configurations from the SAM stand-in and shows the Manufacturing menu.
     ''' </summary>
     <Fact>
@@ -29,7 +29,7 @@ Public Class ManufacturingTests
     End Sub
 
     ''' <summary>
-    ''' P15 for two actuators: a serial outside the input rules is asked again; the parameter file
+    ''' For two actuators: a serial outside the input rules is asked again; the parameter file
     ''' holds the stand-in's values of each actuator and the device stand-in holds them after the
     ''' download.
     ''' </summary>
@@ -52,7 +52,7 @@ Public Class ManufacturingTests
     End Sub
 
     ''' <summary>
-    ''' P15: a serial the SAM stand-in doesn't know ends in the exception dialog, shown from the
+    ''' A serial the SAM stand-in doesn't know ends in the exception dialog, shown from the
     ''' worker thread, and the program goes on.
     ''' </summary>
     <Fact>
@@ -63,7 +63,7 @@ Public Class ManufacturingTests
     End Sub
 
     ''' <summary>
-    ''' P16: Manufacturing›Configuration lists the configuration loaded from the SAM stand-in.
+    ''' Manufacturing›Configuration lists the configuration loaded from the SAM stand-in.
     ''' </summary>
     <Fact>
     Public Sub ConfigurationDialogListsTheLoadedValues()

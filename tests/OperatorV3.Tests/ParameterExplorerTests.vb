@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports OperatorV3
 
 ''' <summary>
-''' P12/P13: DPV1›Offline... and DPV1›Online..., frmParameterExplorer with the parameter
+''' DPV1›Offline... and DPV1›Online..., frmParameterExplorer with the parameter
 ''' definitions of DMC14.bmd, through the form's and BMD_File's own code. The grid shows a group as
 ''' a header row and then one row per parameter; row 1 of the group "Actuator" is "Nominal torque"
 ''' (slot 2, index 1, 10..1000 Nm).

@@ -16,7 +16,7 @@ Public Class ParameterValueProviderTests
     End Sub
 
     ''' <summary>
-    ''' P15: the names come from the SAM data through NVPNameConverter; only parameters with slot,
+    ''' The names come from the SAM data through NVPNameConverter; only parameters with slot,
     ''' index and a value go into the .mc2 file, which MC2_File then reads back.
     ''' </summary>
     <Fact>

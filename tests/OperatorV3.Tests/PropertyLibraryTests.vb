@@ -4,7 +4,7 @@ Imports PropertyLibrary
 Public Class PropertyLibraryTests
 
     ''' <summary>
-    ''' L1: load a parameter definition file, read the default, store a value, read it back
+    ''' Loads a parameter definition file, read the default, store a value, read it back
     ''' through a second instance loaded from the same file.
     ''' </summary>
     <Fact>
