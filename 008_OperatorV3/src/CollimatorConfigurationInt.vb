@@ -86,7 +86,7 @@ Module PropertyLib
             ' A missing or non-numeric value makes CLng throw, so 1033 is used instead.
             GetLanguage = CLng(GetParameter("LANGUAGE"))
         Catch
-            GetLanguage = 1033
+            GetLanguage = LanguageSupport.CONST_LCID_DEFAULT
         End Try
     End Function
 

@@ -31,8 +31,8 @@ Public Class BMD_Element
                     ' Inside one LABELS element, the requested language is tried first, then
                     ' language 9. A LABELS element with neither lets the search go on to the next
                     ' one, and m_sText is the last resort.
-                    If objLabels.m_coLanguage.ContainsKey(9) Then
-                        Return objLabels.m_coLanguage(9)
+                    If objLabels.m_coLanguage.ContainsKey(BMD_File.Const_DefLanguageID) Then
+                        Return objLabels.m_coLanguage(BMD_File.Const_DefLanguageID)
                     End If
                 End If
             Next
@@ -380,8 +380,8 @@ Public Class BMD_PARAMElement : Inherits BMD_Element
                                 Dim strList() As String = coTempLabel.m_coLanguage(valLanguageID).Split(CChar(vbCr))
                                 Dim iIndex As Integer
                                 If Integer.TryParse(CStr(objCell_Value.Value), iIndex) Then objCell_Value.Value = strList(iIndex)
-                            ElseIf coTempLabel.m_coLanguage.ContainsKey(9) Then
-                                Dim strList() As String = coTempLabel.m_coLanguage(9).Split(CChar(vbCr))
+                            ElseIf coTempLabel.m_coLanguage.ContainsKey(BMD_File.Const_DefLanguageID) Then
+                                Dim strList() As String = coTempLabel.m_coLanguage(BMD_File.Const_DefLanguageID).Split(CChar(vbCr))
                                 Dim iIndex As Integer
                                 If Integer.TryParse(CStr(objCell_Value.Value), iIndex) Then objCell_Value.Value = strList(iIndex)
                             End If
