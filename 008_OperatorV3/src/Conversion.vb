@@ -428,18 +428,18 @@ Friend Module Conversion
     ''' </summary>
     Public Function IntToExcelCaption(ByVal valIndex As Integer) As String
         Dim sResult As String
-        Dim iDiv As Integer
-        iDiv = 0
+        Dim iRem As Integer
+        iRem = 0
         sResult = ""
         If valIndex > 26 Then
             Do
-                valIndex = Math.DivRem(valIndex, 26, iDiv)
+                valIndex = Math.DivRem(valIndex, 26, iRem)
                 ' A remainder of 0 stands for "Z", so one is borrowed from the quotient.
-                If iDiv = 0 Then
+                If iRem = 0 Then
                     valIndex -= 1
-                    iDiv = 26
+                    iRem = 26
                 End If
-                sResult = ChrW(iDiv + 64) & sResult
+                sResult = ChrW(iRem + 64) & sResult
             Loop Until valIndex <= 26
         End If
         sResult = ChrW(valIndex + 64) & sResult

@@ -95,18 +95,18 @@ Module FileFunctions
             sr.Peek()
             sw = New StreamWriter(valNewFileName, False, sr.CurrentEncoding)
             Dim iIdentifierLevel As Integer = 0
-            Dim sInsideQuote As Boolean = False
+            Dim bInsideQuote As Boolean = False
             While sr.Peek >= 0
                 Dim [char] As Char = ChrW(sr.Read)
                 If [char] = """" Then
-                    sInsideQuote = Not sInsideQuote
+                    bInsideQuote = Not bInsideQuote
                 ElseIf [char] = "<" Then
                     iIdentifierLevel += 1
                 ElseIf [char] = ">" Then
                     iIdentifierLevel -= 1
                 End If
 
-                If iIdentifierLevel > 0 And Not sInsideQuote Then
+                If iIdentifierLevel > 0 And Not bInsideQuote Then
                     [char] = Char.ToLowerInvariant([char])
                 End If
                 sw.Write([char])

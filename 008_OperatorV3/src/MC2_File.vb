@@ -33,9 +33,9 @@ Public Class MC2_File
                 ' Lines without "=", with an empty key or with a value over 32 characters are
                 ' skipped. A non-numeric slot or index throws and ends loading. Elements are
                 ' appended to the existing list.
-                Dim iElem As New MC2_Element(sLine, bResult)
+                Dim coElem As New MC2_Element(sLine, bResult)
                 If bResult Then
-                    m_coSubelements.Add(iElem)
+                    m_coSubelements.Add(coElem)
                 End If
                 iLineCounter += 1
                 sLine = sr.ReadLine()
@@ -168,7 +168,7 @@ Public Class MC2_File
                             Try
                                 Dim aktResponseA As Single = TextFunctions.TextToSingle(locMC2ElemA.Value)
                                 Dim aktResponseB As Single = TextFunctions.TextToSingle(locMC2ElemB.Value)
-                                Dim fDiff As Single = CType(aktResponseB - aktResponseA, Single)
+                                Dim fDiff As Single = aktResponseB - aktResponseA
                                 If fDiff < 0 Then fDiff *= -1
                                 If (fDiff < 0.001) Then
                                     ' Parameter im Epsilon-Rahmen gleich
