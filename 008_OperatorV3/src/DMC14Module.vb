@@ -217,7 +217,6 @@ Public Class DMC14Module
                 iCheckSum = iCheckSum + CShort(Asc(sVal.Substring(iPosition, 1)))
             Next iPosition
             sCommand = sCommand & ArrayFromString(sVal) & HexString((iCheckSum And &HFF), 2) & Chr(13)
-            Dim sSendData As String = sCommand
             bWritingDone = False
             bTimeOut = False
             iNumberOfRetries = m_iWriteRetries
@@ -229,7 +228,7 @@ Public Class DMC14Module
                 sResultData = ""
                 DiscardInBuffer()
                 ' Each attempt resends the complete request.
-                Write(sSendData)
+                Write(sCommand)
                 iStartCount = Environment.TickCount
                 While bWritingDone = False
                     System.Windows.Forms.Application.DoEvents()
@@ -379,16 +378,16 @@ Public Class DMC14Module
                             bVerifyOK = True
                         Else
                             Try
-                                Dim sngNewVal As Single ' for value precision BZ#400606
+                                Dim sngNewVal As Single ' for value precision
                                 sngNewVal = TextToSingle(sNewVal)
-                                Dim sngReadValue As Single = TextToSingle(sReadValue) - sngNewVal
+                                Dim sngDiff As Single = TextToSingle(sReadValue) - sngNewVal
                                 ' calculate difference
-                                If sngReadValue < 0 Then
-                                    sngReadValue *= -1
+                                If sngDiff < 0 Then
+                                    sngDiff *= -1
                                 End If
                                 ' Numeric match: absolute difference below 0.001. For example,
                                 ' writing 1.2345 and reading 1.235 differ by 0.0005 and pass.
-                                If sngReadValue < 0.001 Then
+                                If sngDiff < 0.001 Then
                                     ' Check maximum difference.
                                     bVerifyOK = True
                                 End If
