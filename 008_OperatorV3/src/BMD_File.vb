@@ -295,18 +295,18 @@ Public Class BMD_File
     '**************************************************************************
     Public Sub ReDrawComparedTreeNode(ByRef refNode As ExTreeNode, ByVal valMC2File As MC2_File)
 
-        Dim lcoBMD_Element As BMD_Element, clcoBMD_ATTRIBSElementst As New List(Of BMD_Element)
+        Dim lcoBMD_Element As BMD_Element, lclst_AttribElements As New List(Of BMD_Element)
         Dim lcoMC2_Element As MC2_Element
 
         If TypeOf refNode.MyObject Is BMD_Element Then
             lcoBMD_Element = refNode.MyObject
-            lcoBMD_Element.GetSubElementsList(clcoBMD_ATTRIBSElementst, "BMD_ATTRIBSElement")
+            lcoBMD_Element.GetSubElementsList(lclst_AttribElements, "BMD_ATTRIBSElement")
             ' Icons are reset to the plain folder first, so a folder whose values now all match
             ' loses its compare mark.
             refNode.ImageKey = "ClosedFolder"
             refNode.SelectedImageKey = "OpenFolder"
 
-            For Each lcoBMD_ATTRIBSElement As BMD_ATTRIBSElement In clcoBMD_ATTRIBSElementst
+            For Each lcoBMD_ATTRIBSElement As BMD_ATTRIBSElement In lclst_AttribElements
                 For Each lcoMC2_Element In valMC2File.m_coSubelements
                     ' Matched by slot and index, looking only at the first matching MC2 element. A
                     ' folder is marked when any of its attribute elements has m_bCompare False.
@@ -708,10 +708,10 @@ Public Class BMD_File
         ' queue is not cleared here; ResetChangedData does that.
         If TypeOf valDevice Is DMC14Module Then
             With CType(valDevice, DMC14Module)
-                For Each lcoKVP As BMD_ATTRIBSElement In m_coChangedData.Keys
-                    Dim lstr_Value As String = m_coChangedData(lcoKVP)
+                For Each lcoBMD_ATTRIBSElement As BMD_ATTRIBSElement In m_coChangedData.Keys
+                    Dim lstr_Value As String = m_coChangedData(lcoBMD_ATTRIBSElement)
                     'WriteChanges
-                    WriteChangedData = .WriteParameter(lcoKVP.m_iSlot, lcoKVP.m_iIndex, lstr_Value, lbln_Cancelled) And lbln_Cancelled = False
+                    WriteChangedData = .WriteParameter(lcoBMD_ATTRIBSElement.m_iSlot, lcoBMD_ATTRIBSElement.m_iIndex, lstr_Value, lbln_Cancelled) And lbln_Cancelled = False
                 Next
             End With
         End If
@@ -759,17 +759,17 @@ Public Class BMD_File
                     Dim lstr_ResultValue As String = ""
                     Dim lbln_Cacelled As Boolean
 
-                    Dim lbln_tmpVal = valDMC14Module.ReadParameter(lcoBMD_ATTRIBSElement.m_iSlot, lcoBMD_ATTRIBSElement.m_iIndex, lstr_ResultValue, lbln_Cacelled)
+                    Dim lbln_ReadOk = valDMC14Module.ReadParameter(lcoBMD_ATTRIBSElement.m_iSlot, lcoBMD_ATTRIBSElement.m_iIndex, lstr_ResultValue, lbln_Cacelled)
                     ' A failed or cancelled read adds no element, so that parameter is missing
                     ' from the file.
-                    If lbln_tmpVal And lbln_Cacelled = False Then
+                    If lbln_ReadOk And lbln_Cacelled = False Then
                         'All is ok so add Parameter to MC2 device submenue
                         Dim lcoMC2_Element As New MC2_Element(lcoBMD_ATTRIBSElement.m_iSlot, lcoBMD_ATTRIBSElement.m_iIndex, lstr_ResultValue)
                         valMC2_File.m_coSubelements.Add(lcoMC2_Element)
                     End If
 
                     'Set back the result value
-                    UploadParameter = lbln_tmpVal And Not lbln_Cacelled
+                    UploadParameter = lbln_ReadOk And Not lbln_Cacelled
                 End If
 
                 ' Progress counts every attribute element, skipped ones included, e.g. the 3rd of
