@@ -45,7 +45,7 @@ Public Class frmMain
     Public Sub CompleteComSpeedScan(ByVal valShowMessages As Boolean)
         Dim iComSpeed As Integer
         Dim sComPort As String
-        Dim iSpeedIncreaseFailed As Boolean
+        Dim bDMC02Detected As Boolean
 
         ' Show the wait dialog
         frmWait.ShowWait()
@@ -55,10 +55,10 @@ Public Class frmMain
         sComPort = GetParameter("COMMUNICATIONPORT")
 
         ' single device is expected at power on
-        If (AutomaticBaudrateDetection(sComPort, iComSpeed, iSpeedIncreaseFailed)) Then
+        If (AutomaticBaudrateDetection(sComPort, iComSpeed, bDMC02Detected)) Then
 
-            ' speed increase failed ?
-            If iSpeedIncreaseFailed Then
+            ' DMC02 detected ?
+            If bDMC02Detected Then
                 ' A failed increase only warns; the detected speed is still stored below.
                 If Not IncreaseDMC02Baudrate(sComPort, iComSpeed) Then
                     If valShowMessages Then
@@ -100,36 +100,32 @@ Public Class frmMain
         Try
 
             ' This is a reachability probe with a 32-byte payload and a 250 ms timeout.
-            Dim versionTester As New Ping()
-            Dim versionTestOptions As New PingOptions()
-            versionTestOptions.DontFragment = True
+            Dim serverPing As New Ping()
+            Dim serverPingOptions As New PingOptions()
+            serverPingOptions.DontFragment = True
             ' Create a buffer of 32 bytes of data to be transmitted.
-            Dim versionTestData As String = "aaaaaaaaaaaaaaaaaaaaaaaaaaaaaaaa"
-            Dim versionTestBuffer As Byte() = Encoding.ASCII.GetBytes(versionTestData)
+            Dim serverPingData As String = "aaaaaaaaaaaaaaaaaaaaaaaaaaaaaaaa"
+            Dim serverPingBuffer As Byte() = Encoding.ASCII.GetBytes(serverPingData)
 
-            Dim versionTestReply As PingReply = Nothing
+            Dim serverPingReply As PingReply = Nothing
 
             ' Any ping exception leaves the reply as Nothing, and the application then starts
             ' without the platform services.
             Try
-                versionTestReply = versionTester.Send("appserver.example", 250, versionTestBuffer, versionTestOptions)
+                serverPingReply = serverPing.Send("appserver.example", 250, serverPingBuffer, serverPingOptions)
             Catch
                 'testreply remanins NULL
             End Try
 
             ' bOnline is set only after the platform startup succeeds. Later errors are reported
             ' through the exception dialog only when it is True.
-            If (Not versionTestReply Is Nothing) AndAlso (versionTestReply.Status = IPStatus.Success) Then
-                Dim dict,
-                    startArgs As String()
-
-                startArgs = {"dTopfprüfung"}
-                dict = startArgs
+            If (Not serverPingReply Is Nothing) AndAlso (serverPingReply.Status = IPStatus.Success) Then
+                Dim startArgs As String() = {"dTopfprüfung"}
 
                 ' If startup fails, the form closes and the rest of Load is skipped.
                 If Not SAM.AppServices.Startup(False,
                                            New SyviRen.ConfigurationService,
-                                           dict,
+                                           startArgs,
                                            Nothing,
                                            Nothing,
                                            Nothing,
@@ -338,7 +334,7 @@ Public Class frmMain
             If Not LanguageSupport.SetLanguageFromFile(My.Application.Info.DirectoryPath & "\Dictionary.xml", GetLanguage().ToString) Then
                 MsgBox("Unable to set language. Reseting to default!")
                 ' On failure only the stored language is reset to 1033.
-                SetParameter("LANGUAGE", 1033)
+                SetParameter("LANGUAGE", LanguageSupport.CONST_LCID_DEFAULT)
             End If
             'Init PropertyLibrary 
             If Not InitPropertyLib() Then
@@ -387,12 +383,12 @@ Public Class frmMain
 
         ' These must be read after CompleteComSpeedScan, because the scan may have stored a new
         ' speed.
-        Dim iLoadedDMC As Integer = GetParameter("COMMUNICATIONSPEEDTERMINAL")
-        Dim iPort As String = GetParameter("COMMUNICATIONPORT")
+        Dim iComSpeed As Integer = GetParameter("COMMUNICATIONSPEEDTERMINAL")
+        Dim sComPort As String = GetParameter("COMMUNICATIONPORT")
 
         ' Types 14 and 2 are the same codes FWDownload_Click maps to FirmwareDownloadDMC14 and
         ' FirmwareDownloadDMC02.
-        loDMCType = GetDMCType(iPort, iLoadedDMC)
+        loDMCType = GetDMCType(sComPort, iComSpeed)
 
 
         ' force close of waitinf form
@@ -474,14 +470,14 @@ Public Class frmMain
         End If
 
         frmWait.ShowWait()
-        Dim iLoadedDMC As Integer = GetParameter("COMMUNICATIONSPEEDTERMINAL")
-        Dim iPort As String = GetParameter("COMMUNICATIONPORT")
+        Dim iComSpeed As Integer = GetParameter("COMMUNICATIONSPEEDTERMINAL")
+        Dim sComPort As String = GetParameter("COMMUNICATIONPORT")
 
         ' The device is switched first, and the type query then confirms that the switch took
         ' effect.
-        SwitchToDMC(iPort, iLoadedDMC, 2)
+        SwitchToDMC(sComPort, iComSpeed, 2)
 
-        Dim iDMCType As Integer = GetDMCType(iPort, iLoadedDMC)
+        Dim iDMCType As Integer = GetDMCType(sComPort, iComSpeed)
 
         frmWait.Close()
 
@@ -507,13 +503,13 @@ Public Class frmMain
 
         frmWait.ShowWait()
 
-        Dim iLoadedDMC As Integer = GetParameter("COMMUNICATIONSPEEDTERMINAL")
-        Dim iPort As String = GetParameter("COMMUNICATIONPORT")
+        Dim iComSpeed As Integer = GetParameter("COMMUNICATIONSPEEDTERMINAL")
+        Dim sComPort As String = GetParameter("COMMUNICATIONPORT")
 
         ' Upload works only when type 14 is confirmed after the switch.
-        SwitchToDMC(iPort, iLoadedDMC, 14)
+        SwitchToDMC(sComPort, iComSpeed, 14)
 
-        Dim iDMCType As Integer = GetDMCType(iPort, iLoadedDMC)
+        Dim iDMCType As Integer = GetDMCType(sComPort, iComSpeed)
 
         frmWait.Close()
 
@@ -549,12 +545,12 @@ Public Class frmMain
 
         frmWait.ShowWait()
 
-        Dim iLoadedDMC As Integer = GetParameter("COMMUNICATIONSPEEDTERMINAL")
-        Dim iPort As String = GetParameter("COMMUNICATIONPORT")
+        Dim iComSpeed As Integer = GetParameter("COMMUNICATIONSPEEDTERMINAL")
+        Dim sComPort As String = GetParameter("COMMUNICATIONPORT")
 
-        SwitchToDMC(iPort, iLoadedDMC, 14)
+        SwitchToDMC(sComPort, iComSpeed, 14)
 
-        Dim iDMCType As Integer = GetDMCType(iPort, iLoadedDMC)
+        Dim iDMCType As Integer = GetDMCType(sComPort, iComSpeed)
 
         frmWait.Close()
 
@@ -601,12 +597,12 @@ Public Class frmMain
 
         frmWait.ShowWait()
 
-        Dim iLoadedDMC As Integer = GetParameter("COMMUNICATIONSPEEDTERMINAL")
-        Dim iPort As String = GetParameter("COMMUNICATIONPORT")
+        Dim iComSpeed As Integer = GetParameter("COMMUNICATIONSPEEDTERMINAL")
+        Dim sComPort As String = GetParameter("COMMUNICATIONPORT")
 
-        SwitchToDMC(iPort, iLoadedDMC, 14)
+        SwitchToDMC(sComPort, iComSpeed, 14)
 
-        Dim iDMCType As Integer = GetDMCType(iPort, iLoadedDMC)
+        Dim iDMCType As Integer = GetDMCType(sComPort, iComSpeed)
 
         frmWait.Close()
 
@@ -632,11 +628,11 @@ Public Class frmMain
 
         frmWait.ShowWait()
 
-        Dim iLoadedDMC As Integer = GetParameter("COMMUNICATIONSPEEDTERMINAL")
-        Dim iPort As String = GetParameter("COMMUNICATIONPORT")
+        Dim iComSpeed As Integer = GetParameter("COMMUNICATIONSPEEDTERMINAL")
+        Dim sComPort As String = GetParameter("COMMUNICATIONPORT")
 
 
-        Dim loDMCType As Integer = GetDMCType(iPort, iLoadedDMC)
+        Dim loDMCType As Integer = GetDMCType(sComPort, iComSpeed)
 
         frmWait.Close()
 
@@ -649,8 +645,8 @@ Public Class frmMain
     End Sub
 
     Private Sub ClearFinalPosition_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsiClearFinalPosition.Click, tsbClearFinalPosition.Click
-        Dim iLoadedDMC As Integer
-        Dim iPort As String
+        Dim iComSpeed As Integer
+        Dim sComPort As String
         Dim iReloadDMC As Integer
 
         Dim lReturnCode As Boolean
@@ -671,19 +667,19 @@ Public Class frmMain
 
             ' get current communication parameters and current loaded DMC
             frmWait.ShowWait()
-            iLoadedDMC = GetParameter("COMMUNICATIONSPEEDTERMINAL")
-            iPort = GetParameter("COMMUNICATIONPORT")
+            iComSpeed = GetParameter("COMMUNICATIONSPEEDTERMINAL")
+            sComPort = GetParameter("COMMUNICATIONPORT")
 
             ' load DMC02
-            iReloadDMC = GetDMCType(iPort, iLoadedDMC)
+            iReloadDMC = GetDMCType(sComPort, iComSpeed)
             ' Only type 14 is switched; any other answer is used as it is for the clear command.
             If iReloadDMC = 14 Then
-                SwitchToDMC(iPort, iLoadedDMC, 2)
+                SwitchToDMC(sComPort, iComSpeed, 2)
             End If
 
 
             ' execute command
-            lReturnCode = ClearFinalPosition(iPort, iLoadedDMC)
+            lReturnCode = ClearFinalPosition(sComPort, iComSpeed)
             frmWait.ProgressBar.Style = ProgressBarStyle.Continuous
             If lReturnCode Then
                 MsgBox(LanguageSupport.GetNLSString("CLEARFINALPOSITIONSUCCESS"), MsgBoxStyle.Information)
@@ -747,7 +743,7 @@ Public Class frmMain
         End If
 
         ' Try manual in default language
-        sPDFFile = Application.StartupPath & "\manual_" & 1033 & ".pdf"
+        sPDFFile = Application.StartupPath & "\manual_" & LanguageSupport.CONST_LCID_DEFAULT & ".pdf"
         If System.IO.File.Exists(sPDFFile) Then
             System.Diagnostics.Process.Start(sPDFFile)
             Exit Sub
@@ -921,12 +917,12 @@ Public Class frmMain
 
             frmWait.ShowWait()
 
-            Dim iLoadedDMC As Integer = GetParameter("COMMUNICATIONSPEEDTERMINAL")
-            Dim iPort As String = GetParameter("COMMUNICATIONPORT")
+            Dim iComSpeed As Integer = GetParameter("COMMUNICATIONSPEEDTERMINAL")
+            Dim sComPort As String = GetParameter("COMMUNICATIONPORT")
 
-            SwitchToDMC(iPort, iLoadedDMC, 14)
+            SwitchToDMC(sComPort, iComSpeed, 14)
 
-            Dim iDMCType As Integer = GetDMCType(iPort, iLoadedDMC)
+            Dim iDMCType As Integer = GetDMCType(sComPort, iComSpeed)
 
             frmWait.Close()
 
@@ -994,8 +990,6 @@ Public Class frmMain
     ''' </summary>
     Private Function StoreMC2File(ByRef oPVP As ParameterValueProvider) As Boolean
 
-        Dim blnRetVal = False
-
         Try
 
             ' oCfgService is created in frmMain_Load only in manufacturing mode, which is the same
@@ -1022,7 +1016,7 @@ Public Class frmMain
             edgui.Dispose()
         End Try
 
-        Return blnRetVal
+        Return False
 
     End Function
 
