@@ -58,9 +58,7 @@ Public Class frmAdvancedParameterization
     End Function
 
     Private Function ReadParameter() As Boolean
-        ' This local string holds the port name and hides the form's SerialPort component within
-        ' this function.
-        Dim SerialPort As String = PropertyLib.GetParameter("COMMUNICATIONPORT")
+        Dim sComPort As String = PropertyLib.GetParameter("COMMUNICATIONPORT")
         Dim BaudRate As Integer = CInt(PropertyLib.GetParameter("COMMUNICATIONSPEEDTERMINAL"))
         ' -1 fails the range checks below, so the combo box keeps its selection when no value is
         ' read.
@@ -73,7 +71,7 @@ Public Class frmAdvancedParameterization
         ReadParameter = False
 
         'Daten aus der Steuerung einlesen
-        If GetOutputConfigAndStartupBridging(SerialPort, BaudRate, valConfigurationID, valStartupBridging, valAINCorrGainAmpX1, valAINCorrOffsetY1) Then
+        If GetOutputConfigAndStartupBridging(sComPort, BaudRate, valConfigurationID, valStartupBridging, valAINCorrGainAmpX1, valAINCorrOffsetY1) Then
 
             'Konfiguration Meldeausgänge anzeigen
             If valConfigurationID >= 0 And valConfigurationID < cbNewConfig.Items.Count Then
@@ -114,14 +112,14 @@ Public Class frmAdvancedParameterization
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Overloads Function ShowDialog(ByVal FormOwner As Form) As DialogResult
-        Dim SerialPort As String = PropertyLib.GetParameter("COMMUNICATIONPORT")
+        Dim sComPort As String = PropertyLib.GetParameter("COMMUNICATIONPORT")
         Dim BaudRate As Integer = CInt(PropertyLib.GetParameter("COMMUNICATIONSPEEDTERMINAL"))
 
         'NLS-Strings eintragen
         LanguageSupport.GetNLSStrings(Me, Nothing)
 
         'Version lesen
-        lblVersion.Text = GetVersion(SerialPort, BaudRate)
+        lblVersion.Text = GetVersion(sComPort, BaudRate)
         Dim s As String = lblVersion.Text
         ' Only the text after the first "." is parsed. "1.23" gives 23. Text such as "1.2.3" fails
         ' to parse and gives 0.
@@ -147,7 +145,7 @@ Public Class frmAdvancedParameterization
                 ' Only the output configuration and start-up bridging are written on OK. Offset
                 ' and gain are written at once by their buttons. If ReadParameter fails, the
                 ' function returns DialogResult.None.
-                If SetOutputConfigAndStartupBridging(SerialPort, BaudRate, cbNewConfig.SelectedIndex, cbNewStartupBriding.SelectedIndex) Then MsgBox(LanguageSupport.GetNLSString("PARAMWRITESUCCESS"), vbInformation)
+                If SetOutputConfigAndStartupBridging(sComPort, BaudRate, cbNewConfig.SelectedIndex, cbNewStartupBriding.SelectedIndex) Then MsgBox(LanguageSupport.GetNLSString("PARAMWRITESUCCESS"), vbInformation)
             End If
         End If
     End Function
@@ -206,7 +204,7 @@ Public Class frmAdvancedParameterization
     Private Sub ButtonAINOffset_Click(sender As Object, e As EventArgs) Handles ButtonAINOffset.Click
         Dim s As String = ""
         Dim Offset As Integer = 0
-        Dim SerialPort As String = PropertyLib.GetParameter("COMMUNICATIONPORT")
+        Dim sComPort As String = PropertyLib.GetParameter("COMMUNICATIONPORT")
         Dim BaudRate As Integer = CInt(PropertyLib.GetParameter("COMMUNICATIONSPEEDTERMINAL"))
 
         Do
@@ -225,7 +223,7 @@ Public Class frmAdvancedParameterization
             End If
 
             ' True writes the offset. Gain uses False.
-            If SetAINC(SerialPort, BaudRate, True, Offset) Then
+            If SetAINC(sComPort, BaudRate, True, Offset) Then
                 MsgBox(LanguageSupport.GetNLSString("PARAMWRITESUCCESS"), vbInformation)
                 ' Reads the values back from the controller so the boxes show what it stored.
                 ReadParameter()
@@ -241,7 +239,7 @@ Public Class frmAdvancedParameterization
     Private Sub ButtonAINGain_Click(sender As Object, e As EventArgs) Handles ButtonAINGain.Click
         Dim s As String = ""
         Dim Gain As Integer = 0
-        Dim SerialPort As String = PropertyLib.GetParameter("COMMUNICATIONPORT")
+        Dim sComPort As String = PropertyLib.GetParameter("COMMUNICATIONPORT")
         Dim BaudRate As Integer = CInt(PropertyLib.GetParameter("COMMUNICATIONSPEEDTERMINAL"))
 
         Do
@@ -255,7 +253,7 @@ Public Class frmAdvancedParameterization
                 Continue Do
             End If
 
-            If SetAINC(SerialPort, BaudRate, False, Gain) Then
+            If SetAINC(sComPort, BaudRate, False, Gain) Then
                 MsgBox(LanguageSupport.GetNLSString("PARAMWRITESUCCESS"), vbInformation)
                 ReadParameter()
                 TimerUpdate.Enabled = True
