@@ -49,7 +49,7 @@ Partial Public Class frmDiagnosis
                     ' Model 2 is tested first, so a reply holding markers of both models counts as
                     ' model 2.
                     If (strRet.Contains("DMC-02")) Or (strRet.Contains(":illegal")) Then
-                        m_iConnectedTo = 2
+                        m_iConnectedTo = ConnectedTo.Atmel
                         fOK = True
                         Exit While
                     End If
@@ -483,12 +483,12 @@ Partial Public Class frmDiagnosis
         txtWegIstBit.Text = WegIst.ToString
         ' Scales counts 184 to 920 onto 4 to 20 mA. For example 552 gives 16 * 368 / 736 + 4 =
         ' 12.00.
-        txtWegIstmA.Text = Format((CInt(16 * (WegIst - 184)) / 736) + 4, "0.00")
+        txtWegIstmA.Text = Format((16 * (WegIst - 184) / 736) + 4, "0.00")
 
 
         WegSoll = CInt(UInt16FromArray(sData, 5) / 64)
         txtWegSollBit.Text = WegSoll.ToString
-        txtWegSollmA.Text = Format((CInt(16 * (WegSoll - 184)) / 736) + 4, "0.00")
+        txtWegSollmA.Text = Format((16 * (WegSoll - 184) / 736) + 4, "0.00")
 
 
         txtDrehmoment.Text = UInt8FromArray(sData, 7).ToString
@@ -593,38 +593,38 @@ Partial Public Class frmDiagnosis
 
         dRegister = UInt16FromArray(sData, 3) / 64
         ' Maps 0 to 1023 onto 0.50 to 5.00, and onto 0 to 100 for ZW1.
-        txtR4OXp.Text = Format((CDbl(dRegister) * 4.5 / 1023) + 0.5, "0.00")
-        txtR4OZW1.Text = Format((CDbl(dRegister) * 100 / 1023), "0.00")
+        txtR4OXp.Text = Format((dRegister * 4.5 / 1023) + 0.5, "0.00")
+        txtR4OZW1.Text = Format((dRegister * 100 / 1023), "0.00")
 
         dRegister = UInt8FromArray(sData, 5)
-        txtR5OSafePos.Text = Format((CDbl(dRegister) * 100 / 255), "0.00")
-        txtR5OZW2.Text = Format((CDbl(dRegister) * 100 / 255), "0.00")
+        txtR5OSafePos.Text = Format((dRegister * 100 / 255), "0.00")
+        txtR5OZW2.Text = Format((dRegister * 100 / 255), "0.00")
 
         dRegister = UInt8FromArray(sData, 6)
-        txtTaktbeginn.Text = Format((CDbl(dRegister) * 100 / 255), "0.00")
+        txtTaktbeginn.Text = Format((dRegister * 100 / 255), "0.00")
 
         dRegister = UInt8FromArray(sData, 7)
         ' Maps 0 to 255 onto 500 to 30000. For example 128 gives 15308.
-        txtTaktzeit.Text = Format((CDbl(dRegister) / 255 * 29500 + 500), "0")
+        txtTaktzeit.Text = Format((dRegister / 255 * 29500 + 500), "0")
 
         dRegister = UInt8FromArray(sData, 8)
-        txtTaktpause.Text = Format((CDbl(dRegister) / 255 * 29500 + 500), "0")
+        txtTaktpause.Text = Format((dRegister / 255 * 29500 + 500), "0")
 
         WegIst = CInt(UInt16FromArray(sData, 9) / 64)
         txtWegIstOBit.Text = WegIst.ToString
-        txtWegIstOmA.Text = Format((CInt(16 * (WegIst - 184)) / 736) + 4, "0.00")
+        txtWegIstOmA.Text = Format((16 * (WegIst - 184) / 736) + 4, "0.00")
         ' 184 counts give 0 %, and 920 give 100 %.
-        txtWegIstOProz.Text = Format((CInt(100 * (WegIst - 184)) / 736), "0.00")
+        txtWegIstOProz.Text = Format((100 * (WegIst - 184) / 736), "0.00")
 
         WegSoll = CInt(UInt16FromArray(sData, 11) / 64)
         txtWegSollOBit.Text = WegSoll.ToString
-        txtWegSollOmA.Text = Format((CInt(16 * (WegSoll - 184)) / 736) + 4, "0.00")
-        txtWegSollOProz.Text = Format((CInt(100 * (WegSoll - 184)) / 736), "0.00")
+        txtWegSollOmA.Text = Format((16 * (WegSoll - 184) / 736) + 4, "0.00")
+        txtWegSollOProz.Text = Format((100 * (WegSoll - 184) / 736), "0.00")
 
         ' Phase data appears only in frames of at least 28 characters. Older frames show " - ".
         gbPhaseSequenceDetection.Visible = sData.Length >= 28
         If gbPhaseSequenceDetection.Visible Then
-            WegIst = CInt(UInt8FromArray(sData, 13))
+            WegIst = UInt8FromArray(sData, 13)
             ' Codes other than 85, 170, 255 and 0 leave the previous text in place.
             If WegIst = 85 Then
                 txtDrehfeld.Text = LanguageSupport.GetNLSString("DIAG_PHASESEQ_CW")
@@ -636,7 +636,7 @@ Partial Public Class frmDiagnosis
                 txtDrehfeld.Text = LanguageSupport.GetNLSString("DIAG_PHASESEQ_DETECT")
             End If
 
-            WegIst = CInt(UInt8FromArray(sData, 14))
+            WegIst = UInt8FromArray(sData, 14)
             ' For example 130 gives "CCW 30", 70 gives "CW 30", and 100 gives "CW 0".
             If WegIst > 100 Then
                 txtPhasenguete.Text = "CCW " + CStr(WegIst - 100)
