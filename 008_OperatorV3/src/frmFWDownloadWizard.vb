@@ -70,7 +70,7 @@ Public Class frmFWDownloadWizard
                 frmWait.ShowWait(False, ProgressBarStyle.Marquee, "", "")
                 ' Detection talks to the unit at the terminal speed, not at the firmware download
                 ' speeds used later.
-                SerialBusFunctions.SwitchToDMC(sPort, lBaudrate, 14)
+                SerialBusFunctions.SwitchToDMC(sPort, lBaudrate, TargetModule.DMC14)
                 ' GetDMCType's result is cast to the enum: -1 means not detected, 2 and 14 are the
                 ' known units.
                 m_eTargetModule = CType(SerialBusFunctions.GetDMCType(sPort, lBaudrate, m_sConnectedModuleFW), TargetModule)

@@ -7,7 +7,7 @@ Public Class frmParameterTransfer
         Me.Close()
     End Sub
 
-    Private Sub frmParameterDownload_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmParameterTransfer_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' The dialog is shown without blocking, so the main form is locked here and unlocked in
         ' FormClosing.
@@ -29,7 +29,7 @@ Public Class frmParameterTransfer
     Private Function DownloadFile(ByVal valFilename As String) As Boolean
 
         lblOperation.Text = GetNLSString("PARAMDOWNLOADSTART")
-        AddToListView(lblOperation.Text, 1)
+        AddToListView(lblOperation.Text, DMC14Module.LogType.Info)
 
         Dim coMC2File As New MC2_File()
         coMC2File.LoadFromFile(valFilename)
@@ -64,7 +64,7 @@ Public Class frmParameterTransfer
         Next
 
         lblOperation.Text = GetNLSString("PARAMDOWNLOADFINISHED") & " " & m_coDMC14.m_iTotalErrors
-        AddToListView(lblOperation.Text, 0)
+        AddToListView(lblOperation.Text, DMC14Module.LogType.Okay)
         ProgressBar1.Value = ProgressBar1.Maximum
 
         Return True
@@ -73,7 +73,7 @@ Public Class frmParameterTransfer
 
     Private Function UploadFile(ByVal valFilename As String) As Boolean
         lblOperation.Text = GetNLSString("PARAMUPLOADSTART")
-        AddToListView(lblOperation.Text, 1)
+        AddToListView(lblOperation.Text, DMC14Module.LogType.Info)
 
         Dim coMC2File As New MC2_File()
         Dim coBMDFile As New BMD_File(m_iLanguageID)
@@ -104,7 +104,7 @@ Public Class frmParameterTransfer
             coMC2File.SaveToFile(valFilename)
 
             lblOperation.Text = GetNLSString("PARAMUPLOADFINISHED") & " " & m_coDMC14.m_iTotalErrors
-            AddToListView(lblOperation.Text, 0)
+            AddToListView(lblOperation.Text, DMC14Module.LogType.Okay)
             ProgressBar1.Value = ProgressBar1.Maximum
 
             Return True
@@ -142,7 +142,7 @@ Public Class frmParameterTransfer
 
         'Connect to target
         lblOperation.Text = GetNLSString("PARAMCONNECTIONEST")
-        AddToListView(lblOperation.Text, 1)
+        AddToListView(lblOperation.Text, DMC14Module.LogType.Info)
 
         ' Lets the log line paint before ConnectTarget blocks the UI thread.
         Application.DoEvents()
@@ -191,7 +191,7 @@ Public Class frmParameterTransfer
 
         'Connect to target
         lblOperation.Text = GetNLSString("PARAMCONNECTIONEST")
-        AddToListView(lblOperation.Text, 1)
+        AddToListView(lblOperation.Text, DMC14Module.LogType.Info)
 
         Application.DoEvents()
 
