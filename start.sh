@@ -8,7 +8,7 @@ set -e
 cd "$(dirname "$0")"
 ROOT="$PWD"
 
-dotnet build -v q -nologo 008_OperatorV3/src/OperatorV3.vbproj
+dotnet build -v q -nologo OperatorV3/src/OperatorV3.vbproj
 dotnet build -v q -nologo stubs/SAMServer/SAMServer.csproj
 dotnet build -v q -nologo stubs/Device/DeviceStandIn.csproj
 
@@ -55,5 +55,5 @@ fi
 mkdir -p /tmp/OperatorV3/OrderParameters/Service
 sleep 2
 
-cd 008_OperatorV3/src/bin/Debug/net48
+cd OperatorV3/src/bin/Debug/net48
 mono OperatorV3.exe "$@"
