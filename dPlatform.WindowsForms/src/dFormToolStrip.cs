@@ -567,9 +567,7 @@ namespace dPlatform.WindowsForms {
                 DisconnectScanner();
                 _scanner = value;
 
-                if (value == null)
-                    DisconnectScanner();
-                else
+                if (value != null)
                     ConnectScanner();
             }
         }

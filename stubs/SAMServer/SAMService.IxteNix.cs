@@ -1,5 +1,5 @@
 // Stand-in for the SAM application server's serial, order and part-list services (SNR_, ORD_, STL_ operations)
-// that the IxteNix library (007) calls. Answers from IxteNixData.xml (companies, serials, orders, articles,
+// that the IxteNix library calls. Answers from IxteNixData.xml (companies, serials, orders, articles,
 // actions, processes, part lists); actions written are kept in memory and read back.
 using System;
 using System.Collections.Generic;

@@ -11,7 +11,7 @@ using Xunit;
 
 namespace Libraries.Tests
 {
-    // dPlatform forms (005) as a host form uses them: a dFormToolStrip on a form, its buttons open
+    // dPlatform forms as a host form uses them: a dFormToolStrip on a form, its buttons open
     // FormLogin / FormLogout / FormPasswordChange, which work against the SAM stand-in.
     public class DPlatformFormsTests : IDisposable
     {

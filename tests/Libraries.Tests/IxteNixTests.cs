@@ -13,7 +13,7 @@ using Xunit;
 
 namespace Libraries.Tests
 {
-    // The public calls of IxteNix (007) against the SAM stand-in and its order-system SOAP service, answering
+    // The public calls of IxteNix against the SAM stand-in and its order-system SOAP service, answering
     // from stubs/SAMServer/IxteNixData.xml. Actions are written for DA1234568 only; DA1234567's are read.
     public class IxteNixServiceTests
     {

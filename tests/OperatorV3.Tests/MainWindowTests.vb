@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports OperatorV3
 
 ''' <summary>
-''' Start, options, About and Exit of the program (008). The tests use the program's own registry
+''' Start, options, About and Exit of the program. The tests use the program's own registry
 ''' key (as the program does) and put back the values they change.
 ''' </summary>
 Public Class MainWindowTests

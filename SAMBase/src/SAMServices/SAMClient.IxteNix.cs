@@ -5,7 +5,7 @@ using System.ServiceModel;
 namespace SAMServices.SAMClient
 {
     // Part of the SAM client (service reference "SAMClient") with the operations and data types
-    // the IxteNix library (007) calls: serials, companies, actions, processes, order data and part lists.
+    // the IxteNix library calls: serials, companies, actions, processes, order data and part lists.
 
     public partial interface ISAMService
     {
