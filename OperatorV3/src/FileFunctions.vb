@@ -26,6 +26,7 @@ Module FileFunctions
             Dim sw As StreamWriter = Nothing
             Try
                 sr = New StreamReader(valFileName, True)
+                sr.Peek()
                 sw = New StreamWriter(sTempFile, False, sr.CurrentEncoding)
                 Dim pa_s_Lines() As String = sr.ReadToEnd.Split(vbLf)
                 Dim iLineCnt As Integer = pa_s_Lines.Length
@@ -44,6 +45,7 @@ Module FileFunctions
             If RemoveSurplusStartLinesInFile Then
                 FileIO.FileSystem.CopyFile(sTempFile, valFileName, True)
             End If
+            IO.File.Delete(sTempFile)
         End If
     End Function
 
