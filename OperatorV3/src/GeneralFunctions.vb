@@ -10,7 +10,7 @@ Module GeneralFunctions
     Public Sub Wait(Optional ByVal valMiliSeconds As Integer = 1000)
         Dim iTicks As Integer
         iTicks = Environment.TickCount()
-        Do While iTicks + valMiliSeconds > Environment.TickCount
+        Do While ((CLng(Environment.TickCount) - iTicks) And &HFFFFFFFFL) < valMiliSeconds
             Application.DoEvents()
         Loop
     End Sub
@@ -43,7 +43,7 @@ Module GeneralFunctions
 
     Public Function GetMyDocumentsDir() As String
         Dim strRetVal As String
-        strRetVal = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) & My.Application.Info.Title
+        strRetVal = System.IO.Path.Combine(System.Environment.GetFolderPath(Environment.SpecialFolder.Personal), My.Application.Info.Title)
         Return strRetVal
     End Function
 
