@@ -55,7 +55,8 @@ Module LanguageSupport
                 ' name.
                 Languages(index).text = xmlIterator.Current.ToString() ' Get text in NLS file
                 Languages(index).dimid = CONST_DIMID_DEFAULT
-                Integer.TryParse(xmlIterator.Current.GetAttribute("dimid", ""), Languages(index).dimid)
+                Dim parsedDimid As Integer
+                If Integer.TryParse(xmlIterator.Current.GetAttribute("dimid", ""), parsedDimid) Then Languages(index).dimid = parsedDimid
             Next
 
         Catch ex As Exception
@@ -179,8 +180,8 @@ Module LanguageSupport
 
                 For index As Integer = 0 To menuStrip.Items.Count - 1
                     If Not menuStrip.Items(index).Tag Is Nothing Then menuStrip.Items(index).Text = GetNLSString(menuStrip.Items(index).Tag.ToString)
-                    mi = menuStrip.Items(index)
-                    If mi.DropDownItems.Count > 0 Then
+                    mi = TryCast(menuStrip.Items(index), ToolStripMenuItem)
+                    If mi IsNot Nothing AndAlso mi.DropDownItems.Count > 0 Then
                         For j As Integer = 0 To mi.DropDownItems.Count - 1
                             TranslateControl(mi.DropDownItems(j), valTooltip)
                         Next
