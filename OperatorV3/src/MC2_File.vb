@@ -28,6 +28,7 @@ Public Class MC2_File
             ' An empty file leaves m_sSerial unchanged, adds no elements and still returns True.
             If sLine IsNot Nothing Then m_sSerial = sLine          ' Erste Zeile ist Seriennummer
 
+            iLineCounter += 1
             sLine = sr.ReadLine()
             While sLine IsNot Nothing
                 ' Lines without "=", with an empty key or with a value over 32 characters are
