@@ -97,19 +97,22 @@ Public Class SerialBus
                     coResult.Add(sPort, sName)
                 End If
             Next
+            coObject.Dispose()
         Next
+        coCollection.Dispose()
+        coSearcher.Dispose()
 
         If valBusMode = SerialBusMode.RecordBusMode Then
             For Each sPort In asPorts
-                coResult.Add(PORT_RECORD & sPort, "Record: " & coResult.Item(sPort))
+                If coResult.ContainsKey(sPort) Then coResult.Add(PORT_RECORD & sPort, "Record: " & coResult.Item(sPort))
             Next
         End If
 
         If valBusMode = SerialBusMode.EmulationBusMode Then
             Dim coDirInfo As New DirectoryInfo(Application.StartupPath)
-            ' Subfolders are searched too; each file name without ".emu" becomes the emulation
-            ' key.
-            For Each coFileInfo As FileInfo In coDirInfo.GetFiles("*.emu", SearchOption.AllDirectories)
+            ' Only the startup folder is searched, as New loads from there; each file name
+            ' without ".emu" becomes the emulation key.
+            For Each coFileInfo As FileInfo In coDirInfo.GetFiles("*.emu", SearchOption.TopDirectoryOnly)
                 Dim sFileName As String = coFileInfo.Name.Replace(".emu", "")
                 coResult.Add(PORT_EMULATION & sFileName, "Emulation Port (" & sFileName & ")")
             Next
@@ -129,16 +132,15 @@ Public Class SerialBus
         ' One word per two bytes: 5 bytes give (5+1)\2 = 3 words.
         ReDim Preserve uvData((valLength + 1) \ 2 - 1)
         For Position As Integer = valOffset To valOffset + valLength - 1
-            uvData((Position - valOffset) \ 2) += If(Position Mod 2 = 0, valData(Position), valData(Position) << 8)
+            uvData((Position - valOffset) \ 2) += If((Position - valOffset) Mod 2 = 0, CUShort(valData(Position)), CUShort(valData(Position)) << 8)
         Next Position
 
         For Index = 0 To UBound(uvData)
             Start = uvData(Index)
             For Dummy = 0 To 15
-                ' Only bit 0 of Feedback is used, and the low bit of a sum is the XOR of the low
-                ' bits, so it is NOT(CRC bit 1 xor bit 14 xor bit 15 xor the current data bit);
-                ' the +1 supplies the NOT.
-                Feedback = (CalcCRC16 >> 1) + (CalcCRC16 >> 14) + (CalcCRC16 >> 15) + Start + 1
+                ' Only bit 0 of Feedback is used: NOT(CRC bit 1 xor bit 14 xor bit 15 xor the
+                ' current data bit); the Xor 1 supplies the NOT.
+                Feedback = (CalcCRC16 >> 1) Xor (CalcCRC16 >> 14) Xor (CalcCRC16 >> 15) Xor Start Xor 1US
                 ' Shifts the CRC left one bit, dropping bit 15 and inserting the feedback as bit
                 ' 0.
                 CalcCRC16 = (CalcCRC16 << 1) Or (Feedback And 1)
@@ -283,9 +285,10 @@ Public Class SerialBus
         Try
             If Not m_eBusMode = SerialBusMode.EmulationBusMode Then  'erweiterte Funktion: Emulation statt ComPort
                 If Me.IsOpen() Then
+                    Dim coStream As Stream = BaseStream
                     MyBase.Close()
                     ' Restores what Open suppressed.
-                    GC.ReRegisterForFinalize(BaseStream)
+                    GC.ReRegisterForFinalize(coStream)
                 End If
                 If m_eBusMode = SerialBusMode.RecordBusMode Then  'erweiterte Funktion: Aufzeichnung der über den Port geschriebenen und eingetroffenen Daten statt nur Emulation
                     ' Commits the last command and reply, which no following write will do, before
@@ -426,19 +429,19 @@ Public Class SerialBus
                 MyBase.Write(valBuffer, valOffset, valCount)
                 ' Byte writes are recorded as the text HexStringFromByteArray produces, so replay
                 ' only matches byte writes recorded the same way.
-                RecordText(HexStringFromByteArray(valBuffer, 0, valCount)) 'erweiterte Funktion: Aufzeichnung der über den Port geschriebenen und eingetroffenen Daten statt nur Emulation
+                RecordText(HexStringFromByteArray(valBuffer, valOffset, valCount)) 'erweiterte Funktion: Aufzeichnung der über den Port geschriebenen und eingetroffenen Daten statt nur Emulation
             Else
-                m_sEmulationOutBuffer &= HexStringFromByteArray(valBuffer, 0, valCount)
+                m_sEmulationOutBuffer &= HexStringFromByteArray(valBuffer, valOffset, valCount)
                 If m_coEmulationTable.ContainsKey(m_sEmulationOutBuffer) Then
                     m_sEmulationInBuffer = m_coEmulationTable.Item(m_sEmulationOutBuffer)
                 Else
                     m_sEmulationInBuffer = ""
                 End If
             End If
-            If Not m_coLogger Is Nothing Then m_coLogger.Log(System.Reflection.MethodInfo.GetCurrentMethod.Name, PortName & ":" & HexStringFromByteArray(valBuffer, 0, valCount), EventType.Output, True)
+            If Not m_coLogger Is Nothing Then m_coLogger.Log(System.Reflection.MethodInfo.GetCurrentMethod.Name, PortName & ":" & HexStringFromByteArray(valBuffer, valOffset, valCount), EventType.Output, True)
             bWriteOK = True
         Catch ex As Exception
-            If Not m_coLogger Is Nothing Then m_coLogger.Log(System.Reflection.MethodInfo.GetCurrentMethod.Name, PortName & ":" & HexStringFromByteArray(valBuffer, 0, valCount) & "->" & ex.Message, EventType.HardFail)
+            If Not m_coLogger Is Nothing Then m_coLogger.Log(System.Reflection.MethodInfo.GetCurrentMethod.Name, PortName & ":" & HexStringFromByteArray(valBuffer, valOffset, valCount) & "->" & ex.Message, EventType.HardFail)
         End Try
         Return bWriteOK
     End Function
@@ -551,18 +554,18 @@ Public Class SerialBus
                 ' -1 takes the whole emulated reply.
                 If valCount = -1 Then valCount = m_sEmulationInBuffer.Length \ 2
                 For i As Integer = valOffset To valOffset + valCount - 1
-                    If i < m_sEmulationInBuffer.Length \ 2 Then
-                        valBuffer(i) = UInt8FromArray(m_sEmulationInBuffer, i)
+                    If i - valOffset < m_sEmulationInBuffer.Length \ 2 Then
+                        valBuffer(i) = UInt8FromArray(m_sEmulationInBuffer, i - valOffset)
                         Read += 1
                     End If
                 Next
                 ' Consumed bytes are removed, two characters each.
                 m_sEmulationInBuffer = m_sEmulationInBuffer.Remove(0, Read * 2)
             End If
-            If Not m_coLogger Is Nothing Then m_coLogger.Log(System.Reflection.MethodInfo.GetCurrentMethod.Name, PortName & ":" & HexStringFromByteArray(valBuffer, 0, valCount), EventType.Input, True)
+            If Not m_coLogger Is Nothing Then m_coLogger.Log(System.Reflection.MethodInfo.GetCurrentMethod.Name, PortName & ":" & HexStringFromByteArray(valBuffer, valOffset, valCount), EventType.Input, True)
         Catch ex As Exception
             Read = -1
-            If Not m_coLogger Is Nothing Then m_coLogger.Log(System.Reflection.MethodInfo.GetCurrentMethod.Name, PortName & ":" & HexStringFromByteArray(valBuffer, 0, valCount) & "->" & ex.Message, EventType.HardFail)
+            If Not m_coLogger Is Nothing Then m_coLogger.Log(System.Reflection.MethodInfo.GetCurrentMethod.Name, PortName & ":" & HexStringFromByteArray(valBuffer, valOffset, valCount) & "->" & ex.Message, EventType.HardFail)
         End Try
     End Function
 

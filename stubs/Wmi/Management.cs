@@ -26,6 +26,11 @@ namespace System.Management
             return new ManagementObjectCollection(result);
         }
 
+        // Nothing is held here; the program releases the real one's resources with it.
+        public void Dispose()
+        {
+        }
+
         private static string Describe(string port)
         {
             if (port.Contains("ttyUSB")) return "USB Serial Port";
@@ -47,6 +52,10 @@ namespace System.Management
         {
             return items.GetEnumerator();
         }
+
+        public void Dispose()
+        {
+        }
     }
 
     public class ManagementObject
@@ -56,6 +65,10 @@ namespace System.Management
         public object this[string propertyName]
         {
             get { return Properties[propertyName]; }
+        }
+
+        public void Dispose()
+        {
         }
     }
 }
