@@ -238,7 +238,11 @@ Module SerialBusFunctions
                         Exit Do
                     End If
                     ser.DiscardInBuffer()
-                    ser.WriteLine("v")
+                    ser.Write(Chr(27))
+                    Threading.Thread.Sleep(100)
+                    ser.Write("v")
+                    Threading.Thread.Sleep(100)
+                    ser.Write(vbCr)
                     ' The text gathered at the previous rate is dropped, so bytes received at a
                     ' wrong rate cannot match at the new one.
                     strInData = ""
@@ -452,13 +456,14 @@ Module SerialBusFunctions
                     ' -------------------------------
                     Dim intTempRetVal As Integer = 2
                     If refFWVersion Is Nothing Then Return intTempRetVal
+                    If strInData.Contains("DMC-02") AndAlso strInData.IndexOf(Chr(27), strInData.IndexOf("DMC-02")) < 0 AndAlso Now <= datTimeout Then Continue Do
                     Try
                         ' When only ":illegal" matched, "DMC-02" is absent and IndexOf returns -1.
                         ' Remove then throws, and the Catch leaves refFWVersion as "?".
                         strInData = strInData.Remove(0, strInData.IndexOf("DMC-02"))
                         ' The version text runs from "DMC-02" up to the next ESC character. If no
-                        ' ESC has arrived yet, the parse fails and "?" is returned while the type
-                        ' stays 2.
+                        ' ESC arrives before the timeout, the parse fails and "?" is returned while
+                        ' the type stays 2.
                         refFWVersion = strInData.Substring(0, strInData.IndexOf(Chr(27)))
                         Return intTempRetVal
                     Catch

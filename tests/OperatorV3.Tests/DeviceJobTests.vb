@@ -60,6 +60,20 @@ Public Class DeviceJobTests
         Assert.EndsWith("19200,n,8,1", frm.StatusStrip.Items(0).Text)
     End Sub
 
+    ''' <summary>A menu left open on the board (here "F", typed in the terminal) would take the probe's "v".</summary>
+    <Fact>
+    Public Sub BaudRateDetectionClosesAMenuLeftOpen()
+        StartDevice("dmc02", 9600)
+        Using sp As New IO.Ports.SerialPort(m_sPort, 9600)
+            sp.Open()
+            sp.Write("F")
+            Threading.Thread.Sleep(300)
+        End Using
+        SetParameter("COMMUNICATIONSPEEDTERMINAL", "38400")
+        RunJob(AddressOf MainForm().tsiComSpeedScan.PerformClick, Msg())
+        Assert.StartsWith(GetNLSString("DETECTEDCOMSPEED"), m_coMessages.Single())
+    End Sub
+
     <Fact>
     Public Sub TerminalSendsTypedTextAndMacrosShowsAnswers()
         StartDevice("dmc02")
