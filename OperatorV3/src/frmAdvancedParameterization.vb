@@ -18,20 +18,25 @@ Public Class frmAdvancedParameterization
         SerialPort.DataBits = 8
         SerialPort.Parity = IO.Ports.Parity.None
         SerialPort.StopBits = IO.Ports.StopBits.One
-        SerialPort.Open()
-        If SerialPort.IsOpen Then
-            SerialPort.Write("o")
-        End If
-        ' ReadExisting returns only what has arrived within these 200 ms. A later reply has no
-        ' "o:" in it and shows "-//-".
-        System.Threading.Thread.Sleep(200)
-        tmpStr = tmpStr & SerialPort.ReadExisting()
-        ' Null characters are removed before searching for the "o:" marker.
-        tmpStr = tmpStr.Replace(vbNullChar, "")
-        SerialPort.Write(ChrW(27))
-        ' Gives the ESC byte time to go out before the port is closed.
-        System.Threading.Thread.Sleep(50)
-        SerialPort.Close()
+        Try
+            SerialPort.Open()
+            If SerialPort.IsOpen Then
+                SerialPort.Write("o")
+            End If
+            ' ReadExisting returns only what has arrived within these 200 ms. A later reply has no
+            ' "o:" in it and shows "-//-".
+            System.Threading.Thread.Sleep(200)
+            tmpStr = tmpStr & SerialPort.ReadExisting()
+            ' Null characters are removed before searching for the "o:" marker.
+            tmpStr = tmpStr.Replace(vbNullChar, "")
+            SerialPort.Write(ChrW(27))
+            ' Gives the ESC byte time to go out before the port is closed.
+            System.Threading.Thread.Sleep(50)
+        Catch ex As Exception
+            ' Without the "o:" marker the values show "-//-".
+        Finally
+            If SerialPort.IsOpen Then SerialPort.Close()
+        End Try
 
         'Paramter auslesen
         Dim start As Integer = tmpStr.IndexOf("o:")
@@ -39,8 +44,8 @@ Public Class frmAdvancedParameterization
             'Muster gefunden
             tmpStr = RemoveSpaces(tmpStr.Substring(start + 2))
             ' Dividing by 64 drops the low six bits of the 16-bit raw value, so 65535 becomes
-            ' 1023. "/" gives a Double and CInt rounds it to the nearest integer.
-            Dim AIN1l As Integer = CInt(UInt16FromArray(tmpStr, 11) / 64)
+            ' 1023. "\" divides as integers and discards the remainder.
+            Dim AIN1l As Integer = CInt(UInt16FromArray(tmpStr, 11) \ 64)
 
             txtWegSollOBit.Text = AIN1l.ToString()
             ' 184 bits maps to 4 mA and 184 + 736 = 920 bits maps to 20 mA. For example, 552 bits
@@ -215,7 +220,10 @@ Public Class frmAdvancedParameterization
             s = InputBox(LanguageSupport.GetNLSString("INPUTVALUE") & vbNewLine & "-9 .. +9", LanguageSupport.GetNLSString("APPNAME"), TextBoxAINOffset.Text)
 
             ' Cancel returns an empty string and leaves the loop.
-            If String.IsNullOrEmpty(s) Then Exit Do
+            If String.IsNullOrEmpty(s) Then
+                TimerUpdate.Enabled = True
+                Exit Do
+            End If
 
             If Not Integer.TryParse(s, Offset) Or Offset < -9 Or Offset > 9 Then
                 MessageBox.Show(LanguageSupport.GetNLSString("INPUTVALUE") & vbNewLine & "-9 .. +9", LanguageSupport.GetNLSString("APPNAME"))
@@ -246,7 +254,10 @@ Public Class frmAdvancedParameterization
             TimerUpdate.Enabled = False
 
             s = InputBox(LanguageSupport.GetNLSString("INPUTVALUE") & vbNewLine & "-9 .. +9", LanguageSupport.GetNLSString("APPNAME"), TextBoxAINGain.Text)
-            If String.IsNullOrEmpty(s) Then Exit Do
+            If String.IsNullOrEmpty(s) Then
+                TimerUpdate.Enabled = True
+                Exit Do
+            End If
 
             If Not Integer.TryParse(s, Gain) Or Gain < -9 Or Gain > 9 Then
                 MessageBox.Show(LanguageSupport.GetNLSString("INPUTVALUE") & vbNewLine & "-9 .. +9", LanguageSupport.GetNLSString("APPNAME"))
