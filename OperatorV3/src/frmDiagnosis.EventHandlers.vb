@@ -77,18 +77,18 @@ Partial Public Class frmDiagnosis
                                                                              LanguageSupport.GetNLSString("PROTOCOLFILEFILTER"), PropertyLib.GetParameter("PROTOCOLFILE"))
             If sfd.ShowDialog(Me) = DialogResult.OK Then
                 SaveProtocoll(sfd.FileName)
-            End If
-            If FileIO.FileSystem.FileExists(sfd.FileName) Then
-                If m_bCombinedSensor Then
-                    Dim FilePathEM6 As String = sfd.FileName.Replace(".DIAG", ".EM6")
-                    ' The port is closed and the view timer stopped while the EM6 data is read;
-                    ' both are restored afterwards.
-                    SerialPort.Close()
-                    UpdateViewTimer.Enabled = False
-                    frmEM6Data.ReadData(FilePathEM6) 'Reads the EM6 data
-                    frmEM6Data.Dispose()  'Closes the form
-                    SerialPort.Open()
-                    UpdateViewTimer.Enabled = True
+                If FileIO.FileSystem.FileExists(sfd.FileName) Then
+                    If m_bCombinedSensor Then
+                        Dim FilePathEM6 As String = sfd.FileName.Replace(".DIAG", ".EM6")
+                        ' The port is closed and the view timer stopped while the EM6 data is read;
+                        ' both are restored afterwards.
+                        SerialPort.Close()
+                        UpdateViewTimer.Enabled = False
+                        frmEM6Data.ReadData(FilePathEM6) 'Reads the EM6 data
+                        frmEM6Data.Dispose()  'Closes the form
+                        SerialPort.Open()
+                        UpdateViewTimer.Enabled = True
+                    End If
                 End If
             End If
         Else 'Manufacturing versions need a different handling
