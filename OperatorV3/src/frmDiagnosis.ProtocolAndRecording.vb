@@ -172,6 +172,7 @@ Partial Public Class frmDiagnosis
                     MsgBox(LanguageSupport.GetNLSString("TABSNOTSAVED") & vbCrLf & sErrorTestNames, MsgBoxStyle.Exclamation)
                 End If
                 If sw IsNot Nothing Then sw.Close()
+                SaveProtocoll = True
             Catch ex As Exception
                 frmWait.ProgressBar.Style = ProgressBarStyle.Continuous
                 MsgBox(LanguageSupport.GetNLSString("WRITEFILEFAILED") & vbCrLf & ex.Message, MsgBoxStyle.Critical)
@@ -303,7 +304,7 @@ Partial Public Class frmDiagnosis
                     ' The clock time is the start date plus the millisecond offset. For example, a
                     ' start of 10:00:00.000 with an offset of 1500 gives 10:00:01.500.
                     Dim d As Date = New Date(m_dStartDate.Ticks + m_iTimeStamp(i) * TimeSpan.TicksPerMillisecond)
-                    sw.WriteLine(Format(d, "hh:mm:ss:fff") & ";" & m_iRecordedPosition(i) & ";" & m_iRecordedPositionKorr(i) & ";" & m_iRecordedTorque(i) & ";" & m_iRecordedTorqueKorr(i) & ";")
+                    sw.WriteLine(Format(d, "HH:mm:ss:fff") & ";" & m_iRecordedPosition(i) & ";" & m_iRecordedPositionKorr(i) & ";" & m_iRecordedTorque(i) & ";" & m_iRecordedTorqueKorr(i) & ";")
                 Next
                 MsgBox(LanguageSupport.GetNLSString("SAVESUCCESFULL"), MsgBoxStyle.Information)
                 Exit While
