@@ -225,6 +225,7 @@ Public Class frmEM6Data
         '--- Open the device ports
         If OpenPort() = False Then
             MessageBox.Show(TerminalCtrl1.GetErrorText(), GetNLSString("APPNAME"), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            AbortOperation()
             Exit Sub
         End If
 
@@ -257,6 +258,7 @@ Public Class frmEM6Data
             StopTimeout()
             LogOperation("DMC14 " & GetNLSString("EM6_BOARDFOUND"), 0)
             StartThread(200, opStep.opCmdDialThrough)
+            lRetry = 0
         End If
 
     End Sub
@@ -319,7 +321,7 @@ Public Class frmEM6Data
 
     Private Sub ResReadMdNorm(ByVal s As String)
         '--- Returned value "s:<MD major>.<MD minor>[,<Sensor major>.<Sensor minor>]
-        If (s.Substring(0, 2) = "s:") Then
+        If (s.StartsWith("s:")) Then
             StopTimeout()
             sNormMd = s.Substring(2)
             LogOperation(GetNLSString("EM6_SENSORNORMREAD") & " //" & s & "//", 0)
@@ -524,10 +526,10 @@ Public Class frmEM6Data
             Exit Sub
         End Try
 
-        ' sNormMd must hold at least 12 characters. Only the first 12 are kept, followed by the
+        ' sNormMd is padded with spaces to at least 12 characters. Only the first 12 are kept, followed by the
         ' four bases as three digits each. Example: C100=64, C50=96, O50=160, O100=192 append
         ' "064096160192".
-        sNormMd = sNormMd.Substring(0, 12) & Format(cB, "000") & Format(cB50, "000") & Format(oB, "000") & Format(oB100, "000")
+        sNormMd = sNormMd.PadRight(12).Substring(0, 12) & Format(cB, "000") & Format(cB50, "000") & Format(oB, "000") & Format(oB100, "000")
 
         LogOperation(GetNLSString("EM6_EEPROMCHECKSUMOK"), 0)
         StartThread(200, opStep.opCmdReadFWVersion)
@@ -548,7 +550,7 @@ Public Class frmEM6Data
 
         StopTimeout()
 
-        If (s.Substring(0, 2) <> "v:") Then
+        If (Not s.StartsWith("v:")) Then
             If (lRetry < lRetryLimit) Then
                 lRetry += 1
                 StartThread(500, opStep.opCmdReadFWVersion)
@@ -589,7 +591,7 @@ Public Class frmEM6Data
                     index += 1
                     sNewEM6 = sFilename & "_" & index & ".EM6"
                 Loop Until FileIO.FileSystem.FileExists(sNewEM6) = False
-                If MsgBox(GetNLSString("OVERWRITEFILE") & sEM6 & GetNLSString("OVERWRITEFILE2") & sNewEM6 & "?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.Critical) = MsgBoxResult.Yes Then
+                If MsgBox(GetNLSString("OVERWRITEFILE") & sEM6 & GetNLSString("OVERWRITEFILE2") & sNewEM6 & "?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     sEM6 = sNewEM6
                 Else
                     AbortOperation()

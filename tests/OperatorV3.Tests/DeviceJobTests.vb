@@ -305,6 +305,7 @@ Public Class DeviceJobTests
         Next
 
         Assert.Equal("s:1.00,1.00 064096160192", CheckEeprom(abGood))
+        Assert.Equal("1.00        064096160192", CheckEeprom(abGood, "1.00"))   ' the norm's short form, without the sensor's
         Assert.Equal(GetNLSString("EM6_ERRORCHECKSUM") & " #3", CheckEeprom(abBad))
         Assert.Equal(GetNLSString("EM6_ERRORCHECKSUM") & " #1", CheckEeprom(abEmpty))
     End Sub
@@ -360,11 +361,11 @@ Public Class DeviceJobTests
     End Function
 
     ''' <summary>Runs frmEM6Data's EEPROM check on an image; returns the norm line with the bases, or the last log line.</summary>
-    Private Shared Function CheckEeprom(ab() As Byte) As String
+    Private Shared Function CheckEeprom(ab() As Byte, Optional sNorm As String = "s:1.00,1.00 ") As String
         Using f As New frmEM6Data
             Dim t As Type = GetType(frmEM6Data)
             Array.Copy(ab, CType(t.GetField("EEPData", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Byte()), 256)
-            t.GetField("sNormMd", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, "s:1.00,1.00 ")
+            t.GetField("sNormMd", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, sNorm)
             t.GetMethod("CmdCheckEM6EEP", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
             Dim sLast As String = f.ListView1.Items(f.ListView1.Items.Count - 1).Text
             If sLast <> GetNLSString("EM6_EEPROMCHECKSUMOK") Then Return sLast
