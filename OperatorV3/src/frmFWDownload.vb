@@ -197,6 +197,7 @@ FirmwareDownloadExit:
         OK_Button.Enabled = False
 
         m_bSuccess = False
+        m_bCancel = False
         ProgressBar1.Value = 0
         ProgressBar2.Value = 0
 
