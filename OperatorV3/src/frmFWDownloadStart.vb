@@ -103,6 +103,7 @@ Public Class frmFWDownloadStart
             If (nRetVal <> 0) Then
                 MessageBox.Show(GetNLSString("ISPINITFAILED") & vbNewLine & "Code: " & nRetVal.ToString, GetNLSString("APPNAME"), MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Me.Close()
+                Exit Sub
             End If
 
         Catch ex As Exception
@@ -119,6 +120,7 @@ Public Class frmFWDownloadStart
         If nRetVal = 0 Then
             bResult = True
             Me.Close()
+            Exit Sub
         End If
 
         TerminalCtrl.DeviceName = PropertyLib.GetParameter("COMMUNICATIONPORT")
@@ -130,6 +132,7 @@ Public Class frmFWDownloadStart
         If TerminalCtrl.OpenDevice = 0 Then
             MessageBox.Show(TerminalCtrl.GetErrorText, GetNLSString("APPNAME"), MessageBoxButtons.OK, MessageBoxIcon.Error)
             Me.Close()
+            Exit Sub
         End If
         timThread.Enabled = True
         timTimeout.Enabled = True
