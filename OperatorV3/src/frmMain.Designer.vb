@@ -204,7 +204,7 @@ Partial Class frmMain
         '
         Me.tsiParameterDownload.Image = CType(resources.GetObject("tsiParameterDownload.Image"), System.Drawing.Image)
         Me.tsiParameterDownload.Name = "tsiParameterDownload"
-        Me.tsiParameterDownload.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.N), System.Windows.Forms.Keys)
+        Me.tsiParameterDownload.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.L), System.Windows.Forms.Keys)
         Me.tsiParameterDownload.Size = New System.Drawing.Size(240, 26)
         Me.tsiParameterDownload.Tag = "MNUACTUATORPARAMDOWNLOAD"
         Me.tsiParameterDownload.Text = "Parameter &download..."
