@@ -54,7 +54,7 @@ Public Class frmParameterTransfer
 
             ' Refreshes the bar and pumps messages at most every 250 ms. iActualTime starts at 0,
             ' so the first element normally triggers a refresh.
-            If Environment.TickCount - iActualTime > 250 Then
+            If Environment.TickCount < iActualTime OrElse Environment.TickCount - iActualTime > 250 Then
                 iActualTime = Environment.TickCount
                 ' Shows the zero-based index of the element being sent, so the bar stays one
                 ' behind until it is set to Maximum after the loop.
@@ -155,12 +155,14 @@ Public Class frmParameterTransfer
         End If
 
         'Start download
-        DownloadFile(FileName)
+        Try
+            DownloadFile(FileName)
+        Finally
+            'close connection to target
+            m_coDMC14.Close()
 
-        'close connection to target
-        m_coDMC14.Close()
-
-        OK_Button.Enabled = True
+            OK_Button.Enabled = True
+        End Try
     End Sub
 
     Public Sub Upload(ByVal FileName As String)
@@ -203,12 +205,14 @@ Public Class frmParameterTransfer
         End If
 
         'Start upload
-        UploadFile(FileName)
+        Try
+            UploadFile(FileName)
+        Finally
+            'close connection to target
+            m_coDMC14.Close()
 
-        'close connection to target
-        m_coDMC14.Close()
-
-        OK_Button.Enabled = True
+            OK_Button.Enabled = True
+        End Try
     End Sub
 
     ''' <summary>
