@@ -339,7 +339,7 @@ Module LanguageSupport
             '//////////////////////////////////////////////////////////////////////////
             '// ToolStrip
             '//////////////////////////////////////////////////////////////////////////
-        ElseIf TypeOf obj Is ToolStrip Then
+        ElseIf TypeOf obj Is ToolStrip AndAlso Not TypeOf obj Is StatusStrip Then
             Dim tsi As ToolStrip = obj
             If Not tsi.Tag Is Nothing Then
                 tsi.Text = GetTAGString(tsi.Tag.ToString)
@@ -681,7 +681,7 @@ Module LanguageSupport
         Dim strTemp As String
         strTemp = strText
         iLoc = iWidth
-        Do While strTemp.Length >= iLoc
+        Do While strTemp.Length > iLoc
             ' Searches backward from index iLoc for a space and replaces it with CRLF, which
             ' lengthens the text by one character. The next limit lies iWidth further on. Example
             ' with width 100: a 150-character text with a space at index 95 gets a line break
@@ -692,10 +692,10 @@ Module LanguageSupport
                 If strChar = " " Then
                     strTemp = strTemp.Remove(iChar, 1)
                     strTemp = strTemp.Insert(iChar, vbCrLf)
-                    iLoc = iLoc + iWidth
                     Exit For
                 End If
             Next
+            iLoc = iLoc + iWidth
         Loop
         WordWrap = strTemp
     End Function

@@ -1,3 +1,4 @@
+Imports System.Windows.Forms
 Imports Microsoft.Win32
 Imports PropertyLibrary
 
@@ -30,5 +31,58 @@ Public Class PropertyLibraryTests
             Directory.Delete(sDir, True)
         End Try
     End Sub
+    ''' <summary>
+    ''' The options dialog shows a parameter's description as its tooltip, wrapped at 100 characters;
+    ''' a text with no space to break at (here a path) is shown as it is.
+    ''' </summary>
+    <Fact>
+    Public Sub OptionsDialogShowsADescriptionWithoutSpaces()
+        Assert.True(ShowOptionsDialog(
+            "<Parameter ID=""REPORTS"" Label=""Reports"" DataType=""String"" EditType=""StringEdit"" DefaultValue=""C:\Reports"" @REG REGVALUE=""Reports""><Description Label=""{REPORTSTIP}"" /></Parameter>",
+            "\\fileserver\service\" & String.Join("\", Enumerable.Repeat("drive-controller-reports", 5)), Sub(f, sSubKey) Return), "the options dialog hangs")
+    End Sub
+
+    ''' <summary>
+    ''' Shows the options dialog of a folder with a language parameter and the given one (its registry
+    ''' place written where it says @REG), and a dictionary with the text REPORTSTIP, on a UI thread of
+    ''' its own; runs an action on the open dialog and closes it. False when it is not closed in time.
+    ''' </summary>
+    Private Shared Function ShowOptionsDialog(sParameter As String, sTip As String, valAct As Action(Of Form, String)) As Boolean
+        Dim sDir As String = Path.Combine(Path.GetTempPath(), "pltest" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(sDir)
+        Dim sSubKey As String = "Software\OperatorV3.Tests\" & Path.GetFileName(sDir)
+        Dim sFile As String = Path.Combine(sDir, "Options.xml")
+        Dim sDictionary As String = Path.Combine(sDir, "Dictionary.xml")
+        File.WriteAllText(sFile, ("<root><Options><Folder ID=""General"" Label=""General""><Children>" &
+            "<Parameter ID=""LANGUAGE"" Label=""Language"" DataType=""String"" EditType=""StringEdit"" DefaultValue=""1033"" @REG REGVALUE=""Language"" />" &
+            sParameter & "</Children></Folder></Options><localization Source="""" /></root>").Replace("@REG", "REGHKEYROOT=""HKEY_CURRENT_USER"" REGSUBKEY=""" & sSubKey & """"))
+        File.WriteAllText(sDictionary,
+            "<root><languages><language lcid=""1033"" code=""en"">English</language></languages><texts><text key=""REPORTSTIP""><locale code=""en"">" &
+            sTip & "</locale></text></texts></root>")
+        Dim bShown As Boolean = False
+        Dim tDialog As New Threading.Thread(
+            Sub()
+                Dim tmr As New Timer With {.Interval = 200}
+                AddHandler tmr.Tick, Sub()
+                                         Dim f As Form = Application.OpenForms.OfType(Of frmPropertyDialog)().FirstOrDefault()
+                                         If f Is Nothing OrElse bShown Then Return
+                                         bShown = True
+                                         valAct(f, sSubKey)
+                                         f.Close()
+                                     End Sub
+                tmr.Start()
+                Call New PropertyLibrary.PropertyLib(sFile, sDictionary).ShowPropertyDlg(IntPtr.Zero, "General")
+                tmr.Dispose()
+            End Sub)
+        tDialog.SetApartmentState(Threading.ApartmentState.STA)
+        tDialog.IsBackground = True
+        tDialog.Start()
+        Try
+            Return tDialog.Join(30000) AndAlso bShown
+        Finally
+            Registry.CurrentUser.DeleteSubKeyTree(sSubKey, False)
+            Directory.Delete(sDir, True)
+        End Try
+    End Function
 
 End Class
