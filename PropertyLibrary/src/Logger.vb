@@ -71,7 +71,12 @@ Public Class Logger
         Dim lvNewLogEvent As LogEvent
         lvNewLogEvent.m_sLogMessage = valText
         lvNewLogEvent.m_eLogType = valType
-        m_coLogEventList.Add(lvNewLogEvent)
+        SyncLock m_coLogEventList
+            m_coLogEventList.Add(lvNewLogEvent)
+            If m_coLogEventList.Count > CONST_LOGFILELINECOUNT Then
+                m_coLogEventList.RemoveAt(0)
+            End If
+        End SyncLock
         ' The list view and the message box need both this argument and DisplayMessages to be
         ' True. The log file is written regardless.
         valDisplayMessages = valDisplayMessages And m_bDisplayMessages
