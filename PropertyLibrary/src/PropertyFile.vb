@@ -146,6 +146,7 @@ Public Class PropertyFile
 
     Public Sub CreateNewFile()
         m_coFolderList.Clear()
+        m_coHiddenFolder = Nothing
         m_coRootNode.Nodes.Clear()
         ' Also renames the root node through the FileName setter.
         FileName = "New File"
@@ -171,6 +172,7 @@ Public Class PropertyFile
         ' The tree is cleared before parsing, so a parse error leaves the folders read so far in
         ' place. A missing file returns earlier and keeps the current content.
         m_coFolderList.Clear()
+        m_coHiddenFolder = Nothing
         m_coRootNode.Nodes.Clear()
 
         Try
@@ -223,6 +225,7 @@ Public Class PropertyFile
             Me.FileName = valFileName
             ' Reset because AddFolder set FileChanged while parsing.
             Me.FileChanged = False
+            LoadFromFile = True
         Catch exc As Exception
             If exc.Message = "" Then
                 Log("LoadFromFile", "File parsing error occured!", EventType.HardFail)
@@ -276,6 +279,7 @@ Public Class PropertyFile
 
             Me.FileName = valFileName
             Me.FileChanged = False
+            SaveToFile = True
         Catch exc As Exception
             If exc.Message = "" Then
                 Log("SaveToFile", "File saving error occured!", EventType.HardFail)
@@ -447,6 +451,9 @@ Public Class PropertyFile
     Private Sub AddFolder(ByVal valPropertyFolder As PropertyFolder, ByVal valFolderNode As Xml.XmlNode)
         Dim oNewFolder As PropertyFolder = AddFolder(GetAttributeValue(CONST_ATTRIBUTE_ID, valFolderNode, True), _
                 GetAttributeValue(CONST_ATTRIBUTE_LABEL, valFolderNode, True), valPropertyFolder)
+        If oNewFolder Is Nothing Then
+            Exit Sub
+        End If
 
         Dim oChildrenNode As Xml.XmlNode = GetLowerNode(CONST_NODE_CHILDREN, valFolderNode)
         If Not oChildrenNode Is Nothing Then
@@ -542,10 +549,14 @@ Public Class PropertyFile
 
             ' TopNode is Nothing for an empty tree without the root node; the folders are then
             ' added at the top level.
-            DrawFoldersToTreeview(valTreeView, valTreeView.TopNode, m_coFolderList, valTreeViewDisplayMode)
+            Dim oTopNode As TreeNode = valTreeView.TopNode
+            If (valTreeViewDisplayMode And TreeViewDisplayMode.All) > 0 Then
+                oTopNode = m_coRootNode
+            End If
+            DrawFoldersToTreeview(valTreeView, oTopNode, m_coFolderList, valTreeViewDisplayMode)
 
             If (valTreeViewDisplayMode And TreeViewDisplayMode.All) > 0 Then
-                DrawLokalizationToTreeview(valTreeView.TopNode)
+                DrawLokalizationToTreeview(m_coRootNode)
             End If
 
         End If
