@@ -264,8 +264,8 @@ Public Class PropertyFolder
     End Sub
 
     Public Sub Refresh()
-        ' Chooses the icons from the label and copies them to every registered copy.
-        If m_sLabel = "HIDDEN" Then
+        ' Chooses the icons from the ID and copies them to every registered copy.
+        If m_sID = "HIDDEN" Then
             m_coNode.ImageKey = "Hidden"
             m_coNode.SelectedImageKey = "SelHidden"
         Else
