@@ -413,7 +413,6 @@ Public Class PropertyParameter
         Me.ID = CStr(valGridView.Rows(valRowIndex).Cells(0).Value)
         Me.Label = CStr(valGridView.Rows(valRowIndex).Cells(1).Value)
         Me.DataType = CStr(valGridView.Rows(valRowIndex).Cells(2).Value)
-        Me.EditType = CStr(valGridView.Rows(valRowIndex).Cells(3).Value)
         Me.DefaultValue = CStr(valGridView.Rows(valRowIndex).Cells(4).Value)
         Me.MaxLen = CStr(valGridView.Rows(valRowIndex).Cells(5).Value)
         Me.MaxVal = CStr(valGridView.Rows(valRowIndex).Cells(6).Value)
@@ -423,6 +422,7 @@ Public Class PropertyParameter
         Me.REGVALUE = CStr(valGridView.Rows(valRowIndex).Cells(10).Value)
         Me.Source = CStr(valGridView.Rows(valRowIndex).Cells(11).Value)
         Me.Description = CStr(valGridView.Rows(valRowIndex).Cells(12).Value)
+        Me.EditType = CStr(valGridView.Rows(valRowIndex).Cells(3).Value)
     End Sub
 
     ''' <summary>
