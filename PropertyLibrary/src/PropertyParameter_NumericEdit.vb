@@ -44,25 +44,40 @@ Public Class PropertyParameter_NumericEdit
 
     ''' <summary>
     ''' Setting Text here raises TextChanged again, and the second pass sees an in-range value and
-    ''' stops. Every keystroke is clamped, so with MinVal 10 a first typed "5" becomes "10" at once.
+    ''' stops. While the box has focus only the maximum is clamped; the minimum is applied on Leave.
     ''' </summary>
     Private Sub TextBoxInput_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxInput.TextChanged
         If Me.m_coParameter.MinVal <> "" Then
             If Me.TextBoxInput.Text = "" Then
                 Me.TextBoxInput.Text = Me.m_coParameter.MinVal
-            ElseIf CDbl(Me.TextBoxInput.Text) < CDbl(Me.m_coParameter.MinVal) Then
+            ElseIf Not Me.TextBoxInput.Focused AndAlso CDbl(Me.TextBoxInput.Text) < CDbl(Me.m_coParameter.MinVal) Then
                 Me.TextBoxInput.Text = Me.m_coParameter.MinVal
             End If
 
         End If
         ' With MaxVal "100", typing "250" ends as "100".
         If Me.m_coParameter.MaxVal <> "" Then
-            If CDbl(Me.TextBoxInput.Text) > CDbl(Me.m_coParameter.MaxVal) Then
+            If Me.TextBoxInput.Text <> "" AndAlso CDbl(Me.TextBoxInput.Text) > CDbl(Me.m_coParameter.MaxVal) Then
                 Me.TextBoxInput.Text = Me.m_coParameter.MaxVal
             End If
         End If
     End Sub
+
+    Private Sub TextBoxInput_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxInput.Leave
+        If Me.m_coParameter.MinVal <> "" AndAlso Me.TextBoxInput.Text <> "" AndAlso CDbl(Me.TextBoxInput.Text) < CDbl(Me.m_coParameter.MinVal) Then
+            Me.TextBoxInput.Text = Me.m_coParameter.MinVal
+        End If
+    End Sub
 #End Region
+
+    ''' <summary>
+    ''' Enter can click the dialog's OK button while the box still has focus, so the minimum is
+    ''' applied here too before the value is written.
+    ''' </summary>
+    Public Overrides Function Save() As Boolean
+        Call TextBoxInput_Leave(Me, EventArgs.Empty)
+        Return MyBase.Save()
+    End Function
 
     Private Sub PropertyParameter_NumericEdit_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If (Not Me.DesignMode) Then

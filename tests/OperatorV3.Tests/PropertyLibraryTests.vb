@@ -43,6 +43,35 @@ Public Class PropertyLibraryTests
     End Sub
 
     ''' <summary>
+    ''' A number typed digit by digit into a box with a minimum is taken as typed; the minimum is
+    ''' applied when the box is left or its value is written.
+    ''' </summary>
+    <Fact>
+    Public Sub OptionsDialogTakesATypedNumberAndKeepsItsMinimum()
+        Dim asTyped As New List(Of String)
+        Dim sStored As String = Nothing
+        Assert.True(ShowOptionsDialog(
+            "<Parameter ID=""OSC"" Label=""Oscillator"" DataType=""Integer"" EditType=""NumericEdit"" DefaultValue=""12000"" MINVAL=""1000"" MAXVAL=""30000"" @REG REGVALUE=""Osc"" />", "",
+            Sub(f, sSubKey)
+                Dim tb As Control = f.Controls.Find("TextBoxInput", True).Single(Function(c) c.Text = "12000")
+                Dim oView As Control = tb.Parent
+                While Not TypeOf oView Is PropertyParameter_NumericEdit
+                    oView = oView.Parent
+                End While
+                tb.Focus()
+                For Each sText As String In {"1", "15", "150", "1500", "15000"}
+                    tb.Text = sText
+                    asTyped.Add(tb.Text)
+                Next
+                tb.Text = "5"
+                CType(oView, PropertyParameter_NumericEdit).Save()
+                sStored = CStr(Registry.GetValue("HKEY_CURRENT_USER\" & sSubKey, "Osc", ""))
+            End Sub))
+        Assert.Equal({"1", "15", "150", "1500", "15000"}, asTyped)
+        Assert.Equal("1000", sStored)
+    End Sub
+
+    ''' <summary>
     ''' Shows the options dialog of a folder with a language parameter and the given one (its registry
     ''' place written where it says @REG), and a dictionary with the text REPORTSTIP, on a UI thread of
     ''' its own; runs an action on the open dialog and closes it. False when it is not closed in time.
