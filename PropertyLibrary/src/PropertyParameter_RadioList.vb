@@ -26,10 +26,11 @@ Public Class PropertyParameter_RadioList
         Set(ByVal Value As String)
             For Each sValue As PropertyLibrary.PropertyParameter_ListModel.PropertyListItem In m_coListItems
                 If sValue.Value = Value Then
-                    ' The item index is used as the button index, which holds only under the
-                    ' alignment noted on m_coRadioList. Checking a button unchecks the others in
-                    ' this control.
-                    Me.m_coRadioList(Me.m_coListItems.IndexOf(sValue)).Checked = True
+                    ' The button index is the item's index among the items that have a button.
+                    ' Checking a button unchecks the others in this control.
+                    If sValue.Label <> "" Then
+                        Me.m_coRadioList(Me.GetButtonItems().IndexOf(sValue)).Checked = True
+                    End If
                 End If
             Next
         End Set
@@ -106,13 +107,18 @@ Public Class PropertyParameter_RadioList
         Return iRetVal
     End Function
 
+    Private Function GetButtonItems() As List(Of PropertyLibrary.PropertyParameter_ListModel.PropertyListItem)
+        ' The items that got a button, in button order.
+        Return m_coListItems.FindAll(Function(oItem As PropertyLibrary.PropertyParameter_ListModel.PropertyListItem) oItem.Label <> "")
+    End Function
+
     Public Overrides Function Save() As Boolean
         Dim bRetVal As Boolean = False
         If m_coListItems.Count >= m_coRadioList.Count Then
             Try
                 ' With no button checked the index is -1, so the exception is swallowed, nothing
                 ' is written and False is returned.
-                Registry.SetValue(Me.m_coParameter.REGHKEYROOT & "\" & Me.m_coParameter.REGSUBKEY, Me.m_coParameter.REGVALUE, m_coListItems(Me.GetSelectedRadioButtonIndex).Value)
+                Registry.SetValue(Me.m_coParameter.REGHKEYROOT & "\" & Me.m_coParameter.REGSUBKEY, Me.m_coParameter.REGVALUE, Me.GetButtonItems()(Me.GetSelectedRadioButtonIndex).Value)
                 bRetVal = True
             Catch
             End Try
