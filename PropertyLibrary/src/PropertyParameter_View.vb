@@ -57,10 +57,11 @@ Partial Public Class PropertyParameter_View
         Dim coBRect As Rectangle = New Rectangle(0, 0, Me.Width, Me.Height)
         ' The gradient spans the whole control, not just the title panel, running left to right
         ' from ControlLightLight to Control.
-        Dim coLGrBrush As New System.Drawing.Drawing2D.LinearGradientBrush(coBRect, System.Drawing.SystemColors.ControlLightLight, System.Drawing.SystemColors.Control, Drawing2D.LinearGradientMode.Horizontal)
+        Using coLGrBrush As New System.Drawing.Drawing2D.LinearGradientBrush(coBRect, System.Drawing.SystemColors.ControlLightLight, System.Drawing.SystemColors.Control, Drawing2D.LinearGradientMode.Horizontal)
 
-        'BackColor muß weg, da hier nur das ParentPanele abgebildet werden soll.
-        e.Graphics.FillRectangle(coLGrBrush, coBRect)
+            'BackColor muß weg, da hier nur das ParentPanele abgebildet werden soll.
+            e.Graphics.FillRectangle(coLGrBrush, coBRect)
+        End Using
 
     End Sub
 
