@@ -39,7 +39,7 @@ Partial Public Class frmDiagnosis
             StopTime = Environment.TickCount
             strRet = ""
 
-            While ((Environment.TickCount - StopTime) < iTimeout)
+            While (((CLng(Environment.TickCount) - StopTime) And &HFFFFFFFFL) < iTimeout)
                 ' DoEvents keeps the form responsive while waiting, but lets other handlers run in
                 ' the middle of the handshake.
                 Application.DoEvents()
@@ -90,7 +90,7 @@ Partial Public Class frmDiagnosis
             StopTime = Environment.TickCount
             iTimeout = CInt(PropertyLib.GetParameter("COMMUNICATIONTIMEOUT"))
 
-            While ((Environment.TickCount - StopTime) < iTimeout)
+            While (((CLng(Environment.TickCount) - StopTime) And &HFFFFFFFFL) < iTimeout)
                 Application.DoEvents()
                 strRet = strRet & SerialPort.ReadExisting
                 iPosition = strRet.IndexOf("v:")
@@ -180,7 +180,7 @@ Partial Public Class frmDiagnosis
                     GetFinalPosition = True
                     Exit Function
                 End If
-            Loop Until (Environment.TickCount - StopTime) > iTimeout
+            Loop Until ((CLng(Environment.TickCount) - StopTime) And &HFFFFFFFFL) > iTimeout
 
             m_bCombinedSensor = False
             txtSignType.Text = LanguageSupport.GetNLSString("DIAG_SIGNUNKNOWN")

@@ -93,7 +93,7 @@ Public Class frmParameterTransfer
                     Return False
                 End If
 
-                If Environment.TickCount - iActualTime > 250 Then
+                If Environment.TickCount < iActualTime OrElse Environment.TickCount - iActualTime > 250 Then
                     iActualTime = Environment.TickCount
                     ProgressBar1.Value = coMC2File.m_coSubelements.IndexOf(coMC2Element)
                     Application.DoEvents()
