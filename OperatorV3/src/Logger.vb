@@ -1,6 +1,7 @@
 ''' <summary>
-''' Records every event in memory and, depending on the mode bits set for its event type, also shows
-''' it in the list view or a message box, or writes it to the log file.
+''' Records the last CONST_LOGFILELINECOUNT events in memory and, depending on the mode bits set
+''' for its event type, also shows it in the list view or a message box, or writes it to the log
+''' file.
 ''' </summary>
 Public Class Logger
 
@@ -71,9 +72,12 @@ Public Class Logger
         Dim eNewEvent As LogEvent
         eNewEvent.m_sLogMessage = valText
         eNewEvent.m_eLogType = valType
-        ' Every event is kept in this list whatever its mode, and nothing in this class removes
-        ' entries.
+        ' Every event is kept in this list whatever its mode; the oldest goes beyond
+        ' CONST_LOGFILELINECOUNT entries.
         m_coLogEventList.Add(eNewEvent)
+        If m_coLogEventList.Count > CONST_LOGFILELINECOUNT Then
+            m_coLogEventList.RemoveAt(0)
+        End If
         ' The instance flag can force display on but cannot suppress it.
         valDisplayMessages = valDisplayMessages Or m_bDisplayMessages
 

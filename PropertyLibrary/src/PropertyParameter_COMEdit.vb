@@ -96,7 +96,10 @@ Public Class PropertyParameter_COMEdit
                     coSerialFriendlyNames.Add(sPortName, sFriendlyName)
                 End If
             Next
+            oManagementObject.Dispose()
         Next
+        oCol.Dispose()
+        oSearcher.Dispose()
         Return coSerialFriendlyNames
     End Function
 
