@@ -72,8 +72,8 @@ Public Class Logger
         Dim eNewEvent As LogEvent
         eNewEvent.m_sLogMessage = valText
         eNewEvent.m_eLogType = valType
-        ' Every event is kept in this list whatever its mode; the oldest goes beyond
-        ' CONST_LOGFILELINECOUNT entries.
+        ' Every event is kept in this list whatever its mode; past CONST_LOGFILELINECOUNT entries
+        ' the oldest is dropped.
         m_coLogEventList.Add(eNewEvent)
         If m_coLogEventList.Count > CONST_LOGFILELINECOUNT Then
             m_coLogEventList.RemoveAt(0)

@@ -61,8 +61,8 @@ Partial Public Class frmDiagnosis
     ''' </summary>
     Private m_dStartDate As Date
     ''' <summary>
-    ''' As an Integer this stamp has the same overflow limit as the counter. A difference taken
-    ''' across a wrap of the source value can come out negative.
+    ''' As an Integer this stamp has the same overflow limit as the counter. Offsets from it are
+    ''' taken modulo 2^32, so they stay right across a wrap of the tick count.
     ''' </summary>
     Private m_iStartStamp As Integer
 

@@ -526,9 +526,9 @@ Public Class frmEM6Data
             Exit Sub
         End Try
 
-        ' sNormMd is padded with spaces to at least 12 characters. Only the first 12 are kept, followed by the
-        ' four bases as three digits each. Example: C100=64, C50=96, O50=160, O100=192 append
-        ' "064096160192".
+        ' sNormMd is padded with spaces to at least 12 characters. Only the first 12 are kept,
+        ' followed by the four bases as three digits each. Example: C100=64, C50=96, O50=160,
+        ' O100=192 append "064096160192".
         sNormMd = sNormMd.PadRight(12).Substring(0, 12) & Format(cB, "000") & Format(cB50, "000") & Format(oB, "000") & Format(oB100, "000")
 
         LogOperation(GetNLSString("EM6_EEPROMCHECKSUMOK"), 0)

@@ -53,7 +53,8 @@ Public Class frmParameterTransfer
             End If
 
             ' Refreshes the bar and pumps messages at most every 250 ms. iActualTime starts at 0,
-            ' so the first element normally triggers a refresh.
+            ' so the first element normally triggers a refresh, as does a tick count below the
+            ' last one (negative after about 24.9 days of uptime).
             If Environment.TickCount < iActualTime OrElse Environment.TickCount - iActualTime > 250 Then
                 iActualTime = Environment.TickCount
                 ' Shows the zero-based index of the element being sent, so the bar stays one

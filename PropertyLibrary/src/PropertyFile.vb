@@ -547,8 +547,8 @@ Public Class PropertyFile
                 End If
             End If
 
-            ' TopNode is Nothing for an empty tree without the root node; the folders are then
-            ' added at the top level.
+            ' With All the folders go under the root node added above; otherwise under TopNode,
+            ' which is Nothing for an empty tree, so the folders are added at the top level.
             Dim oTopNode As TreeNode = valTreeView.TopNode
             If (valTreeViewDisplayMode And TreeViewDisplayMode.All) > 0 Then
                 oTopNode = m_coRootNode

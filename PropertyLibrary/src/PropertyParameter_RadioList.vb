@@ -4,8 +4,8 @@ Imports Microsoft.Win32
 Public Class PropertyParameter_RadioList
     Inherits PropertyLibrary.PropertyParameter_View
     ''' <summary>
-    ''' Holds one button per list item with a non-empty Label. While every Label is non-empty, index
-    ''' i here matches index i in m_coListItems.
+    ''' Holds one button per list item with a non-empty Label, in the order GetButtonItems returns
+    ''' those items.
     ''' </summary>
     Private m_coRadioList As List(Of RadioButton)
     Private m_coListItems As List(Of PropertyLibrary.PropertyParameter_ListModel.PropertyListItem)
@@ -24,12 +24,12 @@ Public Class PropertyParameter_RadioList
             End If
         End Get
         Set(ByVal Value As String)
-            For Each sValue As PropertyLibrary.PropertyParameter_ListModel.PropertyListItem In m_coListItems
-                If sValue.Value = Value Then
+            For Each oListItem As PropertyLibrary.PropertyParameter_ListModel.PropertyListItem In m_coListItems
+                If oListItem.Value = Value Then
                     ' The button index is the item's index among the items that have a button.
                     ' Checking a button unchecks the others in this control.
-                    If sValue.Label <> "" Then
-                        Me.m_coRadioList(Me.GetButtonItems().IndexOf(sValue)).Checked = True
+                    If oListItem.Label <> "" Then
+                        Me.m_coRadioList(Me.GetButtonItems().IndexOf(oListItem)).Checked = True
                     End If
                 End If
             Next
@@ -52,14 +52,14 @@ Public Class PropertyParameter_RadioList
         m_coListItems = (CType(m_coParameter, PropertyParameter_ListModel)).ListItems
         m_coRadioList = New List(Of RadioButton)
         Dim coRadioButton As RadioButton
-        For Each phrase As PropertyLibrary.PropertyParameter_ListModel.PropertyListItem In m_coListItems
+        For Each oListItem As PropertyLibrary.PropertyParameter_ListModel.PropertyListItem In m_coListItems
             ' Items with an empty Label get no button.
-            If phrase.Label <> "" Then
+            If oListItem.Label <> "" Then
                 coRadioButton = New RadioButton()
                 coRadioButton.Parent = Me
                 coRadioButton.Dock = Windows.Forms.DockStyle.Top
                 coRadioButton.AutoSize = True
-                coRadioButton.Text = phrase.Label
+                coRadioButton.Text = oListItem.Label
                 ' Each new button moves to the front, so it docks below those added before it. The
                 ' buttons stack top to bottom in list order.
                 coRadioButton.BringToFront()
