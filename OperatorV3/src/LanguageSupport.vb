@@ -55,8 +55,8 @@ Module LanguageSupport
                 ' name.
                 Languages(index).text = xmlIterator.Current.ToString() ' Get text in NLS file
                 Languages(index).dimid = CONST_DIMID_DEFAULT
-                Dim parsedDimid As Integer
-                If Integer.TryParse(xmlIterator.Current.GetAttribute("dimid", ""), parsedDimid) Then Languages(index).dimid = parsedDimid
+                Dim iDimid As Integer
+                If Integer.TryParse(xmlIterator.Current.GetAttribute("dimid", ""), iDimid) Then Languages(index).dimid = iDimid
             Next
 
         Catch ex As Exception

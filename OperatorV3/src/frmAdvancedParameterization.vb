@@ -45,7 +45,7 @@ Public Class frmAdvancedParameterization
             tmpStr = RemoveSpaces(tmpStr.Substring(start + 2))
             ' Dividing by 64 drops the low six bits of the 16-bit raw value, so 65535 becomes
             ' 1023. "\" divides as integers and discards the remainder.
-            Dim AIN1l As Integer = CInt(UInt16FromArray(tmpStr, 11) \ 64)
+            Dim AIN1l As Integer = UInt16FromArray(tmpStr, 11) \ 64
 
             txtWegSollOBit.Text = AIN1l.ToString()
             ' 184 bits maps to 4 mA and 184 + 736 = 920 bits maps to 20 mA. For example, 552 bits
