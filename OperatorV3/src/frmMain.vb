@@ -158,13 +158,13 @@ Public Class frmMain
             End
         End If
         ' Sprache ermitteln - sHKCU
-        sTempLanguageID = MyRegistry.RegReadValue("Language", "1033")
+        sTempLanguageID = MyRegistry.RegReadValue("Language", LanguageSupport.CONST_LCID_DEFAULT)
 
         ' Wenn Sprache nicht im Dictionary-File steht, dann Default-Language eintragen
         If Not LanguageSupport.IsLanguageAvailable(sDictionaryFile, sTempLanguageID) Then
             ' The invalid id is replaced and written back, so the next start does not warn again.
             MsgBox("Illegal language id. Resetting to default!")
-            sTempLanguageID = "1033"
+            sTempLanguageID = LanguageSupport.CONST_LCID_DEFAULT
             MyRegistry.RegWriteValue("Language", sTempLanguageID)
         End If
 
