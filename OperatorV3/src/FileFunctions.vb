@@ -26,6 +26,7 @@ Module FileFunctions
             Dim sw As StreamWriter = Nothing
             Try
                 sr = New StreamReader(valFileName, True)
+                ' CurrentEncoding tells the byte order mark's encoding only after the first read.
                 sr.Peek()
                 sw = New StreamWriter(sTempFile, False, sr.CurrentEncoding)
                 Dim pa_s_Lines() As String = sr.ReadToEnd.Split(vbLf)

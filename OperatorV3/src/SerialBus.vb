@@ -285,6 +285,7 @@ Public Class SerialBus
         Try
             If Not m_eBusMode = SerialBusMode.EmulationBusMode Then  'erweiterte Funktion: Emulation statt ComPort
                 If Me.IsOpen() Then
+                    ' BaseStream throws once the port is closed, so it is taken first.
                     Dim coStream As Stream = BaseStream
                     MyBase.Close()
                     ' Restores what Open suppressed.

@@ -422,6 +422,7 @@ Public Class PropertyParameter
         Me.REGVALUE = CStr(valGridView.Rows(valRowIndex).Cells(10).Value)
         Me.Source = CStr(valGridView.Rows(valRowIndex).Cells(11).Value)
         Me.Description = CStr(valGridView.Rows(valRowIndex).Cells(12).Value)
+        ' Last, since setting EditType replaces this parameter by a copy of the fields set above.
         Me.EditType = CStr(valGridView.Rows(valRowIndex).Cells(3).Value)
     End Sub
 

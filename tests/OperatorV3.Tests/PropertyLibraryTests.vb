@@ -31,6 +31,7 @@ Public Class PropertyLibraryTests
             Directory.Delete(sDir, True)
         End Try
     End Sub
+
     ''' <summary>
     ''' The options dialog shows a parameter's description as its tooltip, wrapped at 100 characters;
     ''' a text with no space to break at (here a path) is shown as it is.
