@@ -170,7 +170,7 @@ Public Class DMC14Module
                     End If
                     ' Only a timeout ends an unfinished attempt here, so every failed read attempt
                     ' counts as a timeout.
-                    If ((CLng(Environment.TickCount) - iStartCount) And &HFFFFFFFFL) > m_iReadTimeOut Then
+                    If TicksSince(iStartCount) > m_iReadTimeOut Then
                         bTimeOut = True
                         Exit While
                     End If
@@ -274,7 +274,7 @@ Public Class DMC14Module
                     Else
                         sResultData = sResultData.Substring(iPosition * 2)
                     End If
-                    If ((CLng(Environment.TickCount) - iStartCount) And &HFFFFFFFFL) > m_iWriteTimeOut Then
+                    If TicksSince(iStartCount) > m_iWriteTimeOut Then
                         bTimeOut = True
                         Exit While
                     End If
@@ -321,7 +321,7 @@ Public Class DMC14Module
             Write(Chr(13))
             iStartCount = Environment.TickCount
             sResultData = ""
-            While ((CLng(Environment.TickCount) - iStartCount) And &HFFFFFFFFL) < 1000
+            While TicksSince(iStartCount) < 1000
                 System.Windows.Forms.Application.DoEvents()
 
                 sResultData &= ReadExisting()

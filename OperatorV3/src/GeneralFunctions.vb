@@ -10,10 +10,18 @@ Module GeneralFunctions
     Public Sub Wait(Optional ByVal valMiliSeconds As Integer = 1000)
         Dim iTicks As Integer
         iTicks = Environment.TickCount()
-        Do While ((CLng(Environment.TickCount) - iTicks) And &HFFFFFFFFL) < valMiliSeconds
+        Do While TicksSince(iTicks) < valMiliSeconds
             Application.DoEvents()
         Loop
     End Sub
+
+    ''' <summary>
+    ''' Milliseconds since valStartTicks, an earlier Environment.TickCount, taken modulo 2^32 so
+    ''' that they stay right across the counter's wrap.
+    ''' </summary>
+    Public Function TicksSince(ByVal valStartTicks As Integer) As Long
+        Return (CLng(Environment.TickCount) - valStartTicks) And &HFFFFFFFFL
+    End Function
 
     ' Freigabe genutzter Ressourcen
 

@@ -1131,7 +1131,7 @@ Module SerialBusFunctions
             ' -------------------------------
             ' now observe if answer of the device contains "v:"
             ' -------------------------------
-            Do While ((CLng(Environment.TickCount) - intTimestamp) And &HFFFFFFFFL) < intTimeout
+            Do While TicksSince(intTimestamp) < intTimeout
 
                 ' -------------------------------
                 ' stay responsive

@@ -39,7 +39,7 @@ Partial Public Class frmDiagnosis
             StopTime = Environment.TickCount
             strRet = ""
 
-            While (((CLng(Environment.TickCount) - StopTime) And &HFFFFFFFFL) < iTimeout)
+            While (TicksSince(StopTime) < iTimeout)
                 ' DoEvents keeps the form responsive while waiting, but lets other handlers run in
                 ' the middle of the handshake.
                 Application.DoEvents()
@@ -90,7 +90,7 @@ Partial Public Class frmDiagnosis
             StopTime = Environment.TickCount
             iTimeout = CInt(PropertyLib.GetParameter("COMMUNICATIONTIMEOUT"))
 
-            While (((CLng(Environment.TickCount) - StopTime) And &HFFFFFFFFL) < iTimeout)
+            While (TicksSince(StopTime) < iTimeout)
                 Application.DoEvents()
                 strRet = strRet & SerialPort.ReadExisting
                 iPosition = strRet.IndexOf("v:")
@@ -180,7 +180,7 @@ Partial Public Class frmDiagnosis
                     GetFinalPosition = True
                     Exit Function
                 End If
-            Loop Until ((CLng(Environment.TickCount) - StopTime) And &HFFFFFFFFL) > iTimeout
+            Loop Until TicksSince(StopTime) > iTimeout
 
             m_bCombinedSensor = False
             txtSignType.Text = LanguageSupport.GetNLSString("DIAG_SIGNUNKNOWN")

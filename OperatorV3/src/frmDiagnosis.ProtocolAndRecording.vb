@@ -130,7 +130,7 @@ Partial Public Class frmDiagnosis
                     ' not saved, and saving moves on.
                     While txtData.Text = ""
                         Application.DoEvents()
-                        If ((CLng(Environment.TickCount) - start) And &HFFFFFFFFL) > 5000 Then    'wenn Daten o delta sec nicht eingelangt --> überspringen
+                        If TicksSince(start) > 5000 Then    'wenn Daten o delta sec nicht eingelangt --> überspringen
                             sErrorTestNames &= TabControl.SelectedTab.Text & " "
                             Exit While
                         End If
@@ -163,7 +163,7 @@ Partial Public Class frmDiagnosis
                             start = Environment.TickCount
                         End If
                         If frmWait.m_bCancel Then Throw New Exception(LanguageSupport.GetNLSString("USERABORT"))
-                    Loop While sData <> "" Or ((CLng(Environment.TickCount) - start) And &HFFFFFFFFL) < 2000
+                    Loop While sData <> "" Or TicksSince(start) < 2000
                 End If
                 frmWait.ProgressBar.Style = ProgressBarStyle.Continuous
                 If sErrorTestNames = "" Then
@@ -256,7 +256,7 @@ Partial Public Class frmDiagnosis
         ' each length stays equal to m_iRecordCounter.
         m_iRecordCounter += 1
         Array.Resize(m_iTimeStamp, m_iRecordCounter)
-        m_iTimeStamp(m_iRecordCounter - 1) = ((CLng(Environment.TickCount) - m_iStartStamp) And &HFFFFFFFFL)
+        m_iTimeStamp(m_iRecordCounter - 1) = TicksSince(m_iStartStamp)
         Array.Resize(m_iRecordedPosition, m_iRecordCounter)
         ' These offsets and types must match UpdateRecord: 0 and 2 unsigned 16-bit, 4 signed
         ' 16-bit, 6 unsigned 8-bit.

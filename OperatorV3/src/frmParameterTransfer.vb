@@ -53,9 +53,8 @@ Public Class frmParameterTransfer
             End If
 
             ' Refreshes the bar and pumps messages at most every 250 ms. iActualTime starts at 0,
-            ' so the first element normally triggers a refresh, as does a tick count below the
-            ' last one (negative after about 24.9 days of uptime).
-            If Environment.TickCount < iActualTime OrElse Environment.TickCount - iActualTime > 250 Then
+            ' so the first element normally triggers a refresh.
+            If TicksSince(iActualTime) > 250 Then
                 iActualTime = Environment.TickCount
                 ' Shows the zero-based index of the element being sent, so the bar stays one
                 ' behind until it is set to Maximum after the loop.
@@ -94,7 +93,7 @@ Public Class frmParameterTransfer
                     Return False
                 End If
 
-                If Environment.TickCount < iActualTime OrElse Environment.TickCount - iActualTime > 250 Then
+                If TicksSince(iActualTime) > 250 Then
                     iActualTime = Environment.TickCount
                     ProgressBar1.Value = coMC2File.m_coSubelements.IndexOf(coMC2Element)
                     Application.DoEvents()
