@@ -282,9 +282,8 @@ Module LanguageSupport
         ' Order of the tests matters because later types inherit from earlier ones. MenuStrip and
         ' ContextMenuStrip derive from ToolStrip and must be tested before it; StatusStrip, tested
         ' after it, is excluded from the ToolStrip test. TabPage derives from Panel, hence the
-        ' exclusion in the Panel test. An empty branch stops
-        ' the object there, so its text and items stay as they are. Objects matching no branch are
-        ' left unchanged.
+        ' exclusion in the Panel test. An empty branch stops the object there, so its text and
+        ' items stay as they are. Objects matching no branch are left unchanged.
         Dim iDex, iDez As Integer
 
         '//////////////////////////////////////////////////////////////////////////

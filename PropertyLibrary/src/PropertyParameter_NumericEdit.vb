@@ -44,7 +44,8 @@ Public Class PropertyParameter_NumericEdit
 
     ''' <summary>
     ''' Setting Text here raises TextChanged again, and the second pass sees an in-range value and
-    ''' stops. While the box has focus only the maximum is clamped; the minimum is applied on Leave.
+    ''' stops. While the box has focus only the maximum is clamped; the minimum is applied on Leave
+    ''' and in Save.
     ''' </summary>
     Private Sub TextBoxInput_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxInput.TextChanged
         If Me.m_coParameter.MinVal <> "" Then
