@@ -704,14 +704,17 @@ Public Class BMD_File
     '**************************************************************************
     Public Function WriteChangedData(ByVal valDevice As Object) As Boolean
         Dim lbln_Cancelled As Boolean
-        ' With a device other than DMC14Module, or nothing queued, the function returns False. The
-        ' queue is not cleared here; ResetChangedData does that.
+        Dim lbln_AllWritten As Boolean = True
+        ' With a device other than DMC14Module, or nothing queued, the function returns False; one
+        ' failed or cancelled write makes it False as well. The queue is not cleared here;
+        ' ResetChangedData does that.
         If TypeOf valDevice Is DMC14Module Then
             With CType(valDevice, DMC14Module)
                 For Each lcoBMD_ATTRIBSElement As BMD_ATTRIBSElement In m_coChangedData.Keys
                     Dim lstr_Value As String = m_coChangedData(lcoBMD_ATTRIBSElement)
                     'WriteChanges
-                    WriteChangedData = .WriteParameter(lcoBMD_ATTRIBSElement.m_iSlot, lcoBMD_ATTRIBSElement.m_iIndex, lstr_Value, lbln_Cancelled) And lbln_Cancelled = False
+                    lbln_AllWritten = .WriteParameter(lcoBMD_ATTRIBSElement.m_iSlot, lcoBMD_ATTRIBSElement.m_iIndex, lstr_Value, lbln_Cancelled) And lbln_Cancelled = False And lbln_AllWritten
+                    WriteChangedData = lbln_AllWritten
                 Next
             End With
         End If

@@ -12,6 +12,7 @@ Public Class ParameterExplorerTests
 
     Private Const ActuatorGroup As Integer = 1
     Private Const NominalTorqueRow As Integer = 1
+    Private Const RunningTimeRow As Integer = 2
 
     Private ReadOnly m_sDir As String = AppDomain.CurrentDomain.BaseDirectory
     Private ReadOnly m_oOptions As New SavedOptions()
@@ -58,6 +59,35 @@ Public Class ParameterExplorerTests
             Threading.Thread.Sleep(100)
         End While
         Assert.Contains("param 2 1 = 480", File.ReadAllText(sState))
+    End Sub
+
+    ''' <summary>
+    ''' Online, a value the device refuses is told when saving, also when a value written after it is taken.
+    ''' </summary>
+    <Fact>
+    Public Sub OnlineSaveSaysWhenTheDeviceRefusesAValue()
+        Dim sData As String = Path.Combine(Path.GetTempPath(), "ParameterExplorerTests.device.dat")
+        File.WriteAllText(sData, File.ReadAllText(Path.Combine(m_sDir, "device.dat")).Replace("param 2 1 = 250", "param 2 1 = 250 readonly"))
+        m_oDevice = New DeviceProcess("--port /dev/ttyUSB46 --data """ & sData & """ --state """ & sData & ".state""")
+        m_oOptions.SetParam("COMMUNICATIONPORT", "/dev/ttyUSB46")
+        m_oOptions.SetParam("COMMUNICATIONSPEEDTERMINAL", "19200")
+
+        m_frmExplorer.ShowExplorer("", True)
+        Dim dgv As DataGridView = SelectGroup(ActuatorGroup)
+        Assert.True(EditValue(dgv, NominalTorqueRow, "480"))   ' refused by the device
+        Assert.True(EditValue(dgv, RunningTimeRow, "31"))      ' written, after it
+        Dim sMessage As String = Nothing
+        Using tmr As New Timer With {.Interval = 200}
+            AddHandler tmr.Tick, Sub()
+                                     Dim f As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.GetType().Name = "MessageBoxForm")
+                                     If f Is Nothing Then Return
+                                     sMessage = CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+                                     f.Close()
+                                 End Sub
+            tmr.Start()
+            m_frmExplorer.tsbSave.PerformClick()
+        End Using
+        Assert.Equal(GetNLSString("VALUENOTWRITTEN"), sMessage)
     End Sub
 
     ''' <summary>Selects a parameter group in the tree, as the user does; the grid then shows it.</summary>
