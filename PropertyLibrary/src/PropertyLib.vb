@@ -59,10 +59,10 @@ Public Class PropertyLib
     End Sub
 
     ''' <summary>
-    ''' Returns "" when there is no property file or the lookup throws. A failed lookup is not
-    ''' recorded in ErrorText.
+    ''' Returns "" when there is no property file or the lookup throws. A failed lookup sets valRes
+    ''' to -1 and is not recorded in ErrorText.
     ''' </summary>
-    Public Function GetParameterValue(ByVal valID As String, ByVal valRes As Long) As String Implements PropertyLibImpl.GetParameterValue
+    Public Function GetParameterValue(ByVal valID As String, ByRef valRes As Long) As String Implements PropertyLibImpl.GetParameterValue
         GetParameterValue = ""
         Try
             valRes = 0

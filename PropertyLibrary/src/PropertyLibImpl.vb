@@ -4,7 +4,7 @@ Public Interface PropertyLibImpl
     ''' passing those values.
     ''' </summary>
     Sub ShowPropertyDlg(ByVal valWndParent As IntPtr, Optional ByVal valFolder As String = Nothing, Optional ByVal valWidth As Integer = Nothing, Optional ByVal valHeight As Integer = Nothing, Optional ByVal valResizable As Boolean = Nothing)
-    Function GetParameterValue(ByVal valID As String, ByVal valRes As Int64) As String
+    Function GetParameterValue(ByVal valID As String, ByRef valRes As Int64) As String
     Function SetParameterValue(ByVal valID As String, ByVal valValue As String) As Int64
 
     ReadOnly Property ErrorText() As String

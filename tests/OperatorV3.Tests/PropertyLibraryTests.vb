@@ -23,6 +23,9 @@ Public Class PropertyLibraryTests
             Dim oLib As New PropertyLibrary.PropertyLib(sFile, "")
             Assert.Equal("", oLib.ErrorText)
             Assert.Equal("C:\Work", oLib.GetParameterValue("WORKDIR", 0))
+            Dim lRes As Long
+            Assert.Equal("", oLib.GetParameterValue("NOSUCHID", lRes))
+            Assert.Equal(-1L, lRes)                                         ' an unknown ID is told to the caller
             Assert.Equal(0L, oLib.SetParameterValue("WORKDIR", "/srv/work"))
 
             Assert.Equal("/srv/work", New PropertyLibrary.PropertyLib(sFile, "").GetParameterValue("WORKDIR", 0))
