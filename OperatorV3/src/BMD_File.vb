@@ -746,6 +746,7 @@ Public Class BMD_File
     '**************************************************************************
     Public Function UploadParameter(valDMC14Module As DMC14Module, valMC2_File As MC2_File) As Boolean
         Dim lclst_ELements As New List(Of BMD_Element)
+        Dim lbln_AllRead As Boolean = True
 
         ' Both must be given; otherwise nothing is read and False is returned.
         If valDMC14Module IsNot Nothing And valMC2_File IsNot Nothing Then
@@ -771,8 +772,9 @@ Public Class BMD_File
                         valMC2_File.m_coSubelements.Add(lcoMC2_Element)
                     End If
 
-                    'Set back the result value
-                    UploadParameter = lbln_ReadOk And Not lbln_Cacelled
+                    'Set back the result value; one failed read keeps it False
+                    lbln_AllRead = lbln_AllRead And lbln_ReadOk And Not lbln_Cacelled
+                    UploadParameter = lbln_AllRead
                 End If
 
                 ' Progress counts every attribute element, skipped ones included, e.g. the 3rd of
