@@ -150,6 +150,9 @@ Public Class DMC14Module
                                                     Else
                                                         LogOperation(LanguageSupport.GetNLSString("CRCERR") & " Read Slot " & Slot & " Index " & Index, LogType.Fail)
                                                         sRetVal = ""
+                                                        ' The reply is logged once; polling goes on
+                                                        ' until the timeout.
+                                                        sResultData = ""
                                                     End If
                                                 End If
                                             End If
@@ -161,6 +164,7 @@ Public Class DMC14Module
                                     Exit While
                                 Case Else
                                     LogOperation(LanguageSupport.GetNLSString("PARAMUNKNOWNRESPONSE") & " Read Slot " & Slot & " Index " & Index, LogType.Fail)
+                                    sResultData = ""
                             End Select
                         End If
                     Else
@@ -269,6 +273,7 @@ Public Class DMC14Module
                                     Return False
                                 Case Else
                                     LogOperation(LanguageSupport.GetNLSString("PARAMUNKNOWNRESPONSE") & " Write Slot " & Slot & " Index " & Index, LogType.Fail)
+                                    sResultData = ""
                             End Select
                         End If
                     Else
