@@ -195,9 +195,9 @@ Partial Public Class frmDiagnosis
         Dim strTemp As String
 
         ' Static state spans calls. An "e:" line starts a block of six lines that is handed on
-        ' only when complete, and lines outside a block with other prefixes are ignored. Lines
-        ' shorter than two characters make Substring throw.
-        strTemp = e.bstrLine.Substring(0, 2)
+        ' only when complete, and lines outside a block with other prefixes are ignored. A line
+        ' shorter than two characters is taken whole.
+        strTemp = Strings.Left(e.bstrLine, 2)
         If (strTemp = "i:") Or (strTemp = "o:") Then
             m_sRecLine = e.bstrLine
             bMultiline = False
