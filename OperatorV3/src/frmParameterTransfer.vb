@@ -156,7 +156,11 @@ Public Class frmParameterTransfer
 
         'Start download
         Try
-            DownloadFile(FileName)
+            ' A transfer that ends early gets a failure line in place of the finished one.
+            If Not DownloadFile(FileName) Then
+                lblOperation.Text = GetNLSString("PARAMDOWNLOADFAILED") & " " & m_coDMC14.m_iTotalErrors
+                AddToListView(lblOperation.Text, DMC14Module.LogType.Fail)
+            End If
         Finally
             'close connection to target
             m_coDMC14.Close()
@@ -206,7 +210,11 @@ Public Class frmParameterTransfer
 
         'Start upload
         Try
-            UploadFile(FileName)
+            ' A transfer that ends early gets a failure line in place of the finished one.
+            If Not UploadFile(FileName) Then
+                lblOperation.Text = GetNLSString("PARAMUPLOADFAILED") & " " & m_coDMC14.m_iTotalErrors
+                AddToListView(lblOperation.Text, DMC14Module.LogType.Fail)
+            End If
         Finally
             'close connection to target
             m_coDMC14.Close()

@@ -225,6 +225,22 @@ Public Class DeviceJobTests
         Assert.Equal(15, asLines.Length)
     End Sub
 
+    ''' <summary>
+    ''' Without the parameter definitions (DMC14FILE names no file) the upload says that it failed and
+    ''' writes no file.
+    ''' </summary>
+    <Fact>
+    Public Sub ParameterUploadWithoutDefinitionsSaysItFailed()
+        StartDevice("dmc14")
+        SetParameter("DMC14FILE", "missing.bmd")
+        Dim sFile As String = Path.Combine(m_sDir, "up.mc2")
+        RunJob(AddressOf MainForm().tsiParameterUpload.PerformClick, Enter(sFile), Msg())
+        Assert.StartsWith(GetNLSString("PARSEXMLFILEFAILED"), m_coMessages.Single())
+        Assert.StartsWith(GetNLSString("PARAMUPLOADFAILED"), OpenForm(Of frmParameterTransfer)().lblOperation.Text)
+        CloseTransfer()
+        Assert.False(File.Exists(sFile))
+    End Sub
+
     <Fact>
     Public Sub ParameterDownloadWritesAndVerifiesMc2()
         StartDevice("dmc14")
