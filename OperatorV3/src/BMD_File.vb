@@ -591,7 +591,7 @@ Public Class BMD_File
 
                     'Check Min value
                     If lcoBMD_ATTRIBSElement.m_bLimitMinSet Then
-                        ValidateGridViewEditingCell = Val(valInputText) >= lcoBMD_ATTRIBSElement.m_dLimitMin
+                        ValidateGridViewEditingCell = TextToDouble(valInputText) >= lcoBMD_ATTRIBSElement.m_dLimitMin
                         If ValidateGridViewEditingCell = False Then
                             refErrorText = String.Format(LanguageSupport.GetNLSString("GRIDVIEWMINERROR"), lcoBMD_ATTRIBSElement.m_dLimitMin)
                             Exit Function
@@ -600,7 +600,7 @@ Public Class BMD_File
 
                     'Check Max Value
                     If lcoBMD_ATTRIBSElement.m_bLimitMaxSet Then
-                        ValidateGridViewEditingCell = Val(valInputText) <= lcoBMD_ATTRIBSElement.m_dLimitMax
+                        ValidateGridViewEditingCell = TextToDouble(valInputText) <= lcoBMD_ATTRIBSElement.m_dLimitMax
                         If ValidateGridViewEditingCell = False Then
                             refErrorText = String.Format(LanguageSupport.GetNLSString("GRIDVIEWMAXERROR"), lcoBMD_ATTRIBSElement.m_dLimitMax)
                             Exit Function

@@ -36,6 +36,15 @@ Public Class ParameterExplorerTests
         Dim dgv As DataGridView = SelectGroup(ActuatorGroup)
         Assert.False(EditValue(dgv, NominalTorqueRow, "5000"))
         Assert.True(EditValue(dgv, NominalTorqueRow, "480"))
+        ' running time (1..600 s), typed with a decimal comma as a German user does
+        Dim coCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Assert.False(EditValue(dgv, RunningTimeRow, "600,5"))
+            Assert.True(EditValue(dgv, RunningTimeRow, "45,5"))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = coCulture
+        End Try
         m_frmExplorer.tsbSave.PerformClick()
 
         Assert.Contains("S2I1SI0=""480""", File.ReadAllLines(sFile))
