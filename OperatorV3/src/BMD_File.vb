@@ -713,7 +713,7 @@ Public Class BMD_File
                 For Each lcoBMD_ATTRIBSElement As BMD_ATTRIBSElement In m_coChangedData.Keys
                     Dim lstr_Value As String = m_coChangedData(lcoBMD_ATTRIBSElement)
                     'WriteChanges
-                    lbln_AllWritten = .WriteParameter(lcoBMD_ATTRIBSElement.m_iSlot, lcoBMD_ATTRIBSElement.m_iIndex, lstr_Value, lbln_Cancelled) And lbln_Cancelled = False And lbln_AllWritten
+                    lbln_AllWritten = lbln_AllWritten And .WriteParameter(lcoBMD_ATTRIBSElement.m_iSlot, lcoBMD_ATTRIBSElement.m_iIndex, lstr_Value, lbln_Cancelled) And lbln_Cancelled = False
                     WriteChangedData = lbln_AllWritten
                 Next
             End With

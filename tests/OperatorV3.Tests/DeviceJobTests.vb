@@ -427,7 +427,7 @@ Public Class DeviceJobTests
         Return Function()
                    Dim f = Modals().LastOrDefault(Function(x) x.GetType().Name = "MessageBoxForm")
                    If f Is Nothing Then Return False
-                   m_coMessages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                   m_coMessages.Add(MessageText(f))
                    f.DialogResult = answer
                    Return True
                End Function

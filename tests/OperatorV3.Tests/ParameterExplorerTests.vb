@@ -53,9 +53,7 @@ Public Class ParameterExplorerTests
     <Fact>
     Public Sub OnlineEditWritesTheValueToTheDevice()
         Dim sState As String = Path.Combine(Path.GetTempPath(), "ParameterExplorerTests.device.state")
-        m_oDevice = New DeviceProcess("--port /dev/ttyUSB46 --state """ & sState & """")
-        m_oOptions.SetParam("COMMUNICATIONPORT", "/dev/ttyUSB46")
-        m_oOptions.SetParam("COMMUNICATIONSPEEDTERMINAL", "19200")
+        StartDevice("--state """ & sState & """")
 
         m_frmExplorer.ShowExplorer("", True)
         Dim dgv As DataGridView = SelectGroup(ActuatorGroup)
@@ -77,9 +75,7 @@ Public Class ParameterExplorerTests
     Public Sub OnlineSaveSaysWhenTheDeviceRefusesAValue()
         Dim sData As String = Path.Combine(Path.GetTempPath(), "ParameterExplorerTests.device.dat")
         File.WriteAllText(sData, File.ReadAllText(Path.Combine(m_sDir, "device.dat")).Replace("param 2 1 = 250", "param 2 1 = 250 readonly"))
-        m_oDevice = New DeviceProcess("--port /dev/ttyUSB46 --data """ & sData & """ --state """ & sData & ".state""")
-        m_oOptions.SetParam("COMMUNICATIONPORT", "/dev/ttyUSB46")
-        m_oOptions.SetParam("COMMUNICATIONSPEEDTERMINAL", "19200")
+        StartDevice("--data """ & sData & """ --state """ & sData & ".state""")
 
         m_frmExplorer.ShowExplorer("", True)
         Dim dgv As DataGridView = SelectGroup(ActuatorGroup)
@@ -90,13 +86,20 @@ Public Class ParameterExplorerTests
             AddHandler tmr.Tick, Sub()
                                      Dim f As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.GetType().Name = "MessageBoxForm")
                                      If f Is Nothing Then Return
-                                     sMessage = CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+                                     sMessage = MessageText(f)
                                      f.Close()
                                  End Sub
             tmr.Start()
             m_frmExplorer.tsbSave.PerformClick()
         End Using
         Assert.Equal(GetNLSString("VALUENOTWRITTEN"), sMessage)
+    End Sub
+
+    ''' <summary>Starts the boards' stand-in on /dev/ttyUSB46 with further arguments and points the options at it.</summary>
+    Private Sub StartDevice(ByVal valArgs As String)
+        m_oDevice = New DeviceProcess("--port /dev/ttyUSB46 " & valArgs)
+        m_oOptions.SetParam("COMMUNICATIONPORT", "/dev/ttyUSB46")
+        m_oOptions.SetParam("COMMUNICATIONSPEEDTERMINAL", "19200")
     End Sub
 
     ''' <summary>Selects a parameter group in the tree, as the user does; the grid then shows it.</summary>

@@ -102,3 +102,10 @@ Friend Module TestPaths
         Return Uri.UnescapeDataString(coFrom.MakeRelativeUri(New Uri(valPath)).ToString())
     End Function
 End Module
+
+''' <summary>The text of a message box as Mono's MessageBoxForm holds it.</summary>
+Friend Module MessageBoxes
+    Friend Function MessageText(ByVal valBox As System.Windows.Forms.Form) As String
+        Return CStr(valBox.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(valBox))
+    End Function
+End Module
